@@ -1,0 +1,4 @@
+Partial Class DhcpServerForm
+    Inherits System.Windows.Forms.Form
+
+End Class
