@@ -73,6 +73,20 @@ Module modcon
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The program's start: LanmeLio.exe &lt;candidate name&gt; &lt;candidate id&gt;. The login screen that
+    ''' sets the candidate is not part of this code. The program ends when its last window closes.
+    ''' </summary>
+    Public Sub Main(args() As String)
+        procto_accdatabase()
+        If con.State <> ConnectionState.Open Then Exit Sub
+        procto_disploginscreen()
+        gstrcname = args(0)
+        gintcid = args(1)
+        frmsavedres.Show()
+        AddHandler Application.Idle, Sub() If Application.OpenForms.Count = 0 Then Application.ExitThread()
+        Application.Run()
+    End Sub
     Private Sub procto_disploginscreen()
         Dim cmdexadvopt As OleDbCommand
         Dim drexadvopt As OleDbDataReader

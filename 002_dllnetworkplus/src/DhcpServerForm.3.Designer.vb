@@ -1,4 +1,0 @@
-Partial Class DhcpServerForm
-    Inherits System.Windows.Forms.Form
-
-End Class

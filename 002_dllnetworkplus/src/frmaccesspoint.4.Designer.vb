@@ -1,4 +1,0 @@
-Partial Class frmaccesspoint
-    Inherits System.Windows.Forms.Form
-
-End Class
