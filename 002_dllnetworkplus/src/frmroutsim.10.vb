@@ -1,7 +1,6 @@
 Imports System.Data
 Imports System.Data.OleDb
 Imports System.Data.SqlClient
-Imports system.String
 Imports System.IO
 Imports Microsoft.VisualBasic
 
@@ -31,13 +30,13 @@ Partial Public Class frmroutsim
         start_linelen = Len(lines(start_buf))
         index_linelen = UBound(lines)
         end_linelen = Len(device)
-        If lines(index_linelen) <> "" And Left(lines(index_linelen), end_linelen) = device Then
+        If lines(index_linelen) <> "" And Strings.Left(lines(index_linelen), end_linelen) = device Then
             revcon_rec_len = Len(lines(index_linelen)) - Len(device) - Len(prompt)
-            revcon_rec = Right(lines(index_linelen), revcon_rec_len)
+            revcon_rec = Strings.Right(lines(index_linelen), revcon_rec_len)
             query_rec = revcon_rec
-        ElseIf Left(lines(index_linelen - 1), end_linelen) = device Then
+        ElseIf Strings.Left(lines(index_linelen - 1), end_linelen) = device Then
             revcon_rec_len = Len(lines(index_linelen - 1)) - Len(device) - Len(prompt)
-            revcon_rec = Right(lines(index_linelen - 1), revcon_rec_len)
+            revcon_rec = Strings.Right(lines(index_linelen - 1), revcon_rec_len)
             query_rec = revcon_rec
         Else
             ' Used when neither of the last two lines starts with the device name, so the line is
@@ -113,13 +112,13 @@ Partial Public Class frmroutsim
         start_linelen = Len(lines(start_buf))
         index_linelen = UBound(lines)
         end_linelen = Len(device)
-        If lines(index_linelen) <> "" And Left(lines(index_linelen), end_linelen) = device Then
+        If lines(index_linelen) <> "" And Strings.Left(lines(index_linelen), end_linelen) = device Then
             revcon_rec_len = Len(lines(index_linelen)) - Len(device) - Len(prompt)
-            revcon_rec = Right(lines(index_linelen), revcon_rec_len)
+            revcon_rec = Strings.Right(lines(index_linelen), revcon_rec_len)
             query_rec = revcon_rec
-        ElseIf Left(lines(index_linelen - 1), end_linelen) = device Then
+        ElseIf Strings.Left(lines(index_linelen - 1), end_linelen) = device Then
             revcon_rec_len = Len(lines(index_linelen - 1)) - Len(device) - Len(prompt)
-            revcon_rec = Right(lines(index_linelen - 1), revcon_rec_len)
+            revcon_rec = Strings.Right(lines(index_linelen - 1), revcon_rec_len)
             query_rec = revcon_rec
         Else
             query_rec1 = Split(lines(index_linelen - 1), ":")
@@ -161,13 +160,13 @@ Partial Public Class frmroutsim
         start_linelen = Len(lines(start_buf))
         index_linelen = UBound(lines)
         end_linelen = Len(device)
-        If lines(index_linelen) <> "" And Left(lines(index_linelen), end_linelen) = device Then
+        If lines(index_linelen) <> "" And Strings.Left(lines(index_linelen), end_linelen) = device Then
             revcon_rec_len = Len(lines(index_linelen)) - Len(device) - Len(prompt)
-            revcon_rec = Right(lines(index_linelen), revcon_rec_len)
+            revcon_rec = Strings.Right(lines(index_linelen), revcon_rec_len)
             query_rec = revcon_rec
-        ElseIf Left(lines(index_linelen - 1), end_linelen) = device Then
+        ElseIf Strings.Left(lines(index_linelen - 1), end_linelen) = device Then
             revcon_rec_len = Len(lines(index_linelen - 1)) - Len(device) - Len(prompt)
-            revcon_rec = Right(lines(index_linelen - 1), revcon_rec_len)
+            revcon_rec = Strings.Right(lines(index_linelen - 1), revcon_rec_len)
             query_rec = revcon_rec
         Else
             query_rec1 = Split(lines(index_linelen - 1), ":")
@@ -260,12 +259,12 @@ Partial Public Class frmroutsim
         start_linelen = Len(lines(start_buf))
         index_linelen = UBound(lines)
         end_linelen = Len(device)
-        If lines(index_linelen) <> "" And Left(lines(index_linelen), end_linelen) = device Then
+        If lines(index_linelen) <> "" And Strings.Left(lines(index_linelen), end_linelen) = device Then
             revcon_rec_len = Len(lines(index_linelen)) - Len(device) - Len(prompt)
-            query_rec = Right(lines(index_linelen), revcon_rec_len)
-        ElseIf Left(lines(index_linelen - 1), end_linelen) = device Then
+            query_rec = Strings.Right(lines(index_linelen), revcon_rec_len)
+        ElseIf Strings.Left(lines(index_linelen - 1), end_linelen) = device Then
             revcon_rec_len = Len(lines(index_linelen - 1)) - Len(device) - Len(prompt)
-            query_rec = Right(lines(index_linelen - 1), revcon_rec_len)
+            query_rec = Strings.Right(lines(index_linelen - 1), revcon_rec_len)
         Else
             query_rec1 = Split(lines(index_linelen - 1), ":")
             query_rec = Trim(query_rec1(1))
@@ -364,12 +363,12 @@ Partial Public Class frmroutsim
         start_linelen = Len(lines(start_buf))
         index_linelen = UBound(lines)
         end_linelen = Len(device)
-        If lines(end_buf) <> "" And Left(lines(end_buf), end_linelen) = device Then
+        If lines(end_buf) <> "" And Strings.Left(lines(end_buf), end_linelen) = device Then
             revcon_rec_len = Len(lines(end_buf)) - Len(device) - Len(prompt)
-            suname = Right(lines(end_buf), revcon_rec_len)
-        ElseIf Left(lines(index_linelen - 1), end_linelen) = device Then
+            suname = Strings.Right(lines(end_buf), revcon_rec_len)
+        ElseIf Strings.Left(lines(index_linelen - 1), end_linelen) = device Then
             revcon_rec_len = Len(lines(index_linelen - 1)) - Len(device) - Len(prompt)
-            suname = Right(lines(index_linelen - 1), revcon_rec_len)
+            suname = Strings.Right(lines(index_linelen - 1), revcon_rec_len)
         Else
             query_rec1 = Split(lines(index_linelen - 1), ":")
             If UBound(query_rec1) > 0 Then
@@ -444,12 +443,12 @@ Partial Public Class frmroutsim
         start_linelen = Len(lines(start_buf))
         index_linelen = UBound(lines)
         end_linelen = Len(device)
-        If lines(end_buf) <> "" And Left(lines(end_buf), end_linelen) = device Then
+        If lines(end_buf) <> "" And Strings.Left(lines(end_buf), end_linelen) = device Then
             revcon_rec_len = Len(lines(end_buf)) - Len(device) - Len(prompt)
-            spass = Right(lines(end_buf), revcon_rec_len)
-        ElseIf Left(lines(index_linelen - 1), end_linelen) = device Then
+            spass = Strings.Right(lines(end_buf), revcon_rec_len)
+        ElseIf Strings.Left(lines(index_linelen - 1), end_linelen) = device Then
             revcon_rec_len = Len(lines(index_linelen - 1)) - Len(device) - Len(prompt)
-            spass = Right(lines(index_linelen - 1), revcon_rec_len)
+            spass = Strings.Right(lines(index_linelen - 1), revcon_rec_len)
         Else
             query_rec1 = Split(lines(index_linelen - 1), ":")
             spass = Trim(query_rec1(1))

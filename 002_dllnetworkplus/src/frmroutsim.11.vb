@@ -309,7 +309,7 @@ Partial Public Class frmroutsim
         ' well.
         If blncheckisformopen = False Then
             blncheckisformopen = True
-            Dim frmhtmlflash As New frmhtmlflashcard
+            Dim frmhtmlflash As New frmflashcard
             frmhtmlflash.Show()
             butflashcard.Enabled = False
         End If

@@ -61,7 +61,7 @@ Partial Public Class frmroutsim
             ' The form list is walked late-bound as Object, so Name and topmost are resolved at
             ' run time. Any error is ignored by the empty Catch.
             For Each x As Object In Application.OpenForms
-                If x.Name = "frmhtmlflashcard" Then
+                If x.Name = "frmflashcard" Then
                     x.topmost = False
                 End If
                 If x.Name = "frmshowcorans" Then

@@ -27,7 +27,7 @@ Partial Public Class frmroutsim
         If InStr(buffer_str, prompt) <> 0 Then
             ' Assumes the line starts with device and prompt, e.g. "Router#sh ip" with device
             ' "Router" and prompt "#" keeps 12 - 6 - 1 = 5 characters, "sh ip".
-            cmdstr = Right(buffer_str, Len(buffer_str) - Len(device) - Len(prompt))
+            cmdstr = Strings.Right(buffer_str, Len(buffer_str) - Len(device) - Len(prompt))
         Else
             cmdstr = ""
         End If
@@ -57,7 +57,7 @@ Partial Public Class frmroutsim
 
             ' Keeps only the part of the completion not yet typed, e.g. last word "int" and
             ' completion "interface" leave "erface".
-            cmd_left = Right(cmd_left, (Len(cmd_left) - Len(strng(UBound(strng)))))
+            cmd_left = Strings.Right(cmd_left, (Len(cmd_left) - Len(strng(UBound(strng)))))
 
             '---------STARTING AND TODETERMINE LENGTH AS THE WHOLE TEXTBOX---------
             '        BECAUSE AUTO COMPLETION IS TO BE DISPLAYED ON LAST LINE AT 

@@ -14,7 +14,33 @@ Public Module modroutsim
     ''' "p" when the MAC filter permits only the listed addresses, "d" when it prevents them.
     ''' </summary>
     Public wmacpdeny As String
+    ''' <summary>
+    ''' The lab or saved configuration file: a name in userconf_files, or in Simures when
+    ''' gblnuserres is set.
+    ''' </summary>
+    Public expfilepath As String
+    Public gblnuserres As Boolean
+    ''' <summary>
+    ''' Review mode: Save and Reset are disabled and the answer button reads "View Correct Answer".
+    ''' </summary>
+    Public gblnuserres1 As Boolean
+    Public gblnusercorans As Boolean
+    Public gblnopenexp As Boolean
+    Public gintfontsize As Integer
+    ''' <summary>
+    ''' The question being answered: its row of simulator1qus.
+    ''' </summary>
+    Public gcurqid As Integer
+    ''' <summary>
+    ''' The question text shown beside the lab.
+    ''' </summary>
+    Public networkinst As String
+    Public blnrevcoransopen As Boolean
     Private macrand As New Random
+
+    Public Function App_path() As String
+        Return My.Application.Info.DirectoryPath
+    End Function
 
     ''' <summary>
     ''' The last dotted group of a MAC address: four lower-case hex digits.

@@ -71,9 +71,9 @@ Namespace Global.System.Data.OleDb
         Public Sub New()
         End Sub
 
-        Public Sub New(sql As String, connection As OleDbConnection)
+        Public Sub New(sql As String, Optional connection As OleDbConnection = Nothing)
             Inner.CommandText = JetToSqlite(sql)
-            Inner.Connection = connection.Inner
+            If connection IsNot Nothing Then Inner.Connection = connection.Inner
         End Sub
 
         ' Rewrites, outside the quoted strings, the Jet-only syntax that SQLite rejects.
@@ -135,6 +135,10 @@ Namespace Global.System.Data.OleDb
                 Return inner.GetValue(inner.GetOrdinal(name))
             End Get
         End Property
+
+        Public Function GetFieldType(ordinal As Integer) As Type
+            Return inner.GetFieldType(ordinal)
+        End Function
 
         Public Function GetName(ordinal As Integer) As String
             Return inner.GetName(ordinal)
