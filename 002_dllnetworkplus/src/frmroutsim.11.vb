@@ -7,6 +7,7 @@ Partial Public Class frmroutsim
     Private Sub proctoset_secretpass()
         Dim dtb As New DataTable
         Dim daroutvblestble = New OleDbDataAdapter("select * from " & rvblestble & " where Config_Variable = 'secret_password'", con)
+        daroutvblestble.Fill(dtb)
         ' The Exit For below means only the first row is examined. Within it the column is matched
         ' to deviceused by name, ignoring case, and "nill" marks a device with no password, which
         ' leaves userpass unchanged.

@@ -302,6 +302,7 @@ Partial Public Class frmroutsim
         Me.txtconsole.Font = New System.Drawing.Font("Courier New", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtconsole.Location = New System.Drawing.Point(489, 3)
         Me.txtconsole.Multiline = True
+        Me.txtconsole.AcceptsTab = True
         Me.txtconsole.Name = "txtconsole"
         Me.txtconsole.ScrollBars = System.Windows.Forms.ScrollBars.Both
         Me.txtconsole.Size = New System.Drawing.Size(269, 364)
