@@ -54,7 +54,6 @@ Partial Public Class frmroutsim
 
     Private Sub picnetdgm_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles NetworkDiagramPicture.MouseDown
         Dim devname1 = ""
-        Dim devcat As String = ""
         Dim clickx, clicky As Single
         Dim cmdnc As OleDbCommand
         Dim drnc As OleDbDataReader
@@ -88,7 +87,14 @@ Partial Public Class frmroutsim
         ElseIf gblnopenexp = True Then
             devname1 = check_thecoordinatesin_devicenamestable(clickx, clicky)
         End If
+        proctoopen_devdialog(devname1)
+    End Sub
 
+    ''' <summary>
+    ''' Opens the dialog of the chosen device: its diagram name (the column of rvblestble).
+    ''' </summary>
+    Private Sub proctoopen_devdialog(ByVal devname1 As String)
+        Dim devcat As String = ""
         ' When nothing was hit devname1 stays empty, devcat comes back "" and no dialog opens.
         devcat = functoret_devicecat(Trim(devname1))
         ' Both controls are disabled first and re-enabled only when blncheckforms is False.

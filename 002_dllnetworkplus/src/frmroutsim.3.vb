@@ -9,7 +9,7 @@ Partial Public Class frmroutsim
         Dim arr_expname() = Split(expfilepath, ".")
         Dim strndgmimg As String
         strndgmimg = arr_expname(0) & ".jpg"
-        ndgmpath = App_path() & "\userconf_files\" & strndgmimg
+        ndgmpath = Path.Combine(App_path(), "userconf_files", strndgmimg)
         Me.NetworkDiagramPicture.Load(ndgmpath)
         If gblnopenexp = False Then
             If expfilepath <> "" Then
@@ -77,6 +77,7 @@ Partial Public Class frmroutsim
                     gdevcoord = gdevcoord & tblreader.GetName(i) & ","
                     FIELD(i) = tblreader.GetFieldType(i).ToString
                 Next
+                tblreader.Close()
                 gdevcoord = Strings.Left(gdevcoord, Len(gdevcoord) - 1)
                 vsagain = 0
                 cmd = New OleDbCommand("delete * from netdgm_devcoord", con)
@@ -145,6 +146,7 @@ Partial Public Class frmroutsim
                 gdevcoord = gdevcoord & tblreader.GetName(i) & ","
                 FIELD(i) = tblreader.GetFieldType(i).ToString
             Next
+            tblreader.Close()
             gdevcoord = Strings.Left(gdevcoord, Len(gdevcoord) - 1)
             vsagain = 0
             cmd = New OleDbCommand("delete * from netdgm_devcoord", con)
@@ -205,6 +207,10 @@ Partial Public Class frmroutsim
 
             fieldstr = ""
             ref = ""
+            cmd = New OleDbCommand("DELETE * from " & bgpdevtbl, con)
+            cmd.ExecuteNonQuery()
+            cmd = New OleDbCommand("DELETE * from " & bgpiptbl, con)
+            cmd.ExecuteNonQuery()
 
             'this is to read the fields from the bgp ip table
             cmd = New OleDbCommand("select * from " & bgpiptbl, con)
