@@ -561,7 +561,7 @@ Partial Class frmaccesspoint
         Me.wirelesstablepanellayout.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 27.43222!))
         Me.wirelesstablepanellayout.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 72.56778!))
         Me.wirelesstablepanellayout.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 212.0!))
-        Me.wirelesstablepanellayout.Controls.Add(Me.panelwirelesssecurity, 0, 0)
+        Me.wirelesstablepanellayout.Controls.Add(Me.panelwirelesssecurity, 1, 0)
         Me.wirelesstablepanellayout.Controls.Add(Me.panelwirelesstext, 0, 0)
         Me.wirelesstablepanellayout.Controls.Add(Me.panelwirelessdescr, 2, 0)
         Me.wirelesstablepanellayout.Dock = System.Windows.Forms.DockStyle.Fill
@@ -578,8 +578,8 @@ Partial Class frmaccesspoint
         Me.panelwirelesssecurity.AutoScroll = True
         Me.panelwirelesssecurity.BackColor = System.Drawing.SystemColors.Window
         Me.panelwirelesssecurity.Controls.Add(Me.panelwirelessmacfilter1)
-        Me.panelwirelesssecurity.Controls.Add(Me.panelbasicwireset)
         Me.panelwirelesssecurity.Controls.Add(Me.panwiresecmode)
+        Me.panelwirelesssecurity.Controls.Add(Me.panelbasicwireset)
         Me.panelwirelesssecurity.Dock = System.Windows.Forms.DockStyle.Fill
         Me.panelwirelesssecurity.Location = New System.Drawing.Point(155, 3)
         Me.panelwirelesssecurity.Name = "panelwirelesssecurity"

@@ -423,14 +423,14 @@ Partial Public Class frmaccesspoint
         End If
     End Sub
 
-    Private Sub txtdns1i3_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Dns1Ip3TextBox.KeyPress
+    Private Sub txtdns1i3_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Dns1Ip3TextBox.KeyPress, txtdns1i3.KeyPress
         Dim txtSet As String = "0123456789" & vbBack & "."
         If Not (txtSet.Contains(e.KeyChar)) Then
             e.Handled = True
         End If
     End Sub
 
-    Private Sub txtdns1i3_TextChanged(sender As Object, e As EventArgs) Handles Dns1Ip3TextBox.TextChanged
+    Private Sub txtdns1i3_TextChanged(sender As Object, e As EventArgs) Handles Dns1Ip3TextBox.TextChanged, txtdns1i3.TextChanged
         If Len(Me.Dns1Ip3TextBox.Text) >= 3 Then
             If Val(Me.Dns1Ip3TextBox.Text) >= 0 And Val(Me.Dns1Ip3TextBox.Text) <= 255 Then
                 Me.Dns1Ip4TextBox.Focus()
@@ -444,14 +444,14 @@ Partial Public Class frmaccesspoint
         End If
     End Sub
 
-    Private Sub txtdns1i4_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Dns1Ip4TextBox.KeyPress
+    Private Sub txtdns1i4_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Dns1Ip4TextBox.KeyPress, txtdns1i4.KeyPress
         Dim txtSet As String = "0123456789" & vbBack & "."
         If Not (txtSet.Contains(e.KeyChar)) Then
             e.Handled = True
         End If
     End Sub
 
-    Private Sub txtdns1i4_TextChanged(sender As Object, e As EventArgs) Handles Dns1Ip4TextBox.TextChanged
+    Private Sub txtdns1i4_TextChanged(sender As Object, e As EventArgs) Handles Dns1Ip4TextBox.TextChanged, txtdns1i4.TextChanged
         If Len(Me.Dns1Ip4TextBox.Text) >= 3 Then
             If Val(Me.Dns1Ip4TextBox.Text) >= 0 And Val(Me.Dns1Ip4TextBox.Text) <= 255 Then
                 ' The last octet of the first DHCP-side DNS entry moves to the first octet of the
@@ -752,6 +752,51 @@ Partial Public Class frmaccesspoint
             Me.Dns3Ip4TextBox.ReadOnly = True
         Else
 
+        End If
+    End Sub
+
+
+    ''' <summary>
+    ''' The static panel's address, mask and gateway octets and the first static DNS octet use
+    ''' the sibling key filter.
+    ''' </summary>
+    Private Sub txtsetupoctet_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtsetuplocalip1.KeyPress, txtsetuplocalip2.KeyPress, txtsetuplocalip3.KeyPress,
+            txtsetuplocalip4.KeyPress, txtsetupsubmask1.KeyPress, txtsetupsubmask2.KeyPress,
+            txtsetupsubmask3.KeyPress, txtsetupsubmask4.KeyPress, txtsetupgateway1.KeyPress,
+            txtsetupgateway2.KeyPress, txtsetupgateway3.KeyPress, txtsetupgateway4.KeyPress,
+            txtsetupstatic1dns1.KeyPress
+        Dim txtSet As String = "0123456789" & vbBack & "."
+        If Not (txtSet.Contains(e.KeyChar)) Then
+            e.Handled = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The sibling octet rule for the static address, mask and gateway. A valid octet moves the
+    ''' cursor to the next box in tab order, the gateway's last one to txtsetupstatic1dns1.
+    ''' </summary>
+    Private Sub txtsetupoctet_TextChanged(sender As Object, e As EventArgs) Handles txtsetuplocalip1.TextChanged, txtsetuplocalip2.TextChanged, txtsetuplocalip3.TextChanged,
+            txtsetuplocalip4.TextChanged, txtsetupsubmask1.TextChanged,
+            txtsetupsubmask2.TextChanged, txtsetupsubmask3.TextChanged,
+            txtsetupsubmask4.TextChanged, txtsetupgateway1.TextChanged,
+            txtsetupgateway2.TextChanged, txtsetupgateway3.TextChanged,
+            txtsetupgateway4.TextChanged
+        Dim octet As TextBox = sender
+        If Len(octet.Text) >= 3 Then
+            If Val(octet.Text) >= 0 And Val(octet.Text) <= 255 Then
+                Me.panelstaticip.SelectNextControl(octet, True, True, False, False)
+            Else
+                MsgBox("Invalid ip address,please enter the value between 0-255")
+                octet.Text = ""
+                octet.Focus()
+            End If
+        End If
+    End Sub
+
+    Private Sub txtsetuplocalip_KeyDown(sender As Object, e As KeyEventArgs) Handles txtsetuplocalip1.KeyDown, txtsetuplocalip2.KeyDown, txtsetuplocalip3.KeyDown,
+            txtsetuplocalip4.KeyDown
+        If e.KeyCode = Keys.Right Then
+            Me.panelstaticip.SelectNextControl(sender, True, True, False, False)
         End If
     End Sub
 

@@ -27,6 +27,43 @@ Partial Public Class frmaccesspoint
     End Sub
 
     ''' <summary>
+    ''' The MAC filter pair works like the DHCP server pair: Enable unlocks the Prevent and Permit
+    ''' choice and the list button, Disable locks them.
+    ''' </summary>
+    Private Sub rdowiremacenable_CheckedChanged(sender As Object, e As EventArgs) Handles rdowiremacenable.CheckedChanged
+        If rdowiremacenable.Checked = True Then
+            rdomacprevent.Enabled = True
+            rdomacpermit.Enabled = True
+            buteditmacfilter.Enabled = True
+        End If
+    End Sub
+
+    Private Sub rdowiremacdisable_CheckedChanged(sender As Object, e As EventArgs) Handles rdowiremacdisable.CheckedChanged
+        If rdowiremacdisable.Checked = True Then
+            rdomacprevent.Enabled = False
+            rdomacpermit.Enabled = False
+            buteditmacfilter.Enabled = False
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The list saves its MACs as permitted ("p") or prevented ("d"). Its closing clears
+    ''' blncheckforms, so it is set again while this form stays open.
+    ''' </summary>
+    Private Sub buteditmacfilter_Click(sender As Object, e As EventArgs) Handles buteditmacfilter.Click
+        If rdomacpermit.Checked = True Then
+            wmacpdeny = "p"
+        ElseIf rdomacprevent.Checked = True Then
+            wmacpdeny = "d"
+        Else
+            wmacpdeny = ""
+        End If
+        Dim macfilterlist As New frmmacaddfilterlist
+        macfilterlist.ShowDialog(Me)
+        blncheckforms = True
+    End Sub
+
+    ''' <summary>
     ''' Saves one row per device in accpoint_setup_staticip, keyed by deviceused. It updates the row
     ''' if one exists and inserts one otherwise. "UA" is stored for any value that is blank or
     ''' incomplete.
@@ -73,28 +110,25 @@ Partial Public Class frmaccesspoint
             ' The router MAC starts equal to the DHCP MAC. It gets its own value only if the local
             ' IP is complete.
             router_macadd = dhcp_macadd
-
-            ' The DNS values saved come from the txtsetupstatic/txtstatic boxes, not the
-            ' Dns1Ip..Dns3Ip boxes unlocked by the DHCP radio button. All four parts must be
-            ' filled, or "UA" is stored.
-            If Not txtsetupstatic1dns1.Text = "" And Not txtsetupstatic2dns1.Text = "" And Not txtsetupstatic3dns1.Text = "" And Not txtsetupstatic4dns1.Text = "" Then
-                dns_1 = txtsetupstatic1dns1.Text & "." & txtsetupstatic2dns1.Text & "." & txtsetupstatic3dns1.Text & "." & txtsetupstatic4dns1.Text
-            Else
-                dns_1 = "UA"
-            End If
-
-            If Not txtstatic1dns2.Text = "" And Not txtstatic2dns2.Text = "" And Not txtstatic3dns2.Text = "" And Not txtstatic4dns2.Text = "" Then
-                dns_2 = txtstatic1dns2.Text & "." & txtstatic2dns2.Text & "." & txtstatic3dns2.Text & "." & txtstatic4dns2.Text
-            Else
-                dns_2 = "UA"
-            End If
         Else
             ' With DHCP off, max_dhcpusers and cli_leasetime keep their Integer default of 0.
             dhcp_stad = "UA"
-            dns_1 = "UA"
-            dns_2 = "UA"
             dhcp_macadd = "UA"
             router_macadd = "UA"
+        End If
+        ' The DNS values saved come from the txtsetupstatic/txtstatic boxes, not the
+        ' Dns1Ip..Dns3Ip boxes unlocked by the DHCP radio button. All four parts must be
+        ' filled, or "UA" is stored.
+        If Not txtsetupstatic1dns1.Text = "" And Not txtsetupstatic2dns1.Text = "" And Not txtsetupstatic3dns1.Text = "" And Not txtsetupstatic4dns1.Text = "" Then
+            dns_1 = txtsetupstatic1dns1.Text & "." & txtsetupstatic2dns1.Text & "." & txtsetupstatic3dns1.Text & "." & txtsetupstatic4dns1.Text
+        Else
+            dns_1 = "UA"
+        End If
+
+        If Not txtstatic1dns2.Text = "" And Not txtstatic2dns2.Text = "" And Not txtstatic3dns2.Text = "" And Not txtstatic4dns2.Text = "" Then
+            dns_2 = txtstatic1dns2.Text & "." & txtstatic2dns2.Text & "." & txtstatic3dns2.Text & "." & txtstatic4dns2.Text
+        Else
+            dns_2 = "UA"
         End If
         ' A complete local IP rebuilds the router MAC with a new CreateMacAddr call on every save.
         ' If the local IP is incomplete and DHCP is off, the router MAC stays "UA".

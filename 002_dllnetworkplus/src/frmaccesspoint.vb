@@ -269,7 +269,7 @@ Partial Public Class frmaccesspoint
 
     End Sub
     ''' <summary>
-    ''' Only the cancel path clears blncheckforms; the save path closes without changing it.
+    ''' Closes without saving. frmaccesspoint_FormClosing clears blncheckforms on every close too.
     ''' </summary>
     Private Sub butwirelesscancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butwirelesscancel.Click
 
@@ -428,6 +428,16 @@ Partial Public Class frmaccesspoint
             txtsetupsubmask2.Text = tokens1(1)
             txtsetupsubmask3.Text = tokens1(2)
             txtsetupsubmask4.Text = tokens1(3)
+
+        End If
+
+        If setupstaticip_field2 <> "UA" And setupstaticip_field2 <> "" Then
+
+            tokens1 = Split(setupstaticip_field2, ".")
+            txtsetupgateway1.Text = tokens1(0)
+            txtsetupgateway2.Text = tokens1(1)
+            txtsetupgateway3.Text = tokens1(2)
+            txtsetupgateway4.Text = tokens1(3)
 
         End If
 
@@ -645,5 +655,110 @@ Partial Public Class frmaccesspoint
         Dns3Ip4TextBox.ReadOnly = True
     End Sub
 
+
+    ''' <summary>
+    ''' The form opens on the Setup page with the first connection type, whose selection fills the
+    ''' DHCP setup (cmbbasicsetup_SelectedIndexChanged), then shows the saved wireless row.
+    ''' </summary>
+    Private Sub frmaccesspoint_Load(sender As Object, e As EventArgs) Handles Me.Load
+        defsettingonformload()
+        populate_accesspointwirelessfromtable()
+    End Sub
+
+    Private Sub frmaccesspoint_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        Select Case e.CloseReason
+            Case CloseReason.UserClosing
+                blncheckforms = False
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' "Static IP" shows the static panel above the router panel; the DHCP type shows the router
+    ''' panel above the DHCP DNS panel, as on load. Each fills its panels from its own table.
+    ''' </summary>
+    Private Sub cmbbasicsetup_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbbasicsetup.SelectedIndexChanged
+        If cmbbasicsetup.Text = "Static IP" Then
+            panelautodhcpip.Visible = False
+            panelstaticip.Visible = True
+            panelstaticip.Location = New Point(19, 31)
+            panelrouterip.Location = New Point(19, 185)
+            populate_accesspointstaticipfromtable()
+        ElseIf cmbbasicsetup.Text = "Automatic Configuration - DHCP" Then
+            panelstaticip.Visible = False
+            panelrouterip.Location = New Point(19, 31)
+            panelautodhcpip.Visible = True
+            panelautodhcpip.Location = New Point(19, 307)
+            populatesetupinfo_fromautodhcpaccpointtable()
+        End If
+    End Sub
+
+    Private Sub cmbbasicsetup_KeyPress(sender As Object, e As KeyPressEventArgs) Handles cmbbasicsetup.KeyPress, cmbsecmode.KeyPress
+        e.Handled = True
+    End Sub
+
+    ''' <summary>
+    ''' The Wireless page: row 3 takes 70 percent and row 2 shrinks to 3 pixels.
+    ''' </summary>
+    Private Sub butwireless_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butwireless.Click
+
+        WizardStepButton1.Text = "Basic Wireless Settings"
+        WizardStepButton2.Text = "Wireless Security"
+        WizardStepButton3.Text = "Wireless MAC Filter"
+        WizardStepButton4.Text = "Advanced Wireless Settings"
+        lbltext.Text = "Wireless"
+        basicsetuptablepanellayout.Visible = False
+        wirelesstablepanellayout.Visible = True
+
+        Me.TableLayoutPanel1.RowStyles(2).SizeType = SizeType.Absolute
+        Me.TableLayoutPanel1.RowStyles(2).Height = 3
+        Me.TableLayoutPanel1.RowStyles(3).SizeType = SizeType.Percent
+        Me.TableLayoutPanel1.RowStyles(3).Height = 70
+        WizardStepButton2.Enabled = False
+        WizardStepButton3.Enabled = False
+        WizardStepButton4.Enabled = False
+
+        butwireless.BackColor = Color.CornflowerBlue
+        butsetup.BackColor = Color.FromKnownColor(KnownColor.GrayText)
+        butsecurity.BackColor = Color.FromKnownColor(KnownColor.GrayText)
+        butapplgam.BackColor = Color.FromKnownColor(KnownColor.GrayText)
+
+    End Sub
+
+    ''' <summary>
+    ''' This fills the wireless controls from the accpoint_wireless row for deviceused, skipping
+    ''' "UA". With no row the controls keep their designer values.
+    ''' </summary>
+    Private Sub populate_accesspointwirelessfromtable()
+
+        Dim sqlc As OleDbCommand
+        Dim sqlr As OleDbDataReader
+
+        sqlc = New OleDbCommand("select * from accpoint_wireless where hostname=?", con)
+        sqlc.Parameters.AddWithValue("@hostname", If(deviceused, ""))
+        sqlr = sqlc.ExecuteReader
+
+        If sqlr.HasRows = True Then
+
+            sqlr.Read()
+            rdowiremanual.Checked = (sqlr(0) = "Manual")
+            txtwirenetwmode.Text = sqlr(1)
+            If sqlr(2) <> "UA" Then
+                txtssidname.Text = sqlr(2)
+            End If
+            cmbwirelesschannel.Text = sqlr(3)
+            rdossidenable.Checked = (sqlr(4) = "Enable")
+            rdossiddisable.Checked = (sqlr(4) = "Disable")
+            cmbsecmode.Text = sqlr(5)
+            rdowiremacenable.Checked = (sqlr(6) = "Enable")
+            rdowiremacdisable.Checked = (sqlr(6) = "Disable")
+            If sqlr(8) <> "UA" Then
+                txtweppassword.Text = sqlr(8)
+            End If
+
+        End If
+
+        sqlr.Close()
+
+    End Sub
 
 End Class

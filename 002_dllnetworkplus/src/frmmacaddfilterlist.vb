@@ -15,6 +15,10 @@ Public Class frmmacaddfilterlist
         ElseIf wmacpdeny = "d" Then
             blndeny = True
         End If
+        ' The device's earlier list is replaced, not added to.
+        comm = New OleDbCommand("delete from accpoint_macfilter where devname=?", con)
+        comm.Parameters.AddWithValue("@devname", deviceused)
+        comm.ExecuteNonQuery()
         ' Load leaves one unused slot at the end of txtmac, so stopping at UBound - 1 covers
         ' exactly the ten boxes (UBound 10, i = 0..9).
         For i = 0 To UBound(txtmac) - 1
