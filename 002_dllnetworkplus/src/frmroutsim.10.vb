@@ -176,8 +176,10 @@ Partial Public Class frmroutsim
         proctoextractdatafromfile()
     End Sub
 
-    Private Sub proctoextractdatafromfile()
-        Dim revcon_rec As String
+    ''' <summary>
+    ''' The running configuration as copy running-config tftp and show running-config give it.
+    ''' </summary>
+    Private Function functoget_routerconfig() As String
         Dim cmd As OleDbCommand
         Dim sdr As OleDbDataReader
         Dim ethInterfaceIpAdd As String
@@ -186,7 +188,6 @@ Partial Public Class frmroutsim
         Dim interface_ethconfig As String
         Dim routerConfig As String
 
-        revcon_rec = query_rec
         routerConfig = "Current Configuration: 500 bytes" & vbCrLf & "version 12.0" & vbCrLf & "service timestamps debug uptime" & vbCrLf & "service timestamps log uptime" & vbCrLf _
             & "no service password-encryption" & vbCrLf & "!"
         ' Interface blocks are added only for routers. Other devices get the header lines alone.
@@ -208,6 +209,17 @@ Partial Public Class frmroutsim
             End While
             sdr.Close()
         End If
+        Return routerConfig
+    End Function
+
+    Private Sub proctoextractdatafromfile()
+        Dim revcon_rec As String
+        Dim cmd As OleDbCommand
+        Dim sdr As OleDbDataReader
+        Dim routerConfig As String
+
+        revcon_rec = query_rec
+        routerConfig = functoget_routerconfig()
         Dim WS As String = ""
         cmd = New OleDbCommand("SELECT [" & rdevtble & "].[dev_name], [" & riptbl & "].[ip] FROM " & rdevtble & " INNER JOIN " & riptbl & " ON [" & rdevtble & "].[dev_no]=[" & riptbl & "].[ref] where [" & rdevtble & "].[dev_name] = 'WS1orPC1' ", con)
         sdr = cmd.ExecuteReader()

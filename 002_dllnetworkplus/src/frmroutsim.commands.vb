@@ -1,21 +1,464 @@
-' Placeholders of the command-interpreter issue (issue 8): each is written there.
+Imports System.Data.OleDb
+
+' The command interpreter: commandcheck1 and the PC commands' output.
 Partial Public Class frmroutsim
+
+    ''' <summary>
+    ''' Resolves query_rec word by word in tblsublabcmds (the device's rows for the prompt) and
+    ''' tblsublabcmds1..9 (the children of the word before), then carries out the command. It sets
+    ''' scmds, cmdfnd, cmdstatus, incompcmd and ambcmd, and response, buffer1, the prompt and the
+    ''' flags that functocheckfor_cmdfindtrue reads.
+    ''' </summary>
     Private Sub commandcheck1()
-        Throw New NotImplementedException("issue 8")
+        Dim words() As String = Split(query_rec, " ")
+        Dim cmd As OleDbCommand
+        Dim dr As OleDbDataReader
+        Dim lvl, found, parent, i As Integer
+        Dim more As Boolean = True
+        Dim nextpmt As String = ""
+        Dim parts As System.Text.RegularExpressions.Match
+
+        For lvl = 0 To UBound(scmds)
+            scmds(lvl) = ""
+        Next
+        cmdfnd = True : cmdstatus = True : incompcmd = False : ambcmd = False
+        response = "nill" : buffer1 = ""
+        ' userpass was set when the device's enable password was read; only enable asks for it.
+        userpass = False
+
+        lvl = 0
+        Do While lvl <= UBound(words)
+            ' A word after a command that takes no further words is not a command.
+            If lvl > 9 Or Not more Then
+                cmdfnd = False
+                Exit Sub
+            End If
+            found = functofind_word(lvl, words(lvl), parent, more, nextpmt)
+            If found = 2 Then
+                ambcmd = True
+                Exit Sub
+            ElseIf found = 0 Then
+                ' An interface is also typed as one word ("FastEthernet0/0"): a word that fits
+                ' nothing is tried again as its letters and the rest.
+                parts = System.Text.RegularExpressions.Regex.Match(words(lvl), "^([A-Za-z-]+)([0-9].*)$")
+                If Not parts.Success Then
+                    cmdfnd = False
+                    Exit Sub
+                End If
+                ReDim Preserve words(UBound(words) + 1)
+                For i = UBound(words) To lvl + 2 Step -1
+                    words(i) = words(i - 1)
+                Next
+                words(lvl) = parts.Groups(1).Value
+                words(lvl + 1) = parts.Groups(2).Value
+            Else
+                lvl = lvl + 1
+            End If
+        Loop
+
+        ' A last word that takes further words is complete only if it has an end_cmd child.
+        If more And lvl <= 9 Then
+            cmd = New OleDbCommand("SELECT * From tblsublabcmds" & lvl & " WHERE command = 'end_cmd' and ref = ?", con)
+            cmd.Parameters.AddWithValue("?", parent)
+            dr = cmd.ExecuteReader
+            incompcmd = Not dr.Read
+            If Not incompcmd AndAlso dr(3) & "" <> "" Then
+                nextpmt = dr(3)
+            End If
+            dr.Close()
+        End If
+        If incompcmd Or Not cmdstatus Then
+            Exit Sub
+        End If
+
+        Call proctorun_command(nextpmt)
     End Sub
+
+    ''' <summary>
+    ''' Looks word up among the rows of level lvl (under parent below level 0): 0 when nothing
+    ''' fits, 2 when it is the prefix of several keywords and none exactly, else 1 with scmds(lvl)
+    ''' (the keyword, or the word itself for a <...> row), parent, more and nextpmt (kept when the
+    ''' row has none) set from the row.
+    ''' </summary>
+    Private Function functofind_word(ByVal lvl As Integer, ByVal word As String, ByRef parent As Integer, ByRef more As Boolean, ByRef nextpmt As String) As Integer
+        Dim cmd As OleDbCommand
+        Dim dr As OleDbDataReader
+        Dim hits As Integer = 0
+        Dim exact As Boolean = False
+        Dim rowcmd As String
+        Dim sql As String
+        Dim row As New Collection
+
+        If lvl = 0 Then
+            sql = "SELECT * From tblsublabcmds WHERE commandprompt = ? and ref = ? and command like ? order by command"
+        Else
+            sql = "SELECT * From tblsublabcmds" & lvl & " WHERE ref = ? and command like ? order by command"
+        End If
+        ' Keywords first, then the <...> rows.
+        For Each pattern As String In New String() {word & "%", "<%"}
+            cmd = New OleDbCommand(sql, con)
+            If lvl = 0 Then
+                cmd.Parameters.AddWithValue("?", prompt)
+                cmd.Parameters.AddWithValue("?", dev_used_ind)
+            Else
+                cmd.Parameters.AddWithValue("?", parent)
+            End If
+            cmd.Parameters.AddWithValue("?", pattern)
+            dr = cmd.ExecuteReader
+            While Not exact AndAlso dr.Read
+                rowcmd = dr(If(lvl = 0, 3, 1))
+                If pattern = "<%" Then
+                    ' The first <...> row that the word fits takes it.
+                    If hits = 0 AndAlso syntaxtblecheck(rowcmd, word) Then
+                        hits = 1 : exact = True
+                        row.Add(word) : row.Add(dr(0)) : row.Add(dr(If(lvl = 0, 13, 7))) : row.Add(dr(If(lvl = 0, 4, 3)) & "") : row.Add(dr(5))
+                    End If
+                ElseIf Strings.Left(rowcmd, 1) <> "<" And rowcmd <> "end_cmd" Then
+                    ' A unique prefix expands; of several, an exactly typed word wins.
+                    exact = (StrComp(rowcmd, word, CompareMethod.Text) = 0)
+                    If hits = 0 Or exact Then
+                        row = New Collection
+                        row.Add(rowcmd) : row.Add(dr(0)) : row.Add(dr(If(lvl = 0, 13, 7))) : row.Add(dr(If(lvl = 0, 4, 3)) & "") : row.Add(dr(5))
+                    End If
+                    hits = hits + 1
+                End If
+            End While
+            dr.Close()
+            If hits > 0 Then Exit For
+        Next
+        If hits = 0 Then
+            Return 0
+        ElseIf hits > 1 And Not exact Then
+            Return 2
+        End If
+        scmds(lvl) = row(1)
+        parent = row(2)
+        more = row(3)
+        If row(4) <> "" Then
+            nextpmt = row(4)
+        End If
+        ' Level 0 column 5 is the command's enabled flag.
+        If lvl = 0 Then
+            cmdstatus = row(5)
+        End If
+        Return 1
+    End Function
+
+    ''' <summary>
+    ''' Carries out a resolved command: the mode that its rows name (nextpmt), the host name and
+    ''' interface changes, and the outputs.
+    ''' </summary>
+    Private Sub proctorun_command(ByVal nextpmt As String)
+        Dim cmd As OleDbCommand
+        Dim devnm As String
+
+        If nextpmt <> "" Then
+            prompt = nextpmt
+        End If
+        Select Case scmds(0)
+            Case "enable"
+                ' With an enable password the prompt changes once subpasswdcheck accepts it.
+                proctoset_enablepass()
+                If userpass Then
+                    prompt = ">"
+                End If
+            Case "configure"
+                response = "Enter configuration commands, one per line.  End with CNTL/Z."
+            Case "hostname"
+                device = scmds(1)
+                cmd = New OleDbCommand("UPDATE " & rvblestble & " SET [" & deviceused & "] = ? where Config_Variable = 'HostName'", con)
+                cmd.Parameters.AddWithValue("?", device)
+                cmd.ExecuteNonQuery()
+            Case "interface"
+                If scmds(1) <> "range" Then
+                    ifacetype = scmds(1)
+                    int_port = scmds(2)
+                    interface_type = functoget_intname(ifacetype & int_port)
+                    If scmds(1) = "loopback" Then
+                        loopback_int_num = int_port
+                    End If
+                End If
+            Case "router"
+                prot_used = scmds(1)
+            Case "ip"
+                If scmds(1) = "address" Then
+                    proctoupdate_intdet(2, scmds(2), 3, scmds(3))
+                End If
+            Case "shutdown"
+                proctoupdate_intdet(7, "administratively down")
+                response = "%LINK-5-CHANGED: Interface " & interface_type & ", changed state to administratively down"
+            Case "no"
+                If scmds(1) = "shutdown" Then
+                    proctoupdate_intdet(7, "up")
+                    response = "%LINK-5-CHANGED: Interface " & interface_type & ", changed state to up"
+                End If
+            Case "show"
+                If scmds(1) = "running-config" Then
+                    proctoset_showbuffer(functoget_routerconfig())
+                ElseIf scmds(1) = "startup-config" Then
+                    proctoset_showbuffer(functoget_startupconfig())
+                End If
+            Case "ping"
+                ping_success = (functoget_devforip(scmds(1)) <> "")
+                response = functoget_pingtext(scmds(1))
+            Case "copy"
+                If scmds(1) = "running-config" And scmds(2) = "tftp" Then
+                    prompt = "Enter host address:"
+                ElseIf scmds(1) = "tftp" Then
+                    prompt = "Enter address of remote host[]:"
+                End If
+            Case "telnet"
+                devnm = functoget_devforip(scmds(1))
+                If devnm = "" Then
+                    response = "% Connection timed out; remote host not responding"
+                Else
+                    ' The session moves the console to the device that has the address;
+                    ' procforkeyascii120 brings it back to prevdev.
+                    prevdev = device
+                    prevdevused = deviceused
+                    deviceused = devnm
+                    device = functorethostname(devnm)
+                    fetchdeviceindexfromtable()
+                    response = "Trying " & scmds(1) & " ...Open"
+                    If device_cat = "Server" Then
+                        serveruname = True
+                    Else
+                        proctosetpromptfor_lineconsolepass()
+                        telnetpass = linepass
+                    End If
+                End If
+            Case "reload"
+                rcommand = "reload"
+            Case "ipconfig"
+                If scmds(1) = "" Then
+                    response = functoget_pcipconfig(False)
+                End If
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' The int_det name of the device's interface typed as name, ignoring case; the typed name
+    ''' when the device has no such row.
+    ''' </summary>
+    Private Function functoget_intname(ByVal name As String) As String
+        Dim cmd As New OleDbCommand("SELECT int_det.int_name FROM int_device INNER JOIN int_det ON int_device.int_index = int_det.ref where int_device.dev_name = ? and int_det.int_name like ?", con)
+        cmd.Parameters.AddWithValue("?", deviceused)
+        cmd.Parameters.AddWithValue("?", name)
+        Dim dr As OleDbDataReader = cmd.ExecuteReader
+        functoget_intname = name
+        If dr.Read Then
+            functoget_intname = dr(0)
+        End If
+        dr.Close()
+    End Function
+
+    ''' <summary>
+    ''' Sets int_det columns, given by position as frmroutsim.10.vb reads them (2 address, 3 mask,
+    ''' 7 state), on the current interface of the device.
+    ''' </summary>
+    Private Sub proctoupdate_intdet(ByVal col As Integer, ByVal value As String, Optional ByVal col2 As Integer = -1, Optional ByVal value2 As String = "")
+        Dim dr As OleDbDataReader = New OleDbCommand("SELECT * FROM int_det", con).ExecuteReader
+        Dim sets As String = "[" & dr.GetName(col) & "] = ?"
+        If col2 >= 0 Then
+            sets = sets & ", [" & dr.GetName(col2) & "] = ?"
+        End If
+        dr.Close()
+        Dim cmd As New OleDbCommand("UPDATE int_det SET " & sets & " where int_name = ? and ref in (select int_index from int_device where dev_name = ?)", con)
+        cmd.Parameters.AddWithValue("?", value)
+        If col2 >= 0 Then
+            cmd.Parameters.AddWithValue("?", value2)
+        End If
+        cmd.Parameters.AddWithValue("?", interface_type)
+        cmd.Parameters.AddWithValue("?", deviceused)
+        cmd.ExecuteNonQuery()
+    End Sub
+
+    ''' <summary>
+    ''' The device that has ip on an up interface: an int_det row in state "up", or a route_ip row
+    ''' with int_status set. "" when there is none.
+    ''' </summary>
+    Private Function functoget_devforip(ByVal ip As String) As String
+        Dim dr As OleDbDataReader = New OleDbCommand("SELECT * FROM int_device INNER JOIN int_det ON int_device.int_index = int_det.ref", con).ExecuteReader
+        functoget_devforip = ""
+        While dr.Read
+            If dr(4) & "" = ip And dr(9) & "" = "up" Then
+                functoget_devforip = dr(1)
+            End If
+        End While
+        dr.Close()
+        If functoget_devforip = "" Then
+            Dim cmd As New OleDbCommand("SELECT [" & rdevtble & "].[dev_name] FROM " & rdevtble & " INNER JOIN " & riptbl & " ON [" & rdevtble & "].[dev_no]=[" & riptbl & "].[ref] where [" & riptbl & "].[ip] = ? and [" & riptbl & "].[int_status] = true", con)
+            cmd.Parameters.AddWithValue("?", ip)
+            dr = cmd.ExecuteReader
+            If dr.Read Then
+                functoget_devforip = dr(0)
+            End If
+            dr.Close()
+        End If
+    End Function
+
+    Private Function functoget_pingtext(ByVal ip As String) As String
+        Dim i As Integer
+        Dim str As String
+        If dev_used_ind = 3 Then
+            str = "Pinging " & ip & " with 32 bytes of data:" & vbCrLf
+            For i = 1 To 4
+                str = str & vbCrLf & If(ping_success, "Reply from " & ip & ": bytes=32 time<1ms TTL=128", "Request timed out.")
+            Next
+            Return str & vbCrLf & vbCrLf & "Ping statistics for " & ip & ":" & vbCrLf & "    Packets: Sent = 4, Received = " & If(ping_success, "4, Lost = 0 (0% loss)", "0, Lost = 4 (100% loss)")
+        End If
+        Return "Type escape sequence to abort." & vbCrLf & "Sending 5, 100-byte ICMP Echos to " & ip & ", timeout is 2 seconds:" & vbCrLf _
+            & If(ping_success, "!!!!!" & vbCrLf & "Success rate is 100 percent (5/5)", "....." & vbCrLf & "Success rate is 0 percent (0/5)")
+    End Function
+
+    ''' <summary>
+    ''' The startup-config cell of the device, which copy tftp startup-config writes.
+    ''' </summary>
+    Private Function functoget_startupconfig() As String
+        Dim str As String = ""
+        Dim dr As OleDbDataReader = New OleDbCommand("SELECT [" & deviceused & "] from " & rvblestble & " where Config_Variable = 'startup-config'", con).ExecuteReader
+        If dr.Read Then
+            str = dr(0) & ""
+        End If
+        dr.Close()
+        If Trim(str) = "" Or str = "nill" Then
+            Return "startup-config is not present"
+        End If
+        ' The copy writes each line after a vbCrLf.
+        If Strings.Left(str, 2) = vbCrLf Then
+            str = Mid(str, 3)
+        End If
+        Return str
+    End Function
+
+    ''' <summary>
+    ''' Puts show output in buffer1 for setcondforshowcmd; more than 20 lines are paged with
+    ''' --MORE-- from line 20 on (lineno is the last line shown).
+    ''' </summary>
+    Private Sub proctoset_showbuffer(ByVal text As String)
+        Dim lines() As String = Split(text, vbCrLf)
+        showcmd = True
+        If UBound(lines) >= 20 Then
+            moredisp = True
+            lineno = 19
+            screens = (UBound(lines) + 20) \ 20
+            buffer1 = text
+        Else
+            buffer1 = text & vbCrLf
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The PC's pcipv4prop row (hostname = deviceused): hostname, ipadd, macaddr, ipautomatic.
+    ''' </summary>
+    Private Function functoget_pcrow() As DataRow
+        Dim dt As New DataTable
+        Dim da As New OleDbDataAdapter("select hostname,ipadd,macaddr,ipautomatic from pcipv4prop where hostname = '" & Replace(deviceused, "'", "''") & "'", con)
+        da.Fill(dt)
+        If dt.Rows.Count = 0 Then
+            Return Nothing
+        End If
+        Return dt.Rows(0)
+    End Function
+
+    Private Function functoget_pcipconfig(ByVal all As Boolean) As String
+        Dim row As DataRow = functoget_pcrow()
+        Dim str As String = "Windows IP Configuration" & vbCrLf
+        If row Is Nothing Then
+            Return str & vbCrLf & "No adapter is configured."
+        End If
+        If all Then
+            str = str & vbCrLf & "   Host Name . . . . . . . . . . . . : " & device & vbCrLf
+        End If
+        str = str & vbCrLf & "Ethernet adapter Local Area Connection:" & vbCrLf & vbCrLf
+        If all Then
+            str = str & "   Physical Address. . . . . . . . . : " & row(2) & vbCrLf _
+                & "   DHCP Enabled. . . . . . . . . . . : " & If(row(3), "Yes", "No") & vbCrLf
+        End If
+        Return str & "   IP Address. . . . . . . . . . . . : " & If(row(1) & "" = "UA", "0.0.0.0", row(1))
+    End Function
+
     Private Function proctodisp_ipconfigall() As String
-        Throw New NotImplementedException("issue 8")
+        Return functoget_pcipconfig(True)
     End Function
+
+    ''' <summary>
+    ''' A PC that takes its address from DHCP gives it up (ipadd "UA").
+    ''' </summary>
     Private Function proctodisp_ipconfigrelease() As String
-        Throw New NotImplementedException("issue 8")
+        Dim row As DataRow = functoget_pcrow()
+        If row Is Nothing OrElse Not row(3) Then
+            Return "The operation failed as no adapter is in the state permissible for this operation."
+        End If
+        Dim cmd As New OleDbCommand("UPDATE pcipv4prop SET ipadd = 'UA' where hostname = ?", con)
+        cmd.Parameters.AddWithValue("?", deviceused)
+        cmd.ExecuteNonQuery()
+        Return functoget_pcipconfig(False)
     End Function
+
+    ''' <summary>
+    ''' A PC that takes its address from DHCP gets the first address from the access point's
+    ''' dhcp_startadd on (at most max_dhcpusers of them) that no other PC holds.
+    ''' </summary>
     Private Function proctodisp_ipconfigrenew() As String
-        Throw New NotImplementedException("issue 8")
+        Dim row As DataRow = functoget_pcrow()
+        Dim dt As New DataTable
+        Dim cmd As OleDbCommand
+        Dim octets() As String
+        Dim ip As String
+        Dim dr As OleDbDataReader
+        Dim held As Boolean
+        Dim i As Integer
+        If row Is Nothing OrElse Not row(3) Then
+            Return "The operation failed as no adapter is in the state permissible for this operation."
+        End If
+        Dim da As New OleDbDataAdapter("select dhcp_startadd,max_dhcpusers from accpoint_setup_autoconfdhcp", con)
+        da.Fill(dt)
+        If dt.Rows.Count > 0 Then
+            octets = Split(dt.Rows(0)(0) & "", ".")
+            For i = 0 To Val(dt.Rows(0)(1) & "") - 1
+                If UBound(octets) <> 3 Then Exit For
+                ip = octets(0) & "." & octets(1) & "." & octets(2) & "." & (Val(octets(3)) + i)
+                cmd = New OleDbCommand("select * from pcipv4prop where ipadd = ? and hostname <> ?", con)
+                cmd.Parameters.AddWithValue("?", ip)
+                cmd.Parameters.AddWithValue("?", deviceused)
+                dr = cmd.ExecuteReader
+                held = dr.HasRows
+                dr.Close()
+                If Not held Then
+                    cmd = New OleDbCommand("UPDATE pcipv4prop SET ipadd = ? where hostname = ?", con)
+                    cmd.Parameters.AddWithValue("?", ip)
+                    cmd.Parameters.AddWithValue("?", deviceused)
+                    cmd.ExecuteNonQuery()
+                    Return functoget_pcipconfig(False)
+                End If
+            Next
+        End If
+        Return "An error occurred while renewing interface Local Area Connection : unable to contact your DHCP server. Request has timed out."
     End Function
+
+    ''' <summary>
+    ''' The ARP table's rows (address, physical address) in the PC's arp -a layout.
+    ''' </summary>
     Private Function proctodisp_pcarpdet() As String
-        Throw New NotImplementedException("issue 8")
+        Dim row As DataRow = functoget_pcrow()
+        Dim dr As OleDbDataReader = New OleDbCommand("select * from ARP", con).ExecuteReader
+        Dim str As String = ""
+        While dr.Read
+            str = str & vbCrLf & "  " & (dr(0) & "").PadRight(22) & (dr(1) & "").PadRight(22) & "dynamic"
+        End While
+        dr.Close()
+        If str = "" Then
+            Return "No ARP Entries Found"
+        End If
+        Return "Interface: " & If(row Is Nothing, "0.0.0.0", row(1)) & " --- 0x2" & vbCrLf _
+            & "  Internet Address      Physical Address      Type" & str
     End Function
+
+    ''' <summary>
+    ''' The PC keeps no connections in the simulation, so only the table's head is shown.
+    ''' </summary>
     Private Function proctodisp_netstatdet() As String
-        Throw New NotImplementedException("issue 8")
+        Return "Active Connections" & vbCrLf & vbCrLf & "  Proto  Local Address          Foreign Address        State"
     End Function
 End Class
