@@ -11,6 +11,9 @@ Partial Public Class frmroutsim
     Private Sub txtconsole_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtconsole.KeyPress
         Dim keyas As Integer = AscW(e.KeyChar)
         Dim keystr As String = ""
+        ' An empty selection first: the text box of another platform may otherwise fail to select
+        ' the whole text for the routines' rewrites after the caret keys.
+        txtconsole.SelectionLength = 0
         If (userpasscheck Or linepass) And keyas <> 13 And keyas <> 8 Then
             ' The typed character stays out of the box: the redraw shows a "*".
             e.Handled = True
@@ -24,8 +27,10 @@ Partial Public Class frmroutsim
             keystr = "?"
             Call procfor_keyascii63()
         ElseIf keyas = 9 Or keyas = 32 Then
-            keystr = e.KeyChar
+            keystr = txtconsole.Text
             Call procfor_taborspcebarkeypressed()
+            ' A Tab that completed nothing types nothing.
+            keystr = If(keyas = 9 And txtconsole.Text = keystr, "", e.KeyChar)
         ElseIf keyas = 8 Then
             Call procforkeyascii8(keyas)
         ElseIf keyas = 26 Then
@@ -51,6 +56,7 @@ Partial Public Class frmroutsim
     Private Sub txtconsole_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtconsole.KeyDown
         ' A key swallowed by the KeyPress routines left the box read-only.
         txtconsole.ReadOnly = False
+        txtconsole.SelectionLength = 0
         If e.KeyCode = Keys.Up Then
             Call condfor_moredisp_inkeydown_forupkey()
         ElseIf e.KeyCode = Keys.Down Then

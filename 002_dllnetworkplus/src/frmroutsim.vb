@@ -303,6 +303,7 @@ Partial Public Class frmroutsim
         Me.txtconsole.Location = New System.Drawing.Point(489, 3)
         Me.txtconsole.Multiline = True
         Me.txtconsole.AcceptsTab = True
+        Me.txtconsole.MaxLength = 2147483647
         Me.txtconsole.Name = "txtconsole"
         Me.txtconsole.ScrollBars = System.Windows.Forms.ScrollBars.Both
         Me.txtconsole.Size = New System.Drawing.Size(269, 364)
