@@ -182,14 +182,17 @@ Partial Public Class frmroutsim
                 prot_used = scmds(1)
             Case "ip"
                 If scmds(1) = "address" Then
-                    proctoupdate_intdet(2, scmds(2), 3, scmds(3))
+                    proctoupdate_interface("int_det", "ip_add = ?, mask_add = ?", scmds(2), scmds(3))
+                    proctoupdate_interface(riptbl, "ip = ?, mask = ?", scmds(2), scmds(3))
                 End If
             Case "shutdown"
-                proctoupdate_intdet(7, "administratively down")
+                proctoupdate_interface("int_det", "int_state = ?", "administratively down")
+                proctoupdate_interface(riptbl, "int_status = ?", False)
                 response = "%LINK-5-CHANGED: Interface " & interface_type & ", changed state to administratively down"
             Case "no"
                 If scmds(1) = "shutdown" Then
-                    proctoupdate_intdet(7, "up")
+                    proctoupdate_interface("int_det", "int_state = ?", "up")
+                    proctoupdate_interface(riptbl, "int_status = ?", True)
                     response = "%LINK-5-CHANGED: Interface " & interface_type & ", changed state to up"
                 End If
             Case "show"
@@ -237,37 +240,84 @@ Partial Public Class frmroutsim
     End Sub
 
     ''' <summary>
-    ''' The int_det name of the device's interface typed as name, ignoring case; the typed name
-    ''' when the device has no such row.
+    ''' The device's interface typed as name (ignoring case) as int_det or route_ip names it. A
+    ''' router's interface that int_det lacks gets its row there, from its route_ip row if any:
+    ''' show running-config and copy running-config tftp list the int_det rows. A loopback gets
+    ''' none, since functocheckfor_cmdfindtrue refuses a loopback that has one.
     ''' </summary>
     Private Function functoget_intname(ByVal name As String) As String
+        Dim ip As String = "UA"
+        Dim mask As String = "UA"
+        Dim up As Boolean = False
+        Dim idx, intidx As Integer
         Dim cmd As New OleDbCommand("SELECT int_det.int_name FROM int_device INNER JOIN int_det ON int_device.int_index = int_det.ref where int_device.dev_name = ? and int_det.int_name like ?", con)
         cmd.Parameters.AddWithValue("?", deviceused)
         cmd.Parameters.AddWithValue("?", name)
         Dim dr As OleDbDataReader = cmd.ExecuteReader
-        functoget_intname = name
         If dr.Read Then
-            functoget_intname = dr(0)
+            name = dr(0)
+            dr.Close()
+            Return name
         End If
         dr.Close()
+        cmd = New OleDbCommand("SELECT [" & riptbl & "].[int_name], [" & riptbl & "].[ip], [" & riptbl & "].[mask], [" & riptbl & "].[int_status] FROM " & rdevtble & " INNER JOIN " & riptbl & " ON [" & rdevtble & "].[dev_no]=[" & riptbl & "].[ref] where [" & rdevtble & "].[dev_name] = ? and [" & riptbl & "].[int_name] like ?", con)
+        cmd.Parameters.AddWithValue("?", deviceused)
+        cmd.Parameters.AddWithValue("?", name)
+        dr = cmd.ExecuteReader
+        If dr.Read Then
+            name = dr(0) : ip = dr(1) : mask = dr(2) : up = dr(3)
+        End If
+        dr.Close()
+        If device_cat <> "Router" Or ifacetype = "loopback" Then
+            Return name
+        End If
+
+        dr = New OleDbCommand("SELECT max(int_index) FROM int_det", con).ExecuteReader
+        dr.Read()
+        intidx = Val(dr(0) & "") + 1
+        dr.Close()
+        cmd = New OleDbCommand("SELECT int_index FROM int_device where dev_name = ?", con)
+        cmd.Parameters.AddWithValue("?", deviceused)
+        dr = cmd.ExecuteReader
+        If dr.Read Then
+            idx = dr(0)
+            dr.Close()
+        Else
+            dr.Close()
+            dr = New OleDbCommand("SELECT max(int_index) FROM int_device", con).ExecuteReader
+            dr.Read()
+            idx = Val(dr(0) & "") + 1
+            dr.Close()
+            cmd = New OleDbCommand("INSERT into int_device (int_index,dev_name) values(?, ?)", con)
+            cmd.Parameters.AddWithValue("?", idx)
+            cmd.Parameters.AddWithValue("?", deviceused)
+            cmd.ExecuteNonQuery()
+        End If
+        cmd = New OleDbCommand("INSERT into int_det (int_index,int_name,ip_add,mask_add,ref,encapsulation,clock_rate,int_state,bandwidth,description) values(?, ?, ?, ?, ?, '', '', ?, '', '')", con)
+        cmd.Parameters.AddWithValue("?", intidx)
+        cmd.Parameters.AddWithValue("?", name)
+        cmd.Parameters.AddWithValue("?", ip)
+        cmd.Parameters.AddWithValue("?", mask)
+        cmd.Parameters.AddWithValue("?", idx)
+        cmd.Parameters.AddWithValue("?", If(up, "up", "administratively down"))
+        cmd.ExecuteNonQuery()
+        Return name
     End Function
 
     ''' <summary>
-    ''' Sets int_det columns, given by position as frmroutsim.10.vb reads them (2 address, 3 mask,
-    ''' 7 state), on the current interface of the device.
+    ''' Sets the current interface of the device in int_det (tbl "int_det": what show
+    ''' running-config lists) or in route_ip (what ping and the lab's routing read).
     ''' </summary>
-    Private Sub proctoupdate_intdet(ByVal col As Integer, ByVal value As String, Optional ByVal col2 As Integer = -1, Optional ByVal value2 As String = "")
-        Dim dr As OleDbDataReader = New OleDbCommand("SELECT * FROM int_det", con).ExecuteReader
-        Dim sets As String = "[" & dr.GetName(col) & "] = ?"
-        If col2 >= 0 Then
-            sets = sets & ", [" & dr.GetName(col2) & "] = ?"
+    Private Sub proctoupdate_interface(ByVal tbl As String, ByVal sets As String, ByVal ParamArray values() As Object)
+        Dim cmd As OleDbCommand
+        If tbl = "int_det" Then
+            cmd = New OleDbCommand("UPDATE int_det SET " & sets & " where int_name = ? and ref in (select int_index from int_device where dev_name = ?)", con)
+        Else
+            cmd = New OleDbCommand("UPDATE " & riptbl & " SET " & sets & " where int_name = ? and ref in (select dev_no from " & rdevtble & " where dev_name = ?)", con)
         End If
-        dr.Close()
-        Dim cmd As New OleDbCommand("UPDATE int_det SET " & sets & " where int_name = ? and ref in (select int_index from int_device where dev_name = ?)", con)
-        cmd.Parameters.AddWithValue("?", value)
-        If col2 >= 0 Then
-            cmd.Parameters.AddWithValue("?", value2)
-        End If
+        For Each value As Object In values
+            cmd.Parameters.AddWithValue("?", value)
+        Next
         cmd.Parameters.AddWithValue("?", interface_type)
         cmd.Parameters.AddWithValue("?", deviceused)
         cmd.ExecuteNonQuery()
@@ -278,16 +328,16 @@ Partial Public Class frmroutsim
     ''' with int_status set. "" when there is none.
     ''' </summary>
     Private Function functoget_devforip(ByVal ip As String) As String
-        Dim dr As OleDbDataReader = New OleDbCommand("SELECT * FROM int_device INNER JOIN int_det ON int_device.int_index = int_det.ref", con).ExecuteReader
+        Dim cmd As New OleDbCommand("SELECT int_device.dev_name FROM int_device INNER JOIN int_det ON int_device.int_index = int_det.ref where int_det.ip_add = ? and int_det.int_state = 'up'", con)
+        cmd.Parameters.AddWithValue("?", ip)
+        Dim dr As OleDbDataReader = cmd.ExecuteReader
         functoget_devforip = ""
-        While dr.Read
-            If dr(4) & "" = ip And dr(9) & "" = "up" Then
-                functoget_devforip = dr(1)
-            End If
-        End While
+        If dr.Read Then
+            functoget_devforip = dr(0)
+        End If
         dr.Close()
         If functoget_devforip = "" Then
-            Dim cmd As New OleDbCommand("SELECT [" & rdevtble & "].[dev_name] FROM " & rdevtble & " INNER JOIN " & riptbl & " ON [" & rdevtble & "].[dev_no]=[" & riptbl & "].[ref] where [" & riptbl & "].[ip] = ? and [" & riptbl & "].[int_status] = true", con)
+            cmd = New OleDbCommand("SELECT [" & rdevtble & "].[dev_name] FROM " & rdevtble & " INNER JOIN " & riptbl & " ON [" & rdevtble & "].[dev_no]=[" & riptbl & "].[ref] where [" & riptbl & "].[ip] = ? and [" & riptbl & "].[int_status] = true", con)
             cmd.Parameters.AddWithValue("?", ip)
             dr = cmd.ExecuteReader
             If dr.Read Then
@@ -438,11 +488,13 @@ Partial Public Class frmroutsim
     End Function
 
     ''' <summary>
-    ''' The ARP table's rows (address, physical address) in the PC's arp -a layout.
+    ''' The ARP table's rows of the other devices in the PC's arp -a layout.
     ''' </summary>
     Private Function proctodisp_pcarpdet() As String
         Dim row As DataRow = functoget_pcrow()
-        Dim dr As OleDbDataReader = New OleDbCommand("select * from ARP", con).ExecuteReader
+        Dim cmd As New OleDbCommand("select ip,mac_addr from ARP where dev_name <> ?", con)
+        cmd.Parameters.AddWithValue("?", deviceused)
+        Dim dr As OleDbDataReader = cmd.ExecuteReader
         Dim str As String = ""
         While dr.Read
             str = str & vbCrLf & "  " & (dr(0) & "").PadRight(22) & (dr(1) & "").PadRight(22) & "dynamic"
