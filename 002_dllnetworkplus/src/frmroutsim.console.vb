@@ -5,9 +5,9 @@ Imports System.Data.OleDb
 Partial Public Class frmroutsim
     Inherits System.Windows.Forms.Form
 
-    ' The routines take the key before its default action, as on Windows; Enter, "?", Tab and space
-    ' then get that action here (Enter as vbCrLf), since the text box of another platform inserts
-    ' them otherwise (Tab on key down, Enter as a bare line feed).
+    ' The routines take the key before its default action, as on Windows; Enter, "?" and space then
+    ' get that action here (Enter as vbCrLf), since the text box of another platform inserts Enter
+    ' as a bare line feed. Tab and Ctrl+Z are taken in KeyDown.
     Private Sub txtconsole_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtconsole.KeyPress
         Dim keyas As Integer = AscW(e.KeyChar)
         Dim keystr As String = ""
@@ -26,17 +26,11 @@ Partial Public Class frmroutsim
         ElseIf keyas = 63 Then
             keystr = "?"
             Call procfor_keyascii63()
-        ElseIf keyas = 9 Or keyas = 32 Then
-            keystr = txtconsole.Text
+        ElseIf keyas = 32 Then
+            keystr = " "
             Call procfor_taborspcebarkeypressed()
-            ' A Tab that completed nothing types nothing.
-            keystr = If(keyas = 9 And txtconsole.Text = keystr, "", e.KeyChar)
         ElseIf keyas = 8 Then
             Call procforkeyascii8(keyas)
-        ElseIf keyas = 26 Then
-            ' Handled, so the box does not undo the rewrite.
-            e.Handled = True
-            Call procfor_keyascii26()
         ElseIf keyas = 30 And deviceused <> prevdevused Then
             ' Ctrl+^ in a telnet session; the x that follows returns to the first device.
             e.Handled = True
@@ -66,8 +60,22 @@ Partial Public Class frmroutsim
         ElseIf e.KeyCode = Keys.Left Or e.KeyCode = Keys.Home Or e.KeyCode = Keys.PageUp Or e.KeyCode = Keys.PageDown Then
             Call condfor_moredisp_inkeydown(e.KeyValue)
         ElseIf e.KeyCode = Keys.Tab Or (e.KeyCode = Keys.Z And e.Control) Then
-            ' KeyPress gives these their action.
+            ' Taken here with no character after them (the box would type the Tab or undo on
+            ' Ctrl+Z, and another platform may drop their KeyPress).
             e.Handled = True
+            e.SuppressKeyPress = True
+            If userpasscheck Or linepass Or moredisp Then
+            ElseIf e.KeyCode = Keys.Tab Then
+                Dim before As String = txtconsole.Text
+                Call procfor_taborspcebarkeypressed()
+                ' A Tab that completed nothing types nothing; one that did is removed by the
+                ' queued backspace.
+                If txtconsole.Text <> before Then
+                    txtconsole.SelectedText = vbTab
+                End If
+            Else
+                Call procfor_keyascii26()
+            End If
         End If
     End Sub
 
