@@ -31,10 +31,6 @@ Partial Public Class frmroutsim
             Call procfor_taborspcebarkeypressed()
         ElseIf keyas = 8 Then
             Call procforkeyascii8(keyas)
-        ElseIf keyas = 30 And deviceused <> prevdevused Then
-            ' Ctrl+^ in a telnet session; the x that follows returns to the first device.
-            e.Handled = True
-            telsuspend = True
         ElseIf keyas = 120 And telsuspend Then
             e.Handled = True
             Call procforkeyascii120()
@@ -76,6 +72,10 @@ Partial Public Class frmroutsim
             Else
                 Call procfor_keyascii26()
             End If
+        ElseIf e.KeyCode = Keys.D6 And e.Control Then
+            ' Ctrl+^ in a telnet session: the x that follows returns to the first device.
+            e.SuppressKeyPress = True
+            telsuspend = (deviceused <> prevdevused)
         End If
     End Sub
 

@@ -7,7 +7,6 @@ Imports System.Runtime.InteropServices
 ''' </summary>
 <Collection("database")>
 Public Class ConsoleTests
-    Implements IDisposable
 
     <DllImport("libX11.so.6")>
     Private Shared Function XChangeProperty(d As IntPtr, w As IntPtr, p As IntPtr, t As IntPtr, f As Integer, m As Integer, data As IntPtr(), n As Integer) As Integer
@@ -39,10 +38,6 @@ Public Class ConsoleTests
         Pump()
         ' The diagram takes the focus when the pointer is over it.
         f.txtconsole.Focus()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        f.Dispose()
     End Sub
 
     ' Without a window manager nothing marks the form active, and the keys that SendKeys sends
@@ -159,6 +154,15 @@ Public Class ConsoleTests
     End Sub
 
     <Fact>
+    Public Sub CtrlCaretXEndsATelnetSession()
+        Enable()
+        Keys("telnet 192.168.1.10", "{ENTER}")
+        Assert.EndsWith(vbCrLf & "PC1:" & vbCrLf, Console)
+        Keys("^+6", "x")
+        Assert.EndsWith(vbCrLf & "PC1:" & vbCrLf & "Router1#" & vbCrLf, Console)
+    End Sub
+
+    <Fact>
     Public Sub TheSecretPasswordTakesThePlaceOfTheEnablePassword()
         Dim cmd As New System.Data.OleDb.OleDbCommand("UPDATE routervariables SET R1 = 'sesame' WHERE Config_Variable = 'secret_password'", con)
         cmd.ExecuteNonQuery()
@@ -202,5 +206,4 @@ Public Class ConsoleTests
         Keys("5 ?")
         Assert.Equal("<carriage return>" & vbCrLf & "Switch1(config)#interface range fastethernet 0/1 - 5" & vbCrLf, Tail(3))
     End Sub
-
 End Class
