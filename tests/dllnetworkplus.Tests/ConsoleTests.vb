@@ -163,6 +163,20 @@ Public Class ConsoleTests
     End Sub
 
     <Fact>
+    Public Sub LeavingASerialInterfaceRecordsItsLayer2()
+        Dim cmd As New System.Data.OleDb.OleDbCommand("INSERT INTO int_device VALUES (99, 'R1'); INSERT INTO int_det VALUES (99, 'serial0/0', 'UA', 'UA', 99, 'frame-relay', '', 'up', '', '');" &
+                                                      "INSERT INTO route_ip (int_name, ref, l2_frame) VALUES ('serial0/0', 1, 'UA')", con)
+        cmd.ExecuteNonQuery()
+        Enable()
+        Keys("configure terminal", "{ENTER}", "interface serial 0/0", "{ENTER}", "exit", "{ENTER}")
+        cmd = New System.Data.OleDb.OleDbCommand("SELECT l2_frame FROM route_ip WHERE int_name = 'serial0/0'", con)
+        Dim dr = cmd.ExecuteReader()
+        dr.Read()
+        Assert.Equal("frame-relay", dr(0))
+        dr.Close()
+    End Sub
+
+    <Fact>
     Public Sub TheSecretPasswordTakesThePlaceOfTheEnablePassword()
         Dim cmd As New System.Data.OleDb.OleDbCommand("UPDATE routervariables SET R1 = 'sesame' WHERE Config_Variable = 'secret_password'", con)
         cmd.ExecuteNonQuery()
