@@ -24,8 +24,7 @@ Public Class ConsoleTests
         Next
         con = New System.Data.OleDb.OleDbConnection("provider=microsoft.jet.oledb.4.0;Data Source=" & App_path() & "\CCST-Networking.mdb")
         con.Open()
-        Dim cmd As New System.Data.OleDb.OleDbCommand("CREATE TABLE IF NOT EXISTS pcwirelessconf (hostname TEXT, wirelessmode TEXT, ssid TEXT, channel TEXT, security TEXT, seckey TEXT)", con)
-        cmd.ExecuteNonQuery()
+        Sql("CREATE TABLE IF NOT EXISTS pcwirelessconf (hostname TEXT, wirelessmode TEXT, ssid TEXT, channel TEXT, security TEXT, seckey TEXT)")
         While Application.OpenForms.Count > 0
             Application.OpenForms(0).Dispose()
         End While
@@ -53,6 +52,12 @@ Public Class ConsoleTests
         XFlush(d)
     End Sub
 
+    Private Shared Function Sql(q As String) As Object
+        Dim dr = New System.Data.OleDb.OleDbCommand(q, con).ExecuteReader()
+        Sql = If(dr.Read(), dr(0), Nothing)
+        dr.Close()
+    End Function
+
     Private Shared Sub Pump()
         For i = 1 To 6
             Application.DoEvents()
@@ -75,11 +80,9 @@ Public Class ConsoleTests
         Next
     End Sub
 
-    Private ReadOnly Property Console As String
-        Get
-            Return f.txtconsole.Text
-        End Get
-    End Property
+    Private Function Console() As String
+        Return f.txtconsole.Text
+    End Function
 
     ' The console's last n lines (the last one empty when the text ends with a line break).
     Private Function Tail(n As Integer) As String
@@ -164,22 +167,16 @@ Public Class ConsoleTests
 
     <Fact>
     Public Sub LeavingASerialInterfaceRecordsItsLayer2()
-        Dim cmd As New System.Data.OleDb.OleDbCommand("INSERT INTO int_device VALUES (99, 'R1'); INSERT INTO int_det VALUES (99, 'serial0/0', 'UA', 'UA', 99, 'frame-relay', '', 'up', '', '');" &
-                                                      "INSERT INTO route_ip (int_name, ref, l2_frame) VALUES ('serial0/0', 1, 'UA')", con)
-        cmd.ExecuteNonQuery()
+        Sql("INSERT INTO int_device VALUES (99, 'R1'); INSERT INTO int_det VALUES (99, 'serial0/0', 'UA', 'UA', 99, 'frame-relay', '', 'up', '', '');" &
+            "INSERT INTO route_ip (int_name, ref, l2_frame) VALUES ('serial0/0', 1, 'UA')")
         Enable()
         Keys("configure terminal", "{ENTER}", "interface serial 0/0", "{ENTER}", "exit", "{ENTER}")
-        cmd = New System.Data.OleDb.OleDbCommand("SELECT l2_frame FROM route_ip WHERE int_name = 'serial0/0'", con)
-        Dim dr = cmd.ExecuteReader()
-        dr.Read()
-        Assert.Equal("frame-relay", dr(0))
-        dr.Close()
+        Assert.Equal("frame-relay", Sql("SELECT l2_frame FROM route_ip WHERE int_name = 'serial0/0'"))
     End Sub
 
     <Fact>
     Public Sub TheSecretPasswordTakesThePlaceOfTheEnablePassword()
-        Dim cmd As New System.Data.OleDb.OleDbCommand("UPDATE routervariables SET R1 = 'sesame' WHERE Config_Variable = 'secret_password'", con)
-        cmd.ExecuteNonQuery()
+        Sql("UPDATE routervariables SET R1 = 'sesame' WHERE Config_Variable = 'secret_password'")
         Keys("{ENTER}")
         Assert.Equal("sesame", GetType(frmroutsim).GetField("uerrpassword", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
     End Sub
