@@ -6,13 +6,13 @@ Partial Public Class frmroutsim
     Inherits System.Windows.Forms.Form
 
     ' The routines take the key before its default action, as on Windows; Enter, "?" and space then
-    ' get that action here (Enter as vbCrLf), since the text box of another platform inserts Enter
-    ' as a bare line feed. Tab and Ctrl+Z are taken in KeyDown.
+    ' get that action here (Enter as vbCrLf), since Mono's text box types Enter as a bare line
+    ' feed. Tab, Ctrl+Z and Ctrl+^ are taken in KeyDown.
     Private Sub txtconsole_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtconsole.KeyPress
         Dim keyas As Integer = AscW(e.KeyChar)
         Dim keystr As String = ""
-        ' An empty selection first: the text box of another platform may otherwise fail to select
-        ' the whole text for the routines' rewrites after the caret keys.
+        ' An empty selection first: Mono's text box may otherwise fail to select the whole text for
+        ' the routines' rewrites after the caret keys.
         txtconsole.SelectionLength = 0
         If (userpasscheck Or linepass) And keyas <> 13 And keyas <> 8 Then
             ' The typed character stays out of the box: the redraw shows a "*".
@@ -56,8 +56,8 @@ Partial Public Class frmroutsim
         ElseIf e.KeyCode = Keys.Left Or e.KeyCode = Keys.Home Or e.KeyCode = Keys.PageUp Or e.KeyCode = Keys.PageDown Then
             Call condfor_moredisp_inkeydown(e.KeyValue)
         ElseIf e.KeyCode = Keys.Tab Or (e.KeyCode = Keys.Z And e.Control) Then
-            ' Taken here with no character after them (the box would type the Tab or undo on
-            ' Ctrl+Z, and another platform may drop their KeyPress).
+            ' Taken here with no character after them: Mono's box types the Tab and undoes on Ctrl+Z
+            ' at key down, and may drop their KeyPress.
             e.Handled = True
             e.SuppressKeyPress = True
             If userpasscheck Or linepass Or moredisp Then
@@ -73,7 +73,8 @@ Partial Public Class frmroutsim
                 Call procfor_keyascii26()
             End If
         ElseIf e.KeyCode = Keys.D6 And e.Control Then
-            ' Ctrl+^ in a telnet session: the x that follows returns to the first device.
+            ' Ctrl+^ in a telnet session (no KeyPress comes for it under Mono): the x that follows
+            ' returns to the first device.
             e.SuppressKeyPress = True
             telsuspend = (deviceused <> prevdevused)
         End If
