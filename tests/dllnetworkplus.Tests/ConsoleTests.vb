@@ -194,9 +194,11 @@ Public Class ConsoleTests
     End Sub
 
     <Fact>
-    Public Sub TabListsAnAmbiguousWordAndLeavesArgumentsAndUnknownWords()
+    Public Sub ArgumentsFitTheirPlaceholderAndTabListsAnAmbiguousWord()
         Enable()
-        Keys("ping 10.0.0.1", "{TAB}", "x", "{TAB}")
+        Keys("ping 10.0.0.1 ?")
+        Assert.Equal("<carriage return>" & vbCrLf & "Router1#ping 10.0.0.1" & vbCrLf, Tail(3))
+        Keys("{TAB}", "x", "{TAB}")
         Assert.EndsWith(vbCrLf & "Router1#ping 10.0.0.1x" & vbCrLf, Console)
         Keys("{ENTER}", "co", "{TAB}")
         Assert.Equal("Router1#co" & vbCrLf & vbCrLf & "Possible completions" & vbCrLf & "configure" & Space(11) & "Enter configuration mode" & vbCrLf &
