@@ -304,7 +304,6 @@ end_proc:
                 cmds2 = New OleDbCommand(sqlstr, con)
                 cmds2.Parameters.AddWithValue("@command", cmdtype)
                 dr = cmds2.ExecuteReader()
-                dr.Read()
                 While dr.Read
                     SuggestedCommands = SuggestedCommands & vbNewLine & dr(1) & Space(40 - Len(dr(1))) & dr(9)
                 End While
@@ -391,7 +390,6 @@ angleconbrakcheck:
                 cmds2 = New OleDbCommand(ar, con)
                 cmds2.Parameters.AddWithValue("@command", cmdtype)
                 dr = cmds2.ExecuteReader()
-                dr.Read()
                 While dr.Read
                     SuggestedCommands = SuggestedCommands & vbNewLine & dr(1) & Space(40 - Len(dr(1))) & dr(9)
                 End While

@@ -35,7 +35,6 @@ Partial Public Class frmroutsim
                 ' The reader is forward-only and was closed after counting, so the command is
                 ' executed again to read the rows.
                 Dr = cmd1.ExecuteReader
-                Dr.Read()
                 While Dr.Read
                     ' Pads the name to column 40 so descriptions line up. A 4-letter name gets 36
                     ' spaces before Dr(9).
@@ -136,7 +135,6 @@ Partial Public Class frmroutsim
             If cmdlevel = 4 Then
                 CommandFound = True
                 Dr = cmd1.ExecuteReader
-                Dr.Read()
                 While Dr.Read
                     SuggestedCommands = SuggestedCommands & vbNewLine & Dr(1) & Space(40 - Len(Dr(1))) & Dr(9)
                 End While
@@ -223,7 +221,6 @@ Partial Public Class frmroutsim
             If cmdlevel = 5 Then
                 CommandFound = True
                 Dr = cmd1.ExecuteReader
-                Dr.Read()
                 While Dr.Read
                     SuggestedCommands = SuggestedCommands & vbNewLine & Dr(1) & Space(40 - Len(Dr(1))) & Dr(9)
                 End While
@@ -308,7 +305,6 @@ Partial Public Class frmroutsim
             If cmdlevel = 6 Then
                 CommandFound = True
                 Dr = cmd1.ExecuteReader
-                Dr.Read()
                 While Dr.Read
                     SuggestedCommands = SuggestedCommands & vbNewLine & Dr(1) & Space(40 - Len(Dr(1))) & Dr(9)
                 End While

@@ -207,12 +207,28 @@ Public Class ConsoleTests
         Assert.EndsWith(vbCrLf & "Router1#copy running-config tftp ", Console)
     End Sub
 
-    <Fact>
-    Public Sub HelpGoesDownToTheSixthWord()
-        f.cboDevicelist.SelectedIndex = 1
+    ' Chooses the device at index i of the device list; a PC's dialog opens, and its closing
+    ' gives the console back as the window's Activated would.
+    Private Sub UseDevice(i As Integer)
+        f.cboDevicelist.SelectedIndex = i
         GetType(frmroutsim).GetMethod("cboDevicelist_SelectionChangeCommitted", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.cboDevicelist, EventArgs.Empty})
+        If Application.OpenForms.Count > 1 Then Application.OpenForms(1).Close()
+        f.TableLayoutPanel4.Enabled = True
         Pump()
         f.txtconsole.Focus()
+    End Sub
+
+    <Fact>
+    Public Sub HelpListsEveryWordThatStartsWithWhatIsTyped()
+        UseDevice(2)
+        Keys("ipconfig /?")
+        Assert.Equal("/all" & Space(36) & "Displays the full configuration information" & vbCrLf & "/release" & Space(32) & "Releases the IP address of the adapter" & vbCrLf &
+                     "/renew" & Space(34) & "Renews the IP address of the adapter" & vbCrLf & "PC1:ipconfig /" & vbCrLf, Tail(5))
+    End Sub
+
+    <Fact>
+    Public Sub HelpGoesDownToTheSixthWord()
+        UseDevice(1)
         Keys("enable", "{ENTER}", "configure terminal", "{ENTER}", "interface range fastethernet 0/1 - ?")
         Assert.Equal("Switch1(config)#interface range fastethernet 0/1 - " & vbCrLf & "<1-24>" & Space(34) & "Ending interface number" & vbCrLf &
                      "Switch1(config)#interface range fastethernet 0/1 - " & vbCrLf, Tail(4))
