@@ -84,15 +84,10 @@ Public Class ConsoleTests
         Return f.txtconsole.Text
     End Function
 
-    ' The console's last n lines (the last one empty when the text ends with a line break).
-    Private Function Tail(n As Integer) As String
-        Dim ls() As String = Split(Console, vbCrLf)
-        Dim s As String = ls(UBound(ls) - n + 1)
-        For i = UBound(ls) - n + 2 To UBound(ls)
-            s = s & vbCrLf & ls(i)
-        Next
-        Return s
-    End Function
+    ' Asserts the console ends with these lines.
+    Private Sub Ends(ParamArray ls() As String)
+        Assert.EndsWith(Join(ls, vbCrLf), Console())
+    End Sub
 
     Private Sub Login()
         Keys("{ENTER}", "cisco", "{ENTER}")
@@ -103,66 +98,72 @@ Public Class ConsoleTests
         Keys("enable", "{ENTER}", "class", "{ENTER}")
     End Sub
 
+    ' Chooses the device at index i of the device list; a PC's dialog opens, and its closing
+    ' gives the console back as the window's Activated would.
+    Private Sub UseDevice(i As Integer)
+        f.cboDevicelist.SelectedIndex = i
+        GetType(frmroutsim).GetMethod("cboDevicelist_SelectionChangeCommitted", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.cboDevicelist, EventArgs.Empty})
+        If Application.OpenForms.Count > 1 Then Application.OpenForms(1).Close()
+        f.TableLayoutPanel4.Enabled = True
+        Pump()
+        f.txtconsole.Focus()
+    End Sub
+
     <Fact>
     Public Sub TheBannerAsksTheLinePasswordShowingStarsAndRefusesAWrongOne()
         Keys("{ENTER}")
-        Assert.EndsWith("to start" & vbCrLf & "password:" & vbCrLf, Console)
+        Ends("to start", "password:", "")
         Keys("cisc")
-        Assert.EndsWith(vbCrLf & "password:****" & vbCrLf, Console)
+        Ends("", "password:****", "")
         Keys("{ENTER}")
-        Assert.EndsWith("password:****" & vbCrLf & "wrong Password" & vbCrLf & "password:" & vbCrLf, Console)
+        Ends("password:****", "wrong Password", "password:", "")
         Keys("cisco", "{ENTER}")
-        Assert.EndsWith("wrong Password" & vbCrLf & "password:*****" & vbCrLf & "Router1>" & vbCrLf, Console)
+        Ends("wrong Password", "password:*****", "Router1>", "")
     End Sub
 
     <Fact>
     Public Sub HelpCompletionAndTheEnablePassword()
         Login()
         Keys("?")
-        Assert.Equal("Router1>" & vbCrLf & vbCrLf &
-                     "enable" & Space(34) & "Turn on privileged commands" & vbCrLf &
-                     "exit" & Space(36) & "Exit from the EXEC" & vbCrLf &
-                     "logout" & Space(34) & "Exit from the EXEC" & vbCrLf &
-                     "ping" & Space(36) & "Send echo messages" & vbCrLf &
-                     "telnet" & Space(34) & "Open a telnet connection" & vbCrLf &
-                     "Router1>" & vbCrLf, Tail(9))
+        Ends("Router1>", "", LSet("enable", 40) & "Turn on privileged commands", LSet("exit", 40) & "Exit from the EXEC", LSet("logout", 40) & "Exit from the EXEC",
+             LSet("ping", 40) & "Send echo messages", LSet("telnet", 40) & "Open a telnet connection", "Router1>", "")
         Keys("en", "{TAB}")
-        Assert.EndsWith(vbCrLf & "Router1>enable ", Console)
+        Ends("", "Router1>enable ")
         Keys("{ENTER}")
-        Assert.EndsWith(vbCrLf & "Router1>enable " & vbCrLf & "password:" & vbCrLf, Console)
+        Ends("", "Router1>enable ", "password:", "")
         Keys("cisco", "{ENTER}", "class", "{ENTER}")
-        Assert.EndsWith("password:*****" & vbCrLf & "wrong Password" & vbCrLf & "password:*****" & vbCrLf & "Router1#" & vbCrLf, Console)
+        Ends("password:*****", "wrong Password", "password:*****", "Router1#", "")
         Keys("conf?")
-        Assert.Equal("Router1#conf" & vbCrLf & vbCrLf & "configure" & Space(31) & "Enter configuration mode" & vbCrLf & "Router1#conf" & vbCrLf, Tail(5))
+        Ends("", "Router1#conf", "", LSet("configure", 40) & "Enter configuration mode", "Router1#conf", "")
         Keys("igure ?")
-        Assert.Equal("Router1#configure " & vbCrLf & vbCrLf & "terminal" & Space(32) & "Configure from the terminal" & vbCrLf & "Router1#configure " & vbCrLf, Tail(5))
+        Ends("", "Router1#configure ", "", LSet("terminal", 40) & "Configure from the terminal", "Router1#configure ", "")
     End Sub
 
     <Fact>
     Public Sub CtrlZLeavesConfigModeAndUpDownWalkTheHistory()
         Enable()
         Keys("configure terminal", "{ENTER}", "interface fastethernet 0/0", "{ENTER}")
-        Assert.EndsWith(vbCrLf & "Router1(config-if)#" & vbCrLf, Console)
+        Ends("", "Router1(config-if)#", "")
         Keys("^z")
-        Assert.EndsWith(vbCrLf & "Router1(config-if)#" & vbCrLf & "%SYS-5-CONFIG_I: Configured from console by console" & vbCrLf & "Router1#", Console)
+        Ends("", "Router1(config-if)#", "%SYS-5-CONFIG_I: Configured from console by console", "Router1#")
         Keys("{UP}")
-        Assert.EndsWith(vbCrLf & "Router1#interface fastethernet 0/0" & vbCrLf, Console)
+        Ends("", "Router1#interface fastethernet 0/0", "")
         Keys("{UP}")
-        Assert.EndsWith(vbCrLf & "Router1(config-if)#" & vbCrLf & "Router1#configure terminal" & vbCrLf, Console)
+        Ends("", "Router1(config-if)#", "Router1#configure terminal", "")
         ' Down goes on from the oldest command.
         Keys("{DOWN}")
-        Assert.EndsWith(vbCrLf & "Router1#enable" & vbCrLf, Console)
+        Ends("", "Router1#enable", "")
         Keys("{DOWN}")
-        Assert.EndsWith(vbCrLf & "Router1#configure terminal" & vbCrLf, Console)
+        Ends("", "Router1#configure terminal", "")
     End Sub
 
     <Fact>
     Public Sub CtrlCaretXEndsATelnetSession()
         Enable()
         Keys("telnet 192.168.1.10", "{ENTER}")
-        Assert.EndsWith(vbCrLf & "PC1:" & vbCrLf, Console)
+        Ends("", "PC1:", "")
         Keys("^+6", "x")
-        Assert.EndsWith(vbCrLf & "PC1:" & vbCrLf & "Router1#" & vbCrLf, Console)
+        Ends("", "PC1:", "Router1#", "")
     End Sub
 
     <Fact>
@@ -183,13 +184,13 @@ Public Class ConsoleTests
 
     <Fact>
     Public Sub PlaceholdersTakeTheWordsOfTheirForm()
-        Dim check = Function(p As String, t As String) CBool(GetType(frmroutsim).GetMethod("syntaxtblecheck", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {p, t}))
+        Dim check = Function(c As String) CBool(GetType(frmroutsim).GetMethod("syntaxtblecheck", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {Split(c)(0), Mid(c, InStr(c, " ") + 1)}))
         For Each c In {"<A.B.C.D> 10.0.0.1", "<0-9/0-24> 0/24", "<0-9/0-9.1-4294967295> 1/0.4294967295", "<1-65535> 65535", "<H.H.H> 0001.4a2b.3C01", "<WORD> R2"}
-            Assert.True(check(Split(c)(0), Split(c)(1)), c)
+            Assert.True(check(c), c)
         Next
         For Each c In {"<A.B.C.D> 10.0.0.256", "<A.B.C.D> 10.0.0", "<A.B.C.D> 10.0.0.1x", "<0-9/0-24> 0/25", "<0-9/0-24> 0/1.5", "<0-9/0-24> 01",
                        "<0-9/0-9.1-4294967295> 0/0", "<1-65535> 0", "<1-65535> 1-2", "<H.H.H> 0001.4a2b", "<H.H.H> 00012.4a2b.3c01", "<WORD> "}
-            Assert.False(check(Split(c)(0), Mid(c, InStr(c, " ") + 1)), c)
+            Assert.False(check(c), c)
         Next
     End Sub
 
@@ -197,42 +198,29 @@ Public Class ConsoleTests
     Public Sub ArgumentsFitTheirPlaceholderAndTabListsAnAmbiguousWord()
         Enable()
         Keys("ping 10.0.0.1 ?")
-        Assert.Equal("<carriage return>" & vbCrLf & "Router1#ping 10.0.0.1" & vbCrLf, Tail(3))
+        Ends("", "<carriage return>", "Router1#ping 10.0.0.1", "")
         Keys("{TAB}", "x", "{TAB}")
-        Assert.EndsWith(vbCrLf & "Router1#ping 10.0.0.1x" & vbCrLf, Console)
+        Ends("", "Router1#ping 10.0.0.1x", "")
         Keys("{ENTER}", "co", "{TAB}")
-        Assert.Equal("Router1#co" & vbCrLf & vbCrLf & "Possible completions" & vbCrLf & "configure" & Space(11) & "Enter configuration mode" & vbCrLf &
-                     "copy" & Space(16) & "Copy from one file to another" & vbCrLf & "Router1#co", Tail(6))
+        Ends("", "Router1#co", "", "Possible completions", LSet("configure", 20) & "Enter configuration mode", LSet("copy", 20) & "Copy from one file to another", "Router1#co")
         Keys("py r", "{TAB}", "tf", "{TAB}")
-        Assert.EndsWith(vbCrLf & "Router1#copy running-config tftp ", Console)
-    End Sub
-
-    ' Chooses the device at index i of the device list; a PC's dialog opens, and its closing
-    ' gives the console back as the window's Activated would.
-    Private Sub UseDevice(i As Integer)
-        f.cboDevicelist.SelectedIndex = i
-        GetType(frmroutsim).GetMethod("cboDevicelist_SelectionChangeCommitted", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.cboDevicelist, EventArgs.Empty})
-        If Application.OpenForms.Count > 1 Then Application.OpenForms(1).Close()
-        f.TableLayoutPanel4.Enabled = True
-        Pump()
-        f.txtconsole.Focus()
+        Ends("", "Router1#copy running-config tftp ")
     End Sub
 
     <Fact>
     Public Sub HelpListsEveryWordThatStartsWithWhatIsTyped()
         UseDevice(2)
         Keys("ipconfig /?")
-        Assert.Equal("/all" & Space(36) & "Displays the full configuration information" & vbCrLf & "/release" & Space(32) & "Releases the IP address of the adapter" & vbCrLf &
-                     "/renew" & Space(34) & "Renews the IP address of the adapter" & vbCrLf & "PC1:ipconfig /" & vbCrLf, Tail(5))
+        Ends("", LSet("/all", 40) & "Displays the full configuration information", LSet("/release", 40) & "Releases the IP address of the adapter",
+             LSet("/renew", 40) & "Renews the IP address of the adapter", "PC1:ipconfig /", "")
     End Sub
 
     <Fact>
     Public Sub HelpGoesDownToTheSixthWord()
         UseDevice(1)
         Keys("enable", "{ENTER}", "configure terminal", "{ENTER}", "interface range fastethernet 0/1 - ?")
-        Assert.Equal("Switch1(config)#interface range fastethernet 0/1 - " & vbCrLf & "<1-24>" & Space(34) & "Ending interface number" & vbCrLf &
-                     "Switch1(config)#interface range fastethernet 0/1 - " & vbCrLf, Tail(4))
+        Ends("", "Switch1(config)#interface range fastethernet 0/1 - ", LSet("<1-24>", 40) & "Ending interface number", "Switch1(config)#interface range fastethernet 0/1 - ", "")
         Keys("5 ?")
-        Assert.Equal("<carriage return>" & vbCrLf & "Switch1(config)#interface range fastethernet 0/1 - 5" & vbCrLf, Tail(3))
+        Ends("", "<carriage return>", "Switch1(config)#interface range fastethernet 0/1 - 5", "")
     End Sub
 End Class
