@@ -1,0 +1,108 @@
+Imports System.Data.OleDb
+Imports System.IO
+
+' The window's own buttons: Save & Exit, Reset, Cancel & Exit and Show Answer, and the writers of
+' the .con sections that the saved-configuration loaders read and frmroutsim.12.vb does not write.
+Partial Public Class frmroutsim
+
+    ''' <summary>
+    ''' Writes Simures\&lt;lab&gt;.con (the lab's own base name, so that the diagram is found again
+    ''' when the file is reopened), checks the answer of question gcurqid and closes. Refused, as
+    ''' the window's closing is, while a dialog is open.
+    ''' </summary>
+    Private Sub butsave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butsave.Click
+        Dim labpath As String
+        Dim sw As StreamWriter
+        Dim cmd1 As OleDbCommand
+        Dim dr1 As OleDbDataReader
+        Dim qkind As String = ""
+
+        If blncheckforms = True Or blncheckisformopen = True Or blnrevcoransopen = True Then
+            checktopmostofforms()
+            MsgBox("Please close all the opened forms before exiting the main window", MsgBoxStyle.OkOnly)
+            Exit Sub
+        End If
+
+        labpath = extract_labpath1()
+        Directory.CreateDirectory(App_path() & "\Simures")
+        sw = New StreamWriter(App_path() & "\Simures\" & labpath & ".con")
+        save_deviceinfotofile(sw)
+        save_netdgmpath(sw)
+        Saveriprouting_tblinfo(sw)
+        saveospfrouting_tblinfo(sw)
+        save_eigrproutingtblinfo(sw)
+        save_networkdescription(sw)
+        save_vlaninfotofile(sw)
+        save_macaddtofile(sw)
+        save_portsecuritytblinfo(sw)
+        save_frame_maptblinfo(sw)
+        save_int_deviceinfotofile(sw)
+        save_intdetinfotofile(sw)
+        save_virtuallinktofile(sw)
+        save_NATdevtblinfotofile(sw)
+        save_NATmaptblinfotofile(sw)
+        save_accesslisttblinfo(sw)
+        save_extaccesslisttblinfo(sw)
+        save_arptbl_macaddtofile(sw)
+        save_ipv6tblinfotofile(sw)
+        save_dhcptblinfotofile(sw)
+        save_bgptblinfotofile(sw)
+        save_bgpnegtblinfotofile(sw)
+        sw.Close()
+
+        ' Column 7 names the device check of a simulator1 question; any other question is checked
+        ' against the saved file, which update_todatabase names for readfromfile_simulator2ques.
+        cmd1 = New OleDbCommand("select * from simulator1qus where qid=?", con)
+        cmd1.Parameters.AddWithValue("?", gcurqid)
+        dr1 = cmd1.ExecuteReader()
+        If dr1.HasRows = True Then
+            dr1.Read()
+            qkind = dr1(7)
+        End If
+        dr1.Close()
+        If qkind = "accwireless" Or qkind = "accstaticip" Or qkind = "pcwireless" Or qkind = "dhcpserver" Then
+            save_userans(labpath)
+        Else
+            update_todatabase(labpath)
+            readfromfile_simulator2ques()
+        End If
+
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' The lab is loaded again and the console starts again at its banner, as when the window opens.
+    ''' </summary>
+    Private Sub butreset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butreset.Click
+        prompt = ":"
+        prompt1 = device & ":"
+        txtconsole.Clear()
+        txtconsole.SelectionStart = 0
+        txtconsole.SelectedText = Space(10) & "CLI Interface" & vbCrLf & vbCrLf & Space(10) & _
+                                  "Press " & Chr(34) & "Enter" & Chr(34) & " to start"
+        txtconsole.Focus()
+        startpmt = True
+        set_truefalse_variables()
+        loadlab_click()
+        filldevin_combobox()
+    End Sub
+
+    ''' <summary>
+    ''' Closes without saving; the window's closing refuses while a dialog is open.
+    ''' </summary>
+    Private Sub butclose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butclose.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' One answer window at a time; the button comes back when it closes (frmroutsim_Activated).
+    ''' </summary>
+    Private Sub butshowans_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butshowans.Click
+        If blnrevcoransopen = False Then
+            blnrevcoransopen = True
+            Dim frmcorans As New frmshowcorans
+            frmcorans.Show()
+            butshowans.Enabled = False
+        End If
+    End Sub
+End Class
