@@ -49,8 +49,8 @@ Partial Public Class frmroutsim
         vdatainsert = ""
 
 
-        'Read the coordinates as per the labpath
-        lab_f_coordpath = App_path() & "\userconf_files\" & expfilepath
+        'Read the coordinates from the lab's own folder, as loadlab_click does
+        lab_f_coordpath = App_path() & IIf(gblnuserres, "\Simures\", "\userconf_files\") & expfilepath
         Dim strlabpath As String
         strlabpath = extract_labpath()
         If strlabpath = "exp" Then
