@@ -371,7 +371,7 @@ Partial Public Class frmroutsim
                 tmpans = ""
                 ' An empty value still produces a blank line, which keeps exactly one line per
                 ' column.
-                If CStr(dr(cnt2)) <> "" Then
+                If Not IsDBNull(dr(cnt2)) AndAlso CStr(dr(cnt2)) <> "" Then
                     tmpans = dr(cnt2)
                 End If
                 sw.WriteLine(tmpans)
@@ -411,7 +411,7 @@ Partial Public Class frmroutsim
 
             For cnt2 = 2 To cnt - 1
                 tmpans = ""
-                If CStr(dr(cnt2)) <> "" Then
+                If Not IsDBNull(dr(cnt2)) AndAlso CStr(dr(cnt2)) <> "" Then
                     tmpans = dr(cnt2)
                 End If
                 sw.WriteLine(tmpans)
@@ -452,7 +452,7 @@ Partial Public Class frmroutsim
 
             For cnt2 = 2 To cnt - 1
                 tmpans = ""
-                If CStr(dr(cnt2)) <> "" Then
+                If Not IsDBNull(dr(cnt2)) AndAlso CStr(dr(cnt2)) <> "" Then
                     tmpans = dr(cnt2)
                 End If
                 sw.WriteLine(tmpans)
@@ -495,7 +495,7 @@ Partial Public Class frmroutsim
             ' count.
             For cnt2 = 0 To cnt - 1
                 tmpans = ""
-                If CStr(dr(cnt2)) <> "" Then
+                If Not IsDBNull(dr(cnt2)) AndAlso CStr(dr(cnt2)) <> "" Then
                     tmpans = dr(cnt2)
                 End If
                 sw.WriteLine(tmpans)
@@ -524,7 +524,7 @@ Partial Public Class frmroutsim
             cnt2 = 0
             For cnt2 = 0 To cnt - 1
                 tmpans = ""
-                If CStr(dr(cnt2)) <> "" Then
+                If Not IsDBNull(dr(cnt2)) AndAlso CStr(dr(cnt2)) <> "" Then
                     tmpans = dr(cnt2)
                 End If
                 sw.WriteLine(tmpans)
@@ -553,7 +553,7 @@ Partial Public Class frmroutsim
             cnt2 = 0
             For cnt2 = 0 To cnt - 1
                 tmpans = ""
-                If CStr(dr(cnt2)) <> "" Then
+                If Not IsDBNull(dr(cnt2)) AndAlso CStr(dr(cnt2)) <> "" Then
                     tmpans = dr(cnt2)
                 End If
                 sw.WriteLine(tmpans)
@@ -580,7 +580,7 @@ Partial Public Class frmroutsim
             cnt2 = 0
             For cnt2 = 0 To cnt - 1
                 tmpans = ""
-                If CStr(dr(cnt2)) <> "" Then
+                If Not IsDBNull(dr(cnt2)) AndAlso CStr(dr(cnt2)) <> "" Then
                     tmpans = dr(cnt2)
 
                 End If
@@ -610,7 +610,7 @@ Partial Public Class frmroutsim
             cnt2 = 0
             For cnt2 = 0 To cnt - 1
                 tmpans = ""
-                If CStr(dr(cnt2)) <> "" Then
+                If Not IsDBNull(dr(cnt2)) AndAlso CStr(dr(cnt2)) <> "" Then
                     tmpans = dr(cnt2)
                 End If
                 sw.WriteLine(tmpans)
@@ -639,7 +639,7 @@ Partial Public Class frmroutsim
             cnt2 = 0
             For cnt2 = 0 To cnt - 1
                 tmpans = ""
-                If CStr(dr(cnt2)) <> "" Then
+                If Not IsDBNull(dr(cnt2)) AndAlso CStr(dr(cnt2)) <> "" Then
                     tmpans = dr(cnt2)
                 End If
                 sw.WriteLine(tmpans)
@@ -671,7 +671,7 @@ Partial Public Class frmroutsim
             cnt2 = 0
             For cnt2 = 0 To cnt - 1
                 tmpans = ""
-                If CStr(dr(cnt2)) <> "" Then
+                If Not IsDBNull(dr(cnt2)) AndAlso CStr(dr(cnt2)) <> "" Then
                     tmpans = dr(cnt2)
                 End If
                 sw.WriteLine(tmpans)
@@ -700,7 +700,7 @@ Partial Public Class frmroutsim
             cnt2 = 0
             For cnt2 = 0 To cnt - 1
                 tmpans = ""
-                If CStr(dr(cnt2)) <> "" Then
+                If Not IsDBNull(dr(cnt2)) AndAlso CStr(dr(cnt2)) <> "" Then
                     tmpans = dr(cnt2)
                 End If
                 sw.WriteLine(tmpans)
@@ -729,7 +729,7 @@ Partial Public Class frmroutsim
             cnt2 = 0
             For cnt2 = 0 To cnt - 1
                 tmpans = ""
-                If CStr(dr(cnt2)) <> "" Then
+                If Not IsDBNull(dr(cnt2)) AndAlso CStr(dr(cnt2)) <> "" Then
                     tmpans = dr(cnt2)
                 End If
                 sw.WriteLine(tmpans)
@@ -757,7 +757,7 @@ Partial Public Class frmroutsim
             cnt2 = 0
             For cnt2 = 0 To cnt - 1
                 tmpans = ""
-                If CStr(dr(cnt2)) <> "" Then
+                If Not IsDBNull(dr(cnt2)) AndAlso CStr(dr(cnt2)) <> "" Then
                     tmpans = dr(cnt2)
                 End If
                 sw.WriteLine(tmpans)
@@ -785,7 +785,7 @@ Partial Public Class frmroutsim
             cnt2 = 0
             For cnt2 = 0 To cnt - 1
                 tmpans = ""
-                If CStr(dr(cnt2)) <> "" Then
+                If Not IsDBNull(dr(cnt2)) AndAlso CStr(dr(cnt2)) <> "" Then
                     tmpans = dr(cnt2)
                 End If
                 sw.WriteLine(tmpans)
@@ -814,7 +814,7 @@ Partial Public Class frmroutsim
             cnt2 = 0
             For cnt2 = 0 To cnt - 1
                 tmpans = ""
-                If CStr(dr(cnt2)) <> "" Then
+                If Not IsDBNull(dr(cnt2)) AndAlso CStr(dr(cnt2)) <> "" Then
                     tmpans = dr(cnt2)
                 End If
                 sw.WriteLine(tmpans)
@@ -843,7 +843,7 @@ Partial Public Class frmroutsim
             cnt2 = 0
             For cnt2 = 0 To cnt - 1
                 tmpans = ""
-                If CStr(dr(cnt2)) <> "" Then
+                If Not IsDBNull(dr(cnt2)) AndAlso CStr(dr(cnt2)) <> "" Then
                     tmpans = dr(cnt2)
                 End If
                 sw.WriteLine(tmpans)
@@ -872,7 +872,7 @@ Partial Public Class frmroutsim
             cnt2 = 0
             For cnt2 = 0 To cnt - 1
                 tmpans = ""
-                If CStr(dr(cnt2)) <> "" Then
+                If Not IsDBNull(dr(cnt2)) AndAlso CStr(dr(cnt2)) <> "" Then
                     tmpans = dr(cnt2)
                 End If
                 sw.WriteLine(tmpans)
@@ -915,7 +915,7 @@ Partial Public Class frmroutsim
             ' as long as the joined column count.
             For cnt2 = 2 To cnt - 1
                 tmpans = ""
-                If CStr(dr(cnt2)) <> "" Then
+                If Not IsDBNull(dr(cnt2)) AndAlso CStr(dr(cnt2)) <> "" Then
                     tmpans = dr(cnt2)
                 End If
                 sw.WriteLine(tmpans)
@@ -945,7 +945,7 @@ Partial Public Class frmroutsim
             cnt2 = 0
             For cnt2 = 0 To cnt - 1
                 tmpans = ""
-                If CStr(dr(cnt2)) <> "" Then
+                If Not IsDBNull(dr(cnt2)) AndAlso CStr(dr(cnt2)) <> "" Then
                     tmpans = dr(cnt2)
                 End If
                 sw.WriteLine(tmpans)

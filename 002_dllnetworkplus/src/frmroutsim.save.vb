@@ -48,6 +48,22 @@ Partial Public Class frmroutsim
         save_dhcptblinfotofile(sw)
         save_bgptblinfotofile(sw)
         save_bgpnegtblinfotofile(sw)
+        save_tblrecordstofile(sw, "redistribution", "redist_tbl")
+        save_tblrecordstofile(sw, "device coordinates", "devicenames")
+        save_tblrecordstofile(sw, "eigrp as number", "eigrp_asnum")
+        save_tblrecordstofile(sw, "connection type", "dev_conntype")
+        ' The coordinates end at "nat pool" (fetchdevcoordfromconffile_savetotable), and the
+        ' sections from pcipv4prop on keep the order in which the answer checks' readers end them.
+        save_tblrecordstofile(sw, "image_coordinates", "netdgm_devcoord")
+        save_tblrecordstofile(sw, "nat pool", "nat_pool")
+        save_tblrecordstofile(sw, "pcipv4prop", "pcipv4prop")
+        save_tblrecordstofile(sw, "pcipv4wirelessprop", "pcwirelessconf")
+        save_tblrecordstofile(sw, "accpointautoconfdhcp", "accpoint_setup_autoconfdhcp")
+        save_tblrecordstofile(sw, "accpointstaticip", "accpoint_setup_staticip")
+        save_tblrecordstofile(sw, "accpointwireless", "accpoint_wireless")
+        save_tblrecordstofile(sw, "dhcpserverparameters", "dhcpserver_tbl")
+        save_tblrecordstofile(sw, "dhcpuserlogin", "dhcp_userlogin")
+        save_tblrecordstofile(sw, "accpointmacfilter", "accpoint_macfilter")
         sw.Close()
 
         ' Column 7 names the device check of a simulator1 question; any other question is checked
@@ -104,5 +120,31 @@ Partial Public Class frmroutsim
             frmcorans.Show()
             butshowans.Enabled = False
         End If
+    End Sub
+
+    ''' <summary>
+    ''' A section of the table's rows as the table dumps of frmroutsim.12.vb write them: the header,
+    ''' then per row one line per column (a blank line for an empty value) and a line "EOR".
+    ''' </summary>
+    Private Sub save_tblrecordstofile(ByVal sw As StreamWriter, ByVal header As String, ByVal tblname As String)
+        Dim tmpans As String = ""
+        Dim cmd As OleDbCommand
+        Dim dr As OleDbDataReader
+        Dim cnt2 As Integer
+
+        sw.WriteLine(header)
+        cmd = New OleDbCommand("SELECT * FROM " & tblname, con)
+        dr = cmd.ExecuteReader()
+        Do While dr.Read
+            For cnt2 = 0 To dr.FieldCount - 1
+                tmpans = ""
+                If Not IsDBNull(dr(cnt2)) Then
+                    tmpans = dr(cnt2)
+                End If
+                sw.WriteLine(tmpans)
+            Next
+            sw.WriteLine("EOR")
+        Loop
+        dr.Close()
     End Sub
 End Class

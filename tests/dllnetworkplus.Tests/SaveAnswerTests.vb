@@ -1,0 +1,180 @@
+Imports System.IO
+
+''' <summary>
+''' The router simulator's Save &amp; Exit (the saved .con and the answer checks), Reset,
+''' Cancel &amp; Exit, Show Answer and the flash card.
+''' </summary>
+<Collection("database")>
+Public Class SaveAnswerTests
+    ' The tables of the access point and DHCP screens (other issues'), as the loaders fill them.
+    Private Shared ReadOnly ApTables() As String = {
+        "pcipv4prop (hostname TEXT, ipadd TEXT, macaddr TEXT, ipautomatic YESNO, submask TEXT)",
+        "pcwirelessconf (hostname TEXT, wirelessmode TEXT, ssid TEXT, channel TEXT, security TEXT, seckey TEXT)",
+        "dhcpserver_tbl (servipadd TEXT, servsubmask TEXT, servdefgateway TEXT, startipadd TEXT, endipadd TEXT, subnetmask TEXT, defgateway TEXT, dns1add TEXT, dns2add TEXT, hostname TEXT)",
+        "dhcp_userlogin (username TEXT, passwd TEXT)",
+        "accpoint_setup_autoconfdhcp (localip_add TEXT, local_subnetmask TEXT, dhcp_startadd TEXT, max_dhcpusers INT, client_leasetime INT, staticdns1 TEXT, staticdns2 TEXT, hostname TEXT, interfacetype TEXT, dhcpmacadd TEXT, router_macadd TEXT, router_name TEXT, host_name TEXT, domain_name TEXT, userstatus YESNO)",
+        "accpoint_setup_staticip (localip_add TEXT, local_subnetmask TEXT, def_gateway TEXT, dhcp_startadd TEXT, max_dhcpusers INT, client_leasetime INT, staticdns1 TEXT, staticdns2 TEXT, hostname TEXT, interfacetype TEXT, dhcpmacadd TEXT, router_macadd TEXT, router_name TEXT, host_name TEXT, domain_name TEXT, userstatus YESNO)",
+        "accpoint_wireless (wireless_conf TEXT, wireless_netmode TEXT, wireless_netname TEXT, wireless_channel TEXT, wireless_broadcast TEXT, wireless_secmode TEXT, wireless_macfilter TEXT, hostname TEXT, wireless_secpass TEXT, qid INT, userstatus YESNO)",
+        "accpoint_macfilter (devname TEXT, clientmacaddr TEXT, permit YESNO, deny YESNO, qid INT, userstatus YESNO)"}
+    Private Shared ReadOnly Saved As String = App_path() & "/Simures/lab1.con"
+
+    Public Sub New()
+        If con IsNot Nothing Then con.Close()
+        For Each f In {"", "-wal", "-shm"}
+            File.Delete(App_path() & "/CCST-Networking.mdb" & f)
+        Next
+        File.Delete(Saved)
+        con = New System.Data.OleDb.OleDbConnection("provider=microsoft.jet.oledb.4.0;Data Source=" & App_path() & "\CCST-Networking.mdb")
+        con.Open()
+        For Each t In ApTables
+            Sql("CREATE TABLE IF NOT EXISTS " & t)
+        Next
+        While Application.OpenForms.Count > 0
+            Application.OpenForms(0).Dispose()
+        End While
+        blncheckforms = False
+        gblnuserres1 = False
+    End Sub
+
+    ' The first value of the first row (Nothing when there is none).
+    Private Shared Function Sql(q As String) As Object
+        Dim dr = New System.Data.OleDb.OleDbCommand(q, con).ExecuteReader()
+        Dim r As Object = Nothing
+        If dr.Read() Then r = dr(0)
+        dr.Close()
+        Return r
+    End Function
+
+    Private Shared Function ShowLab(file As String, qid As Integer, Optional userres As Boolean = False) As frmroutsim
+        expfilepath = file
+        gblnuserres = userres
+        gcurqid = qid
+        gintfontsize = 10
+        gblnusercorans = True
+        networkinst = "Configure the access point."
+        networkflashcard = "An access point joins wireless clients to the wired network."
+        Dim f As New frmroutsim
+        f.Show()
+        Return f
+    End Function
+
+    Private Shared Function Items(c As ComboBox) As String
+        Dim s As String = ""
+        For Each i In c.Items
+            s = s & " " & i
+        Next
+        Return Mid(s, 2)
+    End Function
+
+    Private Shared Function Opened(t As Type) As Form
+        For Each d As Form In Application.OpenForms
+            If d.GetType() Is t Then Return d
+        Next
+        Return Nothing
+    End Function
+
+    ' The window comes back to the front, as when a helper window closes.
+    Private Shared Sub Activate(f As Form)
+        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, New Object() {EventArgs.Empty})
+    End Sub
+
+    ' Clicks the button; a message box it opens is closed, and told.
+    Private Shared Function ClickPastMsgBox(b As Button) As Boolean
+        Dim said As Boolean = False
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each m As Form In Application.OpenForms
+                                   If m.GetType().Name.Contains("MessageBox") Then
+                                       said = True
+                                       t.Stop()
+                                       m.Close()
+                                       Exit For
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        b.PerformClick()
+        t.Stop()
+        Return said
+    End Function
+
+    <Fact>
+    Public Sub SaveAndExitWritesTheLabsConThatLoadsBackTheSavedState()
+        Dim f = ShowLab("lab1.exp", 1)
+        Sql("update accpoint_wireless set wireless_netname = 'office'")
+        Sql("update pcwirelessconf set ssid = 'office'")
+        f.butsave.PerformClick()
+        Assert.False(f.Visible)
+        Assert.Equal("yes lab1.con", Sql("select userans || ' ' || resfilename from simulator1qus where qid = 1"))
+        Dim first As String = File.ReadAllText(Saved)
+
+        Sql("update accpoint_wireless set wireless_netname = 'default'")
+        f = ShowLab("lab1.con", 4, True)
+        Assert.Equal("Router1 Switch1 PC1 Laptop1 AccessPoint1 Server1", Items(f.cboDevicelist))
+        Assert.Equal("office office", Sql("select wireless_netname || ' ' || ssid from accpoint_wireless, pcwirelessconf"))
+        Assert.Equal(6, CInt(Sql("select count(*) from netdgm_devcoord where CtlType = 'Panel'")))
+        Assert.Equal("192.168.1.1 192.168.1.10 192.168.1.2", Sql("select group_concat(ip, ' ') from ARP"))
+        ' Saved again, the loaded configuration gives the same file: every section loads back whole.
+        f.butsave.PerformClick()
+        Assert.Equal(first, File.ReadAllText(Saved))
+        Assert.Equal("yes", Sql("select userans from simulator1qus where qid = 4"))
+    End Sub
+
+    <Fact>
+    Public Sub TheAnswerChecksMarkOnlyAMatchingAnswer()
+        ' The channel is still 6, not the expected 11.
+        ShowLab("lab1.exp", 2).butsave.PerformClick()
+        Assert.Equal("NA", Sql("select userans from simulator1qus where qid = 2"))
+        ' A file-checked question: the saved access point's address and mask.
+        ShowLab("lab1.exp", 5).butsave.PerformClick()
+        Assert.Equal("NA lab1.con", Sql("select userans || ' ' || resfilename from simulator1qus where qid = 5"))
+        Dim f = ShowLab("lab1.exp", 5)
+        Sql("update accpoint_setup_autoconfdhcp set localip_add = '192.168.1.1'")
+        f.butsave.PerformClick()
+        Assert.Equal("yes", Sql("select userans from simulator1qus where qid = 5"))
+    End Sub
+
+    <Fact>
+    Public Sub ResetBringsBackTheLabsConfiguration()
+        Dim f = ShowLab("lab1.exp", 1)
+        Sql("update routervariables set R1 = 'Edge' where Config_Variable = 'HostName'")
+        Sql("update accpoint_wireless set wireless_netname = 'office'")
+        f.txtconsole.AppendText(vbCrLf & "Router1>")
+        f.cboDevicelist.Items.Clear()
+        f.butreset.PerformClick()
+        Assert.Equal(Space(10) & "CLI Interface" & vbCrLf & vbCrLf & Space(10) & "Press ""Enter"" to start", f.txtconsole.Text)
+        Assert.Equal("Router1 Switch1 PC1 Laptop1 AccessPoint1 Server1", Items(f.cboDevicelist))
+        Assert.Equal("default", Sql("select wireless_netname from accpoint_wireless"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ShowAnswerAndTheFlashCardOpenCloseAndGiveTheirButtonsBack()
+        Dim f = ShowLab("lab1.exp", 3)
+        f.butshowans.PerformClick()
+        Dim a As frmshowcorans = Opened(GetType(frmshowcorans))
+        Assert.Equal("192.168.1.1#255.255.255.0", a.txtcorans.Text)
+        Assert.True(a.TopMost)
+        Assert.False(f.butshowans.Enabled)
+        ' While it is open, neither Save & Exit nor Cancel & Exit closes the window.
+        Assert.True(ClickPastMsgBox(f.butsave))
+        Assert.True(ClickPastMsgBox(f.butclose))
+        Assert.True(f.Visible)
+        Assert.False(File.Exists(Saved))
+        a.butclose.PerformClick()
+        Activate(f)
+        Assert.True(f.butshowans.Enabled)
+
+        Assert.True(f.butflashcard.Visible)
+        f.butflashcard.PerformClick()
+        Dim c As frmflashcard = Opened(GetType(frmflashcard))
+        Assert.False(f.butflashcard.Enabled)
+        c.butclose.PerformClick()
+        Activate(f)
+        Assert.True(f.butflashcard.Enabled)
+        ' Cancel & Exit closes without saving.
+        f.butclose.PerformClick()
+        Assert.False(f.Visible)
+        Assert.False(File.Exists(Saved))
+    End Sub
+End Class
