@@ -7,15 +7,10 @@ Imports System.IO
 <Collection("database")>
 Public Class LabLoadTests
     ' The tables of the access point and DHCP screens (another issue's), as the loaders fill them.
-    Private Shared ReadOnly ApTables() As String = {
-        "pcipv4prop (hostname TEXT, ipadd TEXT, macaddr TEXT, ipautomatic YESNO, submask TEXT)",
-        "pcwirelessconf (hostname TEXT, wirelessmode TEXT, ssid TEXT, channel TEXT, security TEXT, seckey TEXT)",
-        "dhcpserver_tbl (servipadd TEXT, servsubmask TEXT, servdefgateway TEXT, startipadd TEXT, endipadd TEXT, subnetmask TEXT, defgateway TEXT, dns1add TEXT, dns2add TEXT, hostname TEXT)",
-        "dhcp_userlogin (username TEXT, passwd TEXT)",
-        "accpoint_setup_autoconfdhcp (localip_add TEXT, local_subnetmask TEXT, dhcp_startadd TEXT, max_dhcpusers INT, client_leasetime INT, staticdns1 TEXT, staticdns2 TEXT, hostname TEXT, interfacetype TEXT, dhcpmacadd TEXT, router_macadd TEXT, router_name TEXT, host_name TEXT, domain_name TEXT, userstatus YESNO)",
-        "accpoint_setup_staticip (localip_add TEXT, local_subnetmask TEXT, def_gateway TEXT, dhcp_startadd TEXT, max_dhcpusers INT, client_leasetime INT, staticdns1 TEXT, staticdns2 TEXT, hostname TEXT, interfacetype TEXT, dhcpmacadd TEXT, router_macadd TEXT, router_name TEXT, host_name TEXT, domain_name TEXT, userstatus YESNO)",
-        "accpoint_wireless (wireless_conf TEXT, wireless_netmode TEXT, wireless_netname TEXT, wireless_channel TEXT, wireless_broadcast TEXT, wireless_secmode TEXT, wireless_macfilter TEXT, hostname TEXT, wireless_secpass TEXT, qid INT, userstatus YESNO)",
-        "accpoint_macfilter (devname TEXT, clientmacaddr TEXT, permit YESNO, deny YESNO, qid INT, userstatus YESNO)"}
+    Private Shared ReadOnly ApTables() As String = {"pcipv4prop (hostname TEXT, ipadd TEXT, macaddr TEXT, ipautomatic YESNO, submask TEXT)",
+        "pcwirelessconf (hostname TEXT, wirelessmode TEXT, ssid TEXT, channel TEXT, security TEXT, seckey TEXT)", "dhcpserver_tbl (servipadd TEXT)",
+        "dhcp_userlogin (username TEXT, passwd TEXT)", "accpoint_setup_autoconfdhcp (localip_add TEXT)", "accpoint_setup_staticip (localip_add TEXT)",
+        "accpoint_wireless (wireless_conf TEXT)", "accpoint_macfilter (devname TEXT)"}
 
     Public Sub New()
         If con IsNot Nothing Then con.Close()
