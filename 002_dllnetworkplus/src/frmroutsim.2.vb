@@ -351,6 +351,7 @@ Partial Public Class frmroutsim
                 insertinto_routervariablestable()
 
                 delcolumn()
+                current_configfile = filepath
                 openfile(filepath)
                 device_id_populate()
                 fetchthedevusedandind()
