@@ -1,3 +1,4 @@
+<Collection("database")>
 Public Class FlashCardTests
     <Fact>
     Public Sub ShowsTheFlashCardTextAndClearsTheOpenFlagOnClose()
