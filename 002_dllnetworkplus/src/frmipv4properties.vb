@@ -41,6 +41,7 @@ Public Class frmipv4properties
         FormBorderStyle = FormBorderStyle.FixedDialog
         MaximizeBox = False
         MinimizeBox = False
+        StartPosition = FormStartPosition.CenterScreen
         AcceptButton = butsave
         CancelButton = butcancel
     End Sub
