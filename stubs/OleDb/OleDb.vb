@@ -29,7 +29,7 @@ Namespace Global.System.Data.OleDb
             If Not IO.File.Exists(file) AndAlso Not create Then
                 Throw New FileNotFoundException("Could not find file '" & file & "'.", file)
             End If
-            Inner = New SqliteConnection("Data Source=" & file)
+            Inner = New SqliteConnection("Data Source=" & file & ";Journal Mode=WAL")
             Inner.Open()
             Using pragma As New SqliteCommand("PRAGMA journal_mode=WAL; PRAGMA busy_timeout=5000", Inner)
                 pragma.ExecuteNonQuery()
