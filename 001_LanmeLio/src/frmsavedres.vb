@@ -254,7 +254,7 @@ Public Class frmsavedres
 
         End If
         gblnResOpen = True
-        Dim frmGrading As New frmgrade
+        Dim frmGrading As frmgrade = frmgrade
         frmGrading.Show()
         ' This form closes and disposes itself once the grading screen is up. The qid counters and
         ' current question state then start from zero the next time it opens.
@@ -1028,7 +1028,7 @@ Public Class frmsavedres
                     End If
                     dasel.Parameters.AddWithValue("@CandidateName", If(gstrcname, ""))
                     dargsel = dasel.ExecuteReader
-                    dargsel.Read()
+                    For intr As Integer = 0 To i : dargsel.Read() : Next
                     strfil = dargsel.Item("FileName")
                     'Get the file name at this row index***************table ResultsBrief
                     Dim strfullFn As String = App_path() & "\results\" & strfil
