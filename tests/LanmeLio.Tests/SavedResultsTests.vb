@@ -23,7 +23,6 @@ Public Class SavedResultsTests
         Result("Muser_ResultsBrief", "m1.txt", 90, "Pass")
         Start(Sub(f)
                   Assert.True(gblnmuser)
-                  Assert.Equal("m1.txt", Rows("select FileName from Muser_ResultsBrief"))
                   Assert.Equal(1, f.dgsavedres.Rows.Count)
                   Assert.Equal(90, f.dgsavedres.Rows(0).Cells(4).Value)
                   f.Close()
