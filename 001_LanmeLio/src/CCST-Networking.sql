@@ -1,11 +1,6 @@
 CREATE TABLE advanceopt_det (examnum TEXT, multiuser YESNO, cruserac YESNO, edituserac YESNO, disalmode YESNO, enafinalexam YESNO, disaexamconf YESNO, disaexamresview YESNO, emailrep YESNO, disaexamreview YESNO);
 INSERT INTO advanceopt_det VALUES ('1', 0, 0, 0, 0, 1, 0, 0, 0, 0);
 CREATE TABLE ResultsBrief ([Index] INT, UserName TEXT, CandidateName TEXT, ExamName TEXT, ExDate DATETIME, ExTime DATETIME, Score INT, PassScore INT, MaxScore INT, Percentage INT, Result TEXT, FileName TEXT);
--- access point and DHCP screens
-CREATE TABLE dhcpserver_tbl (servipadd TEXT, servsubmask TEXT, servdefgateway TEXT, startipadd TEXT, endipadd TEXT, subnetmask TEXT, defgateway TEXT, dns1add TEXT, dns2add TEXT, hostname TEXT);
-CREATE TABLE pcipv4prop (hostname TEXT, ipadd TEXT, macaddr TEXT, ipautomatic YESNO);
-CREATE TABLE dhcp_userlogin (username TEXT, passwd TEXT);
--- accpoint tables (same as the exam program's)
 CREATE TABLE Muser_ResultsBrief ([Index] INT, UserName TEXT, CandidateName TEXT, ExamName TEXT, ExDate DATETIME, ExTime DATETIME, Score INT, PassScore INT, MaxScore INT, Percentage INT, Result TEXT, FileName TEXT);
 CREATE TABLE Questions (QId INT);
 CREATE TABLE Answers ([Index] INT, QId INT);
@@ -32,3 +27,7 @@ INSERT INTO tbl_qosprofile VALUES (0, 'silver', 'For Best Effort', 'NA', 0, 0);
 CREATE TABLE tbl_controller_interfacedetails (int_name TEXT, mac_add TEXT, port_num INT, vlan_identifier INT, ip_add TEXT, net_mask TEXT, gateway TEXT, primarydhcpserver TEXT, secdhcpserver TEXT, aclname TEXT, qid INT, userstatus YESNO, Anscor YESNO);
 CREATE TABLE tbl_radiusauthentication (serv_index INT, server_address TEXT, sharedsecretformat TEXT, sharedscrettext TEXT, keywrap YESNO, portnum INT, serverstatus YESNO, supportrfc YESNO, servertimeout INT, networkuser YESNO, Management YESNO, ipsec YESNO, qid INT, userstatus YESNO, AnsCor YESNO);
 CREATE TABLE tbl_wirelesscontroller_qusans (qid INT, tblname TEXT, fieldtype TEXT, userans TEXT);
+-- access point and DHCP screens
+CREATE TABLE dhcpserver_tbl (servipadd TEXT, servsubmask TEXT, servdefgateway TEXT, startipadd TEXT, endipadd TEXT, subnetmask TEXT, defgateway TEXT, dns1add TEXT, dns2add TEXT, hostname TEXT);
+CREATE TABLE pcipv4prop (hostname TEXT, ipadd TEXT, macaddr TEXT, ipautomatic YESNO);
+CREATE TABLE dhcp_userlogin (username TEXT, passwd TEXT);

@@ -31,9 +31,6 @@ Namespace Global.System.Data.OleDb
             End If
             Inner = New SqliteConnection("Data Source=" & file & ";Journal Mode=WAL")
             Inner.Open()
-            Using pragma As New SqliteCommand("PRAGMA journal_mode=WAL; PRAGMA busy_timeout=5000", Inner)
-                pragma.ExecuteNonQuery()
-            End Using
             If create Then
                 Using cmd As New SqliteCommand(IO.File.ReadAllText(script), Inner)
                     cmd.ExecuteNonQuery()
