@@ -1,4 +1,3 @@
-<Collection("database")>
 Public Class FlashCardTests
     <Fact>
     Public Sub ShowsTheFlashCardTextAndClearsTheOpenFlagOnClose()

@@ -6,12 +6,6 @@ Imports System.IO
 ''' </summary>
 <Collection("database")>
 Public Class LabLoadTests
-    ' The tables of the access point and DHCP screens (another issue's), as the loaders fill them.
-    Private Shared ReadOnly ApTables() As String = {"pcipv4prop (hostname TEXT, ipadd TEXT, macaddr TEXT, ipautomatic YESNO, submask TEXT)",
-        "pcwirelessconf (hostname TEXT, wirelessmode TEXT, ssid TEXT, channel TEXT, security TEXT, seckey TEXT)", "dhcpserver_tbl (servipadd TEXT)",
-        "dhcp_userlogin (username TEXT, passwd TEXT)", "accpoint_setup_autoconfdhcp (localip_add TEXT)", "accpoint_setup_staticip (localip_add TEXT)",
-        "accpoint_wireless (wireless_conf TEXT)", "accpoint_macfilter (devname TEXT)"}
-
     Public Sub New()
         If con IsNot Nothing Then con.Close()
         For Each f In {"", "-wal", "-shm"}
@@ -19,9 +13,6 @@ Public Class LabLoadTests
         Next
         con = New System.Data.OleDb.OleDbConnection("provider=microsoft.jet.oledb.4.0;Data Source=" & App_path() & "\CCST-Networking.mdb")
         con.Open()
-        For Each t In ApTables
-            Sql("CREATE TABLE IF NOT EXISTS " & t)
-        Next
         While Application.OpenForms.Count > 0
             Application.OpenForms(0).Dispose()
         End While
