@@ -29,7 +29,7 @@ CREATE TABLE tbl_radiusauthentication (serv_index INT, server_address TEXT, shar
 CREATE TABLE tbl_wirelesscontroller_qusans (qid INT, tblname TEXT, fieldtype TEXT, userans TEXT);
 -- access point and DHCP screens
 CREATE TABLE dhcpserver_tbl (servipadd TEXT, servsubmask TEXT, servdefgateway TEXT, startipadd TEXT, endipadd TEXT, subnetmask TEXT, defgateway TEXT, dns1add TEXT, dns2add TEXT, hostname TEXT);
-CREATE TABLE pcipv4prop (hostname TEXT, ipadd TEXT, macaddr TEXT, ipautomatic YESNO);
+CREATE TABLE pcipv4prop (hostname TEXT, ipadd TEXT, macaddr TEXT, ipautomatic YESNO, submask TEXT);
 CREATE TABLE dhcp_userlogin (username TEXT, passwd TEXT);
 -- router simulator: lab tables (issue 6)
 CREATE TABLE routervariables (Config_Variable TEXT);
@@ -83,5 +83,4 @@ CREATE TABLE stp_info (dev_name TEXT, vlan_num INT, root_priority INT, root_mac 
 CREATE TABLE stp_portinfo (dev_name TEXT, int_name TEXT, port_role TEXT, port_state TEXT);
 CREATE TABLE redist_tbl (dev_name TEXT, to_protocol TEXT, from_protocol TEXT, metric TEXT);
 CREATE TABLE rout_map_tbl (dev_name TEXT, map_name TEXT, map_action TEXT, seq_num INT);
-ALTER TABLE pcipv4prop ADD COLUMN submask TEXT;
 CREATE TABLE pcwirelessconf (hostname TEXT, wirelessmode TEXT, ssid TEXT, channel TEXT, security TEXT, seckey TEXT);
