@@ -8,6 +8,36 @@ INSERT INTO simulator1qus VALUES (2, 'Put the access point''s wireless network o
 INSERT INTO simulator1qus VALUES (3, 'Give the access point the static address 192.168.1.1 with mask 255.255.255.0, then Save & Exit.', 'lab1.exp', '192.168.1.1#255.255.255.0', 'NA', '', 'NA', 'accstaticip', 'staticip');
 INSERT INTO simulator1qus VALUES (4, 'Join the laptop to the wireless network office, then Save & Exit.', 'lab1.exp', 'office', 'NA', '', 'NA', 'pcwireless', 'ssid');
 INSERT INTO simulator1qus VALUES (5, 'Set the access point''s local address to 192.168.1.1 with mask 255.255.255.0, then Save & Exit.', 'lab1.exp', '192.168.1.1255.255.255.0', 'NA', '', 'NA', 'NA', 'NA');
+CREATE TABLE Muser_ResultsBrief ([Index] INT, UserName TEXT, CandidateName TEXT, ExamName TEXT, ExDate DATETIME, ExTime DATETIME, Score INT, PassScore INT, MaxScore INT, Percentage INT, Result TEXT, FileName TEXT);
+CREATE TABLE Questions (QId INT);
+CREATE TABLE Answers ([Index] INT, QId INT);
+CREATE TABLE QuestIds ([Index] INT, QId INT);
+CREATE TABLE AnsIds ([Index] INT, AnsId INT, Qid INT);
+CREATE TABLE AnsSelected (QId INT, Answer INT);
+CREATE TABLE User_Notes (notesfor_ques TEXT, Qid INT);
+CREATE TABLE Testlet_ScAns (Qid INT, SubQid INT, AnsId INT, AnsSel INT);
+CREATE TABLE Simlet_Ans (Qid INT, SubQid INT, AnsId INT, AnsSel INT);
+CREATE TABLE Simulator_Commands (QId INT, [Index] INT, CmdTyped YESNO);
+CREATE TABLE DragNDrop (Qid INT, AnsSrno INT, AnsSel INT, AnsRand INT);
+CREATE TABLE DragDropType1 (Qid INT, AnsSrNo INT, AnsSel INT, AnsRnd INT);
+CREATE TABLE DragNDrop1 (Qid INT, AnsInd INT, AnsSel TEXT);
+CREATE TABLE accpoint_setup_autoconfdhcp (localip_add TEXT, local_subnetmask TEXT, dhcp_startadd TEXT, max_dhcpusers INT, client_leasetime INT, staticdns1 TEXT, staticdns2 TEXT, hostname TEXT, interfacetype TEXT, dhcpmacadd TEXT, router_macadd TEXT, router_name TEXT, host_name TEXT, domain_name TEXT, userstatus YESNO);
+CREATE TABLE accpoint_setup_staticip (localip_add TEXT, local_subnetmask TEXT, def_gateway TEXT, dhcp_startadd TEXT, max_dhcpusers INT, client_leasetime INT, staticdns1 TEXT, staticdns2 TEXT, hostname TEXT, interfacetype TEXT, dhcpmacadd TEXT, router_macadd TEXT, router_name TEXT, host_name TEXT, domain_name TEXT, userstatus YESNO);
+CREATE TABLE accpoint_wireless (wireless_conf TEXT, wireless_netmode TEXT, wireless_netname TEXT, wireless_channel TEXT, wireless_broadcast TEXT, wireless_secmode TEXT, wireless_macfilter TEXT, hostname TEXT, wireless_secpass TEXT, qid INT, userstatus YESNO);
+CREATE TABLE accpoint_macfilter (devname TEXT, clientmacaddr TEXT, permit YESNO, deny YESNO, qid INT, userstatus YESNO);
+CREATE TABLE tbl_wlans (wlantype TEXT, wlanprofname TEXT, wlanSSID TEXT, wlanid INT, wlanstatus YESNO, radiopolicy TEXT, interfacegroup TEXT, mcastvlanfeature YESNO, broadcastssid YESNO, layer2security TEXT, macfiltering YESNO, wpapolicy YESNO, wpa2policy YESNO, wpa2encryption TEXT, authkeymgmt TEXT, pskformat TEXT, pskvalue TEXT, qosvalue TEXT, WMMpolicy TEXT, apcac YESNO, clientcac YESNO, maxallowclient INT, qid INT, userstatus YESNO, Anscor YESNO);
+CREATE TABLE tbl_qosprofile (qid INT, qos_profname TEXT, qos_description TEXT, qos_prottype TEXT, userstatus YESNO, AnsCor YESNO);
+INSERT INTO tbl_qosprofile VALUES (0, 'bronze', 'For Background', 'NA', 0, 0);
+INSERT INTO tbl_qosprofile VALUES (0, 'gold', 'For Video Applications', 'NA', 0, 0);
+INSERT INTO tbl_qosprofile VALUES (0, 'platinum', 'For Voice Applications', 'NA', 0, 0);
+INSERT INTO tbl_qosprofile VALUES (0, 'silver', 'For Best Effort', 'NA', 0, 0);
+CREATE TABLE tbl_controller_interfacedetails (int_name TEXT, mac_add TEXT, port_num INT, vlan_identifier INT, ip_add TEXT, net_mask TEXT, gateway TEXT, primarydhcpserver TEXT, secdhcpserver TEXT, aclname TEXT, qid INT, userstatus YESNO, Anscor YESNO);
+CREATE TABLE tbl_radiusauthentication (serv_index INT, server_address TEXT, sharedsecretformat TEXT, sharedscrettext TEXT, keywrap YESNO, portnum INT, serverstatus YESNO, supportrfc YESNO, servertimeout INT, networkuser YESNO, Management YESNO, ipsec YESNO, qid INT, userstatus YESNO, AnsCor YESNO);
+CREATE TABLE tbl_wirelesscontroller_qusans (qid INT, tblname TEXT, fieldtype TEXT, userans TEXT);
+-- access point and DHCP screens
+CREATE TABLE dhcpserver_tbl (servipadd TEXT, servsubmask TEXT, servdefgateway TEXT, startipadd TEXT, endipadd TEXT, subnetmask TEXT, defgateway TEXT, dns1add TEXT, dns2add TEXT, hostname TEXT);
+CREATE TABLE pcipv4prop (hostname TEXT, ipadd TEXT, macaddr TEXT, ipautomatic YESNO, submask TEXT);
+CREATE TABLE dhcp_userlogin (username TEXT, passwd TEXT);
 -- router simulator: lab tables (issue 6)
 CREATE TABLE routervariables (Config_Variable TEXT);
 CREATE TABLE config_template (Config_Variable TEXT);
@@ -60,3 +90,4 @@ CREATE TABLE stp_info (dev_name TEXT, vlan_num INT, root_priority INT, root_mac 
 CREATE TABLE stp_portinfo (dev_name TEXT, int_name TEXT, port_role TEXT, port_state TEXT);
 CREATE TABLE redist_tbl (dev_name TEXT, to_protocol TEXT, from_protocol TEXT, metric TEXT);
 CREATE TABLE rout_map_tbl (dev_name TEXT, map_name TEXT, map_action TEXT, seq_num INT);
+CREATE TABLE pcwirelessconf (hostname TEXT, wirelessmode TEXT, ssid TEXT, channel TEXT, security TEXT, seckey TEXT);
