@@ -6,16 +6,6 @@ Imports System.IO
 ''' </summary>
 <Collection("database")>
 Public Class SaveAnswerTests
-    ' The tables of the access point and DHCP screens (other issues'), as the loaders fill them.
-    Private Shared ReadOnly ApTables() As String = {
-        "pcipv4prop (hostname TEXT, ipadd TEXT, macaddr TEXT, ipautomatic YESNO, submask TEXT)",
-        "pcwirelessconf (hostname TEXT, wirelessmode TEXT, ssid TEXT, channel TEXT, security TEXT, seckey TEXT)",
-        "dhcpserver_tbl (servipadd TEXT, servsubmask TEXT, servdefgateway TEXT, startipadd TEXT, endipadd TEXT, subnetmask TEXT, defgateway TEXT, dns1add TEXT, dns2add TEXT, hostname TEXT)",
-        "dhcp_userlogin (username TEXT, passwd TEXT)",
-        "accpoint_setup_autoconfdhcp (localip_add TEXT, local_subnetmask TEXT, dhcp_startadd TEXT, max_dhcpusers INT, client_leasetime INT, staticdns1 TEXT, staticdns2 TEXT, hostname TEXT, interfacetype TEXT, dhcpmacadd TEXT, router_macadd TEXT, router_name TEXT, host_name TEXT, domain_name TEXT, userstatus YESNO)",
-        "accpoint_setup_staticip (localip_add TEXT, local_subnetmask TEXT, def_gateway TEXT, dhcp_startadd TEXT, max_dhcpusers INT, client_leasetime INT, staticdns1 TEXT, staticdns2 TEXT, hostname TEXT, interfacetype TEXT, dhcpmacadd TEXT, router_macadd TEXT, router_name TEXT, host_name TEXT, domain_name TEXT, userstatus YESNO)",
-        "accpoint_wireless (wireless_conf TEXT, wireless_netmode TEXT, wireless_netname TEXT, wireless_channel TEXT, wireless_broadcast TEXT, wireless_secmode TEXT, wireless_macfilter TEXT, hostname TEXT, wireless_secpass TEXT, qid INT, userstatus YESNO)",
-        "accpoint_macfilter (devname TEXT, clientmacaddr TEXT, permit YESNO, deny YESNO, qid INT, userstatus YESNO)"}
     Private Shared ReadOnly Saved As String = App_path() & "/Simures/lab1.con"
 
     Public Sub New()
@@ -26,9 +16,6 @@ Public Class SaveAnswerTests
         File.Delete(Saved)
         con = New System.Data.OleDb.OleDbConnection("provider=microsoft.jet.oledb.4.0;Data Source=" & App_path() & "\CCST-Networking.mdb")
         con.Open()
-        For Each t In ApTables
-            Sql("CREATE TABLE IF NOT EXISTS " & t)
-        Next
         While Application.OpenForms.Count > 0
             Application.OpenForms(0).Dispose()
         End While
@@ -103,6 +90,14 @@ Public Class SaveAnswerTests
         Dim f = ShowLab("lab1.exp", 1)
         Sql("update accpoint_wireless set wireless_netname = 'office'")
         Sql("update pcwirelessconf set ssid = 'office'")
+        ' A row of 1s in each table that the lab leaves empty, so that every section is written and read.
+        For Each t In Split("vlan_info mac_addr port_security frame_map int_device int_det ospf_dev ospf_ip eigrp_dev eigrp_ip nat_dev nat_inout access_list " & _
+                            "Ext_Aclist IPV_Info dhcp_info_tbl redist_tbl devicenames eigrp_asnum dev_conntype nat_pool accpoint_setup_staticip accpoint_macfilter")
+            Dim dr = New System.Data.OleDb.OleDbCommand("select * from " & t, con).ExecuteReader()
+            Dim n As Integer = dr.FieldCount
+            dr.Close()
+            Sql("insert into " & t & " values (" & Mid(Replace(Space(n), " ", ",'1'"), 2) & ")")
+        Next
         f.butsave.PerformClick()
         Assert.False(f.Visible)
         Assert.Equal("yes lab1.con", Sql("select userans || ' ' || resfilename from simulator1qus where qid = 1"))
