@@ -1,13 +1,6 @@
 CREATE TABLE advanceopt_det (examnum TEXT, multiuser YESNO, cruserac YESNO, edituserac YESNO, disalmode YESNO, enafinalexam YESNO, disaexamconf YESNO, disaexamresview YESNO, emailrep YESNO, disaexamreview YESNO);
 INSERT INTO advanceopt_det VALUES ('1', 0, 0, 0, 0, 1, 0, 0, 0, 0);
 CREATE TABLE ResultsBrief ([Index] INT, UserName TEXT, CandidateName TEXT, ExamName TEXT, ExDate DATETIME, ExTime DATETIME, Score INT, PassScore INT, MaxScore INT, Percentage INT, Result TEXT, FileName TEXT);
--- router simulator: questions (issue 9)
-CREATE TABLE simulator1qus (qid INT, question TEXT, labfile TEXT, answer TEXT, userans TEXT, flashcard TEXT, resfilename TEXT, anstype TEXT, ansfield TEXT);
-INSERT INTO simulator1qus VALUES (1, 'Give the access point the network name (SSID) office, then Save & Exit.', 'lab1.exp', 'office', 'NA', 'An access point joins wireless clients to the wired network under its network name (SSID).', 'NA', 'accwireless', 'ssidname');
-INSERT INTO simulator1qus VALUES (2, 'Put the access point''s wireless network on channel 11, then Save & Exit.', 'lab1.exp', '11- 2.462GHz', 'NA', 'Channels 1, 6 and 11 do not overlap.', 'NA', 'accwireless', 'channel');
-INSERT INTO simulator1qus VALUES (3, 'Give the access point the static address 192.168.1.1 with mask 255.255.255.0, then Save & Exit.', 'lab1.exp', '192.168.1.1#255.255.255.0', 'NA', '', 'NA', 'accstaticip', 'staticip');
-INSERT INTO simulator1qus VALUES (4, 'Join the laptop to the wireless network office, then Save & Exit.', 'lab1.exp', 'office', 'NA', '', 'NA', 'pcwireless', 'ssid');
-INSERT INTO simulator1qus VALUES (5, 'Set the access point''s local address to 192.168.1.1 with mask 255.255.255.0, then Save & Exit.', 'lab1.exp', '192.168.1.1255.255.255.0', 'NA', '', 'NA', 'NA', 'NA');
 CREATE TABLE Muser_ResultsBrief ([Index] INT, UserName TEXT, CandidateName TEXT, ExamName TEXT, ExDate DATETIME, ExTime DATETIME, Score INT, PassScore INT, MaxScore INT, Percentage INT, Result TEXT, FileName TEXT);
 CREATE TABLE Questions (QId INT);
 CREATE TABLE Answers ([Index] INT, QId INT);
@@ -91,3 +84,10 @@ CREATE TABLE stp_portinfo (dev_name TEXT, int_name TEXT, port_role TEXT, port_st
 CREATE TABLE redist_tbl (dev_name TEXT, to_protocol TEXT, from_protocol TEXT, metric TEXT);
 CREATE TABLE rout_map_tbl (dev_name TEXT, map_name TEXT, map_action TEXT, seq_num INT);
 CREATE TABLE pcwirelessconf (hostname TEXT, wirelessmode TEXT, ssid TEXT, channel TEXT, security TEXT, seckey TEXT);
+-- router simulator: questions (issue 9)
+CREATE TABLE simulator1qus (qid INT, question TEXT, labfile TEXT, answer TEXT, userans TEXT, flashcard TEXT, resfilename TEXT, anstype TEXT, ansfield TEXT);
+INSERT INTO simulator1qus VALUES (1, 'Give the access point the network name (SSID) office, then Save & Exit.', 'lab1.exp', 'office', 'NA', 'An access point joins wireless clients to the wired network under its network name (SSID).', 'NA', 'accwireless', 'ssidname');
+INSERT INTO simulator1qus VALUES (2, 'Put the access point''s wireless network on channel 11, then Save & Exit.', 'lab1.exp', '11- 2.462GHz', 'NA', 'Channels 1, 6 and 11 do not overlap.', 'NA', 'accwireless', 'channel');
+INSERT INTO simulator1qus VALUES (3, 'Give the access point the static address 192.168.1.1 with mask 255.255.255.0, then Save & Exit.', 'lab1.exp', '192.168.1.1#255.255.255.0', 'NA', '', 'NA', 'accstaticip', 'staticip');
+INSERT INTO simulator1qus VALUES (4, 'Join the laptop to the wireless network office, then Save & Exit.', 'lab1.exp', 'office', 'NA', '', 'NA', 'pcwireless', 'ssid');
+INSERT INTO simulator1qus VALUES (5, 'Set the access point''s local address to 192.168.1.1 with mask 255.255.255.0, then Save & Exit.', 'lab1.exp', '192.168.1.1255.255.255.0', 'NA', '', 'NA', 'NA', 'NA');
