@@ -85,9 +85,11 @@ Partial Public Class frmroutsim
         Dim dr As OleDbDataReader
         Dim hits As Integer = 0
         Dim exact As Boolean = False
-        Dim rowcmd As String
-        Dim sql As String
-        Dim row As New Collection
+        Dim rowcmd, sql As String
+        Dim name As String = ""
+        Dim pmt As String = ""
+        Dim ind As Integer
+        Dim nxt, status As Boolean
 
         If lvl = 0 Then
             sql = "SELECT * From tblsublabcmds WHERE commandprompt = ? and ref = ? and command like ? order by command"
@@ -105,20 +107,21 @@ Partial Public Class frmroutsim
             End If
             cmd.Parameters.AddWithValue("?", pattern)
             dr = cmd.ExecuteReader
+            exact = False
             While Not exact AndAlso dr.Read
                 rowcmd = dr(If(lvl = 0, 3, 1))
                 If pattern = "<%" Then
                     ' The first <...> row that the word fits takes it.
-                    If hits = 0 AndAlso syntaxtblecheck(rowcmd, word) Then
-                        hits = 1 : exact = True
-                        row.Add(word) : row.Add(dr(0)) : row.Add(dr(If(lvl = 0, 13, 7))) : row.Add(dr(If(lvl = 0, 4, 3)) & "") : row.Add(dr(5))
-                    End If
-                ElseIf Strings.Left(rowcmd, 1) <> "<" And rowcmd <> "end_cmd" Then
+                    exact = syntaxtblecheck(rowcmd, word)
+                    rowcmd = word
+                Else
                     ' A unique prefix expands; of several, an exactly typed word wins.
                     exact = (StrComp(rowcmd, word, CompareMethod.Text) = 0)
+                End If
+                If (exact Or pattern <> "<%") And Strings.Left(rowcmd, 1) <> "<" And rowcmd <> "end_cmd" Then
                     If hits = 0 Or exact Then
-                        row = New Collection
-                        row.Add(rowcmd) : row.Add(dr(0)) : row.Add(dr(If(lvl = 0, 13, 7))) : row.Add(dr(If(lvl = 0, 4, 3)) & "") : row.Add(dr(5))
+                        name = rowcmd : ind = dr(0) : nxt = dr(If(lvl = 0, 13, 7)) : pmt = dr(If(lvl = 0, 4, 3)) & ""
+                        If lvl = 0 Then status = dr(5)
                     End If
                     hits = hits + 1
                 End If
@@ -131,15 +134,15 @@ Partial Public Class frmroutsim
         ElseIf hits > 1 And Not exact Then
             Return 2
         End If
-        scmds(lvl) = row(1)
-        parent = row(2)
-        more = row(3)
-        If row(4) <> "" Then
-            nextpmt = row(4)
+        scmds(lvl) = name
+        parent = ind
+        more = nxt
+        If pmt <> "" Then
+            nextpmt = pmt
         End If
         ' Level 0 column 5 is the command's enabled flag.
         If lvl = 0 Then
-            cmdstatus = row(5)
+            cmdstatus = status
         End If
         Return 1
     End Function

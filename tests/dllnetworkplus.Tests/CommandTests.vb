@@ -130,6 +130,7 @@ Public Class CommandTests
     <Fact>
     Public Sub CopyRunningConfigToTheWorkstation()
         AtPrompt("#")
+        Assert.Equal("startup-config is not present" & vbCrLf & "Router1#", Enter("show startup-config"))
         Enter("ping 192.168.1.10")
         Assert.Equal("Enter host address:", Enter("copy running-config tftp"))
         Assert.Equal("Enter Destination filename:", Enter("192.168.1.10"))
