@@ -160,8 +160,10 @@ Partial Public Class frmroutsim
         End If
         Select Case scmds(0)
             Case "enable"
-                ' With an enable password the prompt changes once subpasswdcheck accepts it.
+                ' With an enable or secret password the prompt changes once subpasswdcheck accepts
+                ' it; the secret, read last, wins as at the start.
                 proctoset_enablepass()
+                proctoset_secretpass()
                 If userpass Then
                     prompt = ">"
                 End If

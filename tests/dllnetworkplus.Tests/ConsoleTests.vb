@@ -24,7 +24,6 @@ Public Class ConsoleTests
         Next
         con = New System.Data.OleDb.OleDbConnection("provider=microsoft.jet.oledb.4.0;Data Source=" & App_path() & "\CCST-Networking.mdb")
         con.Open()
-        Sql("CREATE TABLE IF NOT EXISTS pcwirelessconf (hostname TEXT, wirelessmode TEXT, ssid TEXT, channel TEXT, security TEXT, seckey TEXT)")
         While Application.OpenForms.Count > 0
             Application.OpenForms(0).Dispose()
         End While
@@ -178,8 +177,11 @@ Public Class ConsoleTests
     <Fact>
     Public Sub TheSecretPasswordTakesThePlaceOfTheEnablePassword()
         Sql("UPDATE routervariables SET R1 = 'sesame' WHERE Config_Variable = 'secret_password'")
-        Keys("{ENTER}")
-        Assert.Equal("sesame", GetType(frmroutsim).GetField("uerrpassword", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
+        Login()
+        Keys("enable", "{ENTER}", "class", "{ENTER}")
+        Ends("wrong Password", "password:", "")
+        Keys("sesame", "{ENTER}")
+        Ends("Router1#", "")
     End Sub
 
     <Fact>
