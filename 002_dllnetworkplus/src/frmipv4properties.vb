@@ -1,5 +1,3 @@
-Imports System.Data.OleDb
-
 ''' <summary>
 ''' The IPv4 properties of the chosen PC (deviceused): an address obtained automatically (DHCP)
 ''' or a fixed address with its mask, kept in the device's pcipv4prop row ("UA" = none yet);

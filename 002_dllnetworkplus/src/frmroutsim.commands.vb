@@ -1,5 +1,3 @@
-Imports System.Data.OleDb
-
 ' The command interpreter: commandcheck1 and the PC commands' output.
 Partial Public Class frmroutsim
 

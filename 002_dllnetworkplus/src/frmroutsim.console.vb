@@ -1,4 +1,3 @@
-Imports System.Data.OleDb
 ''' <summary>
 ''' The console's keys, help lists, completion and layer 2 checks (issue 7).
 ''' </summary>

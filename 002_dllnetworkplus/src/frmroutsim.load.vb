@@ -1,6 +1,3 @@
-Imports System.Data.OleDb
-Imports System.IO
-
 ''' <summary>
 ''' Loading a lab file (.exp) or a saved configuration (.con) into the lab's tables. Each loader
 ''' opens the file again and looks for its own section header, so sections may come in any order.

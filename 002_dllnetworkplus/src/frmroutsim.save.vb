@@ -1,6 +1,3 @@
-Imports System.Data.OleDb
-Imports System.IO
-
 ' The window's own buttons: Save & Exit, Reset, Cancel & Exit and Show Answer, and the writers of
 ' the .con sections that the saved-configuration loaders read and frmroutsim.12.vb does not write.
 Partial Public Class frmroutsim

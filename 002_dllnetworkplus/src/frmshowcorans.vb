@@ -1,5 +1,3 @@
-Imports System.Data.OleDb
-
 ''' <summary>
 ''' The expected answer of question gcurqid (simulator1qus column 3), on top as the flash card is.
 ''' </summary>

@@ -1,7 +1,3 @@
-Imports System.Data.OleDb
-Imports System.IO
-Imports System.Reflection
-
 ' The command interpreter (issue 8) on the shipped lab, driven as Enter drives it: a line typed
 ' after the prompt, then procfor_keyasci13.
 <Collection("database")>

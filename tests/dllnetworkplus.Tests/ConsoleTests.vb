@@ -1,7 +1,3 @@
-Imports System.IO
-Imports System.Reflection
-Imports System.Runtime.InteropServices
-
 ''' <summary>
 ''' The router simulator's console on the shipped lab, typed into through its key events.
 ''' </summary>

@@ -1,5 +1,3 @@
-Imports System.IO
-
 ''' <summary>
 ''' Loading a lab (.exp) or a saved configuration (.con), the device list, the diagram and the
 ''' PC's IPv4 dialog.

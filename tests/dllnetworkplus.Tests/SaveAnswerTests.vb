@@ -1,5 +1,3 @@
-Imports System.IO
-
 ''' <summary>
 ''' The router simulator's Save &amp; Exit (the saved .con and the answer checks), Reset,
 ''' Cancel &amp; Exit, Show Answer and the flash card.
