@@ -6,10 +6,7 @@
 ''' </summary>
 Public Class AccessPointTests
     Shared Sub New()
-        Dim dir As String = Path.GetDirectoryName(GetType(AccessPointTests).Assembly.Location)
-        File.Delete(Path.Combine(dir, "CCST-Networking.mdb"))
-        con = New OleDbConnection("provider=microsoft.jet.oledb.4.0;Data Source=" & dir & "\CCST-Networking.mdb")
-        con.Open()
+        FreshDatabase()
     End Sub
 
     Private Shared Sub Exec(sql As String, ParamArray values() As Object)

@@ -5,13 +5,7 @@ Public Class CommandTests
     Private ReadOnly frm As frmroutsim
 
     Public Sub New()
-        If con IsNot Nothing Then con.Close()
-        For Each f As String In {"", "-wal", "-shm"}
-            File.Delete(App_path() & "/CCST-Networking.mdb" & f)
-        Next
-        con = New OleDbConnection("provider=microsoft.jet.oledb.4.0;Data Source=" & App_path() & "\CCST-Networking.mdb")
-        con.Open()
-        Call New OleDbCommand("CREATE TABLE IF NOT EXISTS pcwirelessconf (hostname TEXT, wirelessmode TEXT, ssid TEXT, channel TEXT, security TEXT, seckey TEXT)", con).ExecuteNonQuery()
+        FreshDatabase()
         ' The shipped lab: R1 (Router1, console password cisco, enable password class) with
         ' FastEthernet0/0 192.168.1.1 down and FastEthernet0/1, the PC WS1 (PC1) 192.168.1.10.
         expfilepath = "lab1.exp"

@@ -14,15 +14,7 @@ Public Class ConsoleTests
     Private ReadOnly f As frmroutsim
 
     Public Sub New()
-        If con IsNot Nothing Then con.Close()
-        For Each s In {"", "-wal", "-shm"}
-            File.Delete(App_path() & "/CCST-Networking.mdb" & s)
-        Next
-        con = New System.Data.OleDb.OleDbConnection("provider=microsoft.jet.oledb.4.0;Data Source=" & App_path() & "\CCST-Networking.mdb")
-        con.Open()
-        While Application.OpenForms.Count > 0
-            Application.OpenForms(0).Dispose()
-        End While
+        FreshDatabase()
         expfilepath = "lab1.exp"
         gblnuserres = False
         gintfontsize = 10
@@ -46,12 +38,6 @@ Public Class ConsoleTests
         XChangeProperty(d, x11.GetField("RootWindow", sf).GetValue(Nothing), x11.GetField("_NET_ACTIVE_WINDOW", sf).GetValue(Nothing), New IntPtr(33), 32, 0, {whole}, 1)
         XFlush(d)
     End Sub
-
-    Private Shared Function Sql(q As String) As Object
-        Dim dr = New System.Data.OleDb.OleDbCommand(q, con).ExecuteReader()
-        Sql = If(dr.Read(), dr(0), Nothing)
-        dr.Close()
-    End Function
 
     Private Shared Sub Pump()
         For i = 1 To 6

@@ -5,27 +5,9 @@
 <Collection("database")>
 Public Class LabLoadTests
     Public Sub New()
-        If con IsNot Nothing Then con.Close()
-        For Each f In {"", "-wal", "-shm"}
-            File.Delete(App_path() & "/CCST-Networking.mdb" & f)
-        Next
-        con = New System.Data.OleDb.OleDbConnection("provider=microsoft.jet.oledb.4.0;Data Source=" & App_path() & "\CCST-Networking.mdb")
-        con.Open()
-        While Application.OpenForms.Count > 0
-            Application.OpenForms(0).Dispose()
-        End While
+        FreshDatabase()
         blncheckforms = False
     End Sub
-
-    ' The first value of the first row (Nothing when there is none).
-    Private Shared Function Sql(q As String) As Object
-        Dim cmd As New System.Data.OleDb.OleDbCommand(q, con)
-        Dim dr = cmd.ExecuteReader()
-        Dim r As Object = Nothing
-        If dr.Read() Then r = dr(0)
-        dr.Close()
-        Return r
-    End Function
 
     Private Shared Function ShowLab(file As String, Optional userres As Boolean = False) As frmroutsim
         expfilepath = file

@@ -7,28 +7,11 @@ Public Class SaveAnswerTests
     Private Shared ReadOnly Saved As String = App_path() & "/Simures/lab1.con"
 
     Public Sub New()
-        If con IsNot Nothing Then con.Close()
-        For Each f In {"", "-wal", "-shm"}
-            File.Delete(App_path() & "/CCST-Networking.mdb" & f)
-        Next
+        FreshDatabase()
         File.Delete(Saved)
-        con = New System.Data.OleDb.OleDbConnection("provider=microsoft.jet.oledb.4.0;Data Source=" & App_path() & "\CCST-Networking.mdb")
-        con.Open()
-        While Application.OpenForms.Count > 0
-            Application.OpenForms(0).Dispose()
-        End While
         blncheckforms = False
         gblnuserres1 = False
     End Sub
-
-    ' The first value of the first row (Nothing when there is none).
-    Private Shared Function Sql(q As String) As Object
-        Dim dr = New System.Data.OleDb.OleDbCommand(q, con).ExecuteReader()
-        Dim r As Object = Nothing
-        If dr.Read() Then r = dr(0)
-        dr.Close()
-        Return r
-    End Function
 
     Private Shared Function ShowLab(file As String, qid As Integer, Optional userres As Boolean = False) As frmroutsim
         expfilepath = file
