@@ -1050,7 +1050,7 @@ Public Class frmsavedres
                         dasel.ExecuteNonQuery()
                     End If
                     'Remove the row from DataGridView
-                    dgsavedres.Rows.Remove(dgsavedres.CurrentRow)
+                    CType(dgsavedres.Rows(i).DataBoundItem, DataRowView).Delete()
 
 
                 End If

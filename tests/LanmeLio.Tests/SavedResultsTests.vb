@@ -123,15 +123,17 @@ Public Class SavedResultsTests
     Public Sub DeleteRemovesTheSelectedResultFromGridTableAndFolder()
         Result("ResultsBrief", "r1.txt", 80, "Pass", "qid:1")
         Result("ResultsBrief", "r2.txt", 40, "Fail", "qid:2")
+        Result("ResultsBrief", "r4.txt", 60, "Fail", "qid:4")
         Dim f As New frmsavedres
         f.Show()
-        f.dgsavedres.CurrentCell = f.dgsavedres.Rows(1).Cells(0)
+        ' A click on the row header selects the row and leaves the first one current.
+        f.dgsavedres.ClearSelection()
         f.dgsavedres.Rows(1).Selected = True
         f.butdelete.PerformClick()
         Assert.Equal("|Do you want to delete a row", Boxes.Single().Substring(Boxes.Single().IndexOf("|")))
-        Assert.Equal(80, f.dgsavedres.Rows.Cast(Of DataGridViewRow).Single().Cells(4).Value)
-        Assert.Equal("r1.txt", Rows("select FileName from ResultsBrief"))
-        Assert.Equal({"r1.txt"}, Directory.GetFiles(Path.Combine(Dir, "results")).Select(Function(p) Path.GetFileName(p)))
+        Assert.Equal({80, 60}, f.dgsavedres.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells(4).Value)))
+        Assert.Equal("r1.txt;r4.txt", Rows("select FileName from ResultsBrief"))
+        Assert.Equal({"r1.txt", "r4.txt"}, Directory.GetFiles(Path.Combine(Dir, "results")).Select(Function(p) Path.GetFileName(p)).OrderBy(Function(n) n))
     End Sub
 
     <Fact>
