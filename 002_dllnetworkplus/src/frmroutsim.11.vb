@@ -88,6 +88,8 @@ Partial Public Class frmroutsim
         ElseIf gblnopenexp = True Then
             devname1 = check_thecoordinatesin_devicenamestable(clickx, clicky)
         End If
+        ' The console takes its queued {END} before a dialog has the focus.
+        SendKeys.Flush()
         proctoopen_devdialog(devname1)
     End Sub
 

@@ -633,6 +633,11 @@ Partial Public Class frmroutsim
         ' own message below.
         If (cmdstatus = True Or ct = True) And incompcmd = False And ambcmd = False Then
             buffer_str = txtconsole.Text
+            ' The first command after choosing a device has no line break after it yet.
+            If dev_select = True Then
+                buffer_str = buffer_str & vbCrLf
+                dev_select = False
+            End If
             If response <> "nill" Then
                 ' response is shown once and then reset to "nill".
                 If _helpDisplayed = True Or ctrlz = True Then

@@ -463,6 +463,8 @@ Partial Public Class frmroutsim
     Private Sub cboDevicelist_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboDevicelist.SelectionChangeCommitted
         dev_sel = cboDevicelist.Text
         proctoseldevandexit()
+        ' The console takes its queued {END} before a dialog has the focus.
+        SendKeys.Flush()
         proctoopen_devdialog(deviceused)
     End Sub
 

@@ -192,8 +192,10 @@ Public Class ConsoleTests
     End Sub
 
     <Fact>
-    Public Sub HelpListsEveryWordThatStartsWithWhatIsTyped()
+    Public Sub ChosenPcAnswersBelowTheCommandAndHelpListsEveryWordThatStartsWithWhatIsTyped()
         UseDevice(2)
+        Keys("ipconfig /all", "{ENTER}")
+        Assert.Contains("PC1:ipconfig /all" & vbCrLf & "Windows IP Configuration", Console())
         Keys("ipconfig /?")
         Ends("", LSet("/all", 40) & "Displays the full configuration information", LSet("/release", 40) & "Releases the IP address of the adapter",
              LSet("/renew", 40) & "Renews the IP address of the adapter", "PC1:ipconfig /", "")
@@ -206,5 +208,14 @@ Public Class ConsoleTests
         Ends("", "Switch1(config)#interface range fastethernet 0/1 - ", LSet("<1-24>", 40) & "Ending interface number", "Switch1(config)#interface range fastethernet 0/1 - ", "")
         Keys("5 ?")
         Ends("", "<carriage return>", "Switch1(config)#interface range fastethernet 0/1 - 5", "")
+    End Sub
+    <Fact>
+    Public Sub ChoosingTheAccessPointOpensItOnItsSavedMask()
+        f.cboDevicelist.SelectedIndex = 4
+        GetType(frmroutsim).GetMethod("cboDevicelist_SelectionChangeCommitted", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.cboDevicelist, EventArgs.Empty})
+        Pump()
+        Dim ap = Application.OpenForms.OfType(Of frmaccesspoint).Single()
+        Assert.Equal("255.255.255.0", ap.cmblocalsubmask.Text)
+        ap.Close()
     End Sub
 End Class
