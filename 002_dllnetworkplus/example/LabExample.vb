@@ -1,12 +1,20 @@
 ''' <summary>
 ''' Hosts the router simulator as the exam screen does: opens the database beside the program,
 ''' sets the caller's values and shows the lab lab1.exp. With the name of a saved configuration
-''' in Simures as argument (e.g. lab1.con), shows that user's result instead.
+''' in Simures as argument (e.g. lab1.con), shows that user's result instead. With the argument
+''' dhcpclients, opens the DHCP client table of the access point AP1 on the database as it is.
 ''' </summary>
 Module LabExample
     Sub Main(ByVal args() As String)
         con = New System.Data.OleDb.OleDbConnection("provider=microsoft.jet.oledb.4.0;Data Source=" & App_path() & "\CCST-Networking.mdb")
         con.Open()
+        If args.Length > 0 AndAlso args(0) = "dhcpclients" Then
+            deviceused = "AP1"
+            blncheckisformopen = True
+            Application.Run(New DhcpClientTableForm)
+            con.Close()
+            Return
+        End If
         expfilepath = "lab1.exp"
         If args.Length > 0 Then
             expfilepath = args(0)

@@ -679,7 +679,7 @@ Partial Public Class frmaccesspoint
     ''' The accepted range is 1 to 254 inclusive. Empty text takes the outer Else and raises no
     ''' message.
     ''' </summary>
-    Private Sub txtmaxdhcpusers_MarginChanged(sender As Object, e As EventArgs) Handles MaxDhcpUsersTextBox.MarginChanged
+    Private Sub txtmaxdhcpusers_Leave(sender As Object, e As EventArgs) Handles MaxDhcpUsersTextBox.Leave
         If Me.MaxDhcpUsersTextBox.Text <> "" Then
             ' Val reads "10.5" as 10.5, which lies inside the range and passes. "0" and "255" are
             ' rejected.

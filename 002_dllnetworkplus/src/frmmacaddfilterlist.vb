@@ -74,6 +74,16 @@ Public Class frmmacaddfilterlist
 
             AddHandler txtmac(i).KeyPress, AddressOf txtmac_KeyPress
         Next
+        ' The device's saved addresses fill the boxes in order; the "NA" fillers stay empty.
+        Dim comm As New OleDbCommand("select clientmacaddr from accpoint_macfilter where devname=? and clientmacaddr<>'NA'", con)
+        comm.Parameters.AddWithValue("@devname", deviceused)
+        Dim myreader As OleDbDataReader = comm.ExecuteReader
+        Dim n As Integer = 0
+        While myreader.Read
+            txtmac(n).Text = myreader.Item(0)
+            n = n + 1
+        End While
+        myreader.Close()
 
     End Sub
 

@@ -116,7 +116,7 @@ Public Class AccessPointTests
     End Sub
 
     <Fact>
-    Public Sub OctetBoxesTakeDigitsMoveOnAndRefuseAbove255()
+    Public Sub OctetBoxesTakeDigitsMoveOnAndRefuseAbove255AndUsersAbove254()
         Dim ap = OpenAp("AP4")
         ap.cmbbasicsetup.SelectedIndex = 1
         Assert.True(Press(ap.txtsetuplocalip1, "a"c))
@@ -139,6 +139,17 @@ Public Class AccessPointTests
         ap.txtsetupgateway2.Text = "300"
         Assert.True(shown)
         Assert.Equal("", ap.txtsetupgateway2.Text)
+        ' The number of DHCP users is checked on leaving its box.
+        shown = False
+        OnDialog(Sub(box)
+                     shown = True
+                     box.Close()
+                 End Sub)
+        ap.MaxDhcpUsersTextBox.Focus()
+        ap.MaxDhcpUsersTextBox.Text = "300"
+        ap.txtclientlease.Focus()
+        Assert.True(shown)
+        Assert.Equal("", ap.MaxDhcpUsersTextBox.Text)
         ap.Close()
     End Sub
 
@@ -169,9 +180,10 @@ Public Class AccessPointTests
         ap.rdomacprevent.Checked = True
         SaveMacList(ap, {"00a0.c914.0003"})
         Assert.Equal("d", wmacpdeny)
+        ' The reopened list shows the saved addresses, so the second one is saved again.
         rows = Row("select clientmacaddr,permit,deny from accpoint_macfilter where devname=?", "AP5")
         Assert.Equal(30, rows.Length)
-        Assert.Equal(New Object() {"00a0.c914.0003", False, True}, rows.Take(3))
+        Assert.Equal(New Object() {"00a0.c914.0003", False, True, "00a0.c914.0002", False, True}, rows.Take(6))
         ap.Close()
     End Sub
 
