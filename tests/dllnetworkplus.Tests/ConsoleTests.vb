@@ -210,12 +210,13 @@ Public Class ConsoleTests
         Ends("", "<carriage return>", "Switch1(config)#interface range fastethernet 0/1 - 5", "")
     End Sub
     <Fact>
-    Public Sub ChoosingTheAccessPointOpensItOnItsSavedMask()
+    Public Sub ChoosingTheAccessPointOpensItOnItsSavedMaskAndChannel()
         f.cboDevicelist.SelectedIndex = 4
         GetType(frmroutsim).GetMethod("cboDevicelist_SelectionChangeCommitted", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.cboDevicelist, EventArgs.Empty})
         Pump()
         Dim ap = Application.OpenForms.OfType(Of frmaccesspoint).Single()
         Assert.Equal("255.255.255.0", ap.cmblocalsubmask.Text)
+        Assert.Equal("6- 2.437GHz", ap.cmbwirelesschannel.Text)
         ap.Close()
     End Sub
 End Class
