@@ -23,6 +23,16 @@ Partial Public Class frmroutsim
         response = "nill" : buffer1 = ""
         ' userpass was set when the device's enable password was read; only enable asks for it.
         userpass = False
+        ' do in a configuration mode runs the words after it as at the # prompt; the prompt stays
+        ' the mode's.
+        If words(0) = "do" And UBound(words) > 0 And prompt <> "#" And prompt <> ">" Then
+            nextpmt = prompt
+            prompt = "#"
+            query_rec = Mid(query_rec, 4)
+            commandcheck1()
+            prompt = nextpmt
+            Exit Sub
+        End If
 
         lvl = 0
         Do While lvl <= UBound(words)

@@ -131,6 +131,10 @@ Public Class CommandTests
         Has("Current Configuration", File.ReadAllText(saved))
         File.Delete(saved)
         Assert.Equal("Enter address of remote host[]:", Enter("copy tftp startup-config"))
+        Enter("192.168.1.10")
+        Has("Accessing tftp://backup_cfg_for_router...", Enter("r1cmdtest"))
+        File.Delete(saved)
+        Has("Current Configuration", Enter("show startup-config"))
     End Sub
 
     <Fact>
@@ -166,5 +170,6 @@ Public Class CommandTests
         Assert.EndsWith("Router1(config)#", Enter("conf t"))
         Assert.Equal("configure", GetF("scmds")(0))
         Assert.Equal("terminal", GetF("scmds")(1))
+        Assert.EndsWith("!" & vbCrLf & "Router1(config)#", Enter("do show running-config"))
     End Sub
 End Class
