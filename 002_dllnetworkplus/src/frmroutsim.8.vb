@@ -272,15 +272,16 @@ Partial Public Class frmroutsim
             device = prevdev
             deviceused = prevdevused
 
-            dev_com = New OleDbCommand("select dev_index from  device where Device_Name = ? ", con)
+            dev_com = New OleDbCommand("select dev_index, Dev_cat from  device where Device_Name = ? ", con)
             dev_com.Parameters.AddWithValue("?", deviceused)
             rs_dev = dev_com.ExecuteReader
 
-            ' If the device is not found, dev_used_ind keeps its old value and the prompt below
-            ' follows it.
+            ' If the device is not found, dev_used_ind and device_cat keep their old values and
+            ' the prompt below follows them.
             If rs_dev.HasRows = True Then
                 rs_dev.Read()
                 dev_used_ind = rs_dev(0)
+                device_cat = rs_dev(1)
             End If
             rs_dev.Close()
 

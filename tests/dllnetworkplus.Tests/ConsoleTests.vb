@@ -140,11 +140,15 @@ Public Class ConsoleTests
 
     <Fact>
     Public Sub CtrlCaretXEndsATelnetSession()
+        Sql("INSERT INTO int_device VALUES (99, 'R1'); INSERT INTO int_det VALUES (99, 'FastEthernet0/0', '10.0.0.1', '255.0.0.0', 99, '', '', 'up', '', '')")
         Enable()
         Keys("telnet 192.168.1.10", "{ENTER}")
         Ends("", "PC1:", "")
         Keys("^+6", "x")
         Ends("", "PC1:", "Router1#", "")
+        ' Back on the router, its configuration has its interfaces.
+        Keys("show running-config", "{ENTER}")
+        Ends("interface FastEthernet0/0", "ip address 10.0.0.1", "mask address 255.0.0.0", "description up", "Router1#", "")
     End Sub
 
     <Fact>
