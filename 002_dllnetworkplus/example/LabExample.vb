@@ -11,6 +11,7 @@ Module LabExample
         If args.Length > 0 Then
             expfilepath = args(0)
             gblnuserres = True
+            gblnuserres1 = True
         End If
         gintfontsize = 10
         gcurqid = 1

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The router simulator's Save &amp; Exit (the saved .con and the answer checks), Reset,
-''' Cancel &amp; Exit, Show Answer and the flash card.
+''' Cancel &amp; Exit, Show Answer, the flash card, and the example's review of a saved result.
 ''' </summary>
 <Collection("database")>
 Public Class SaveAnswerTests
@@ -152,5 +152,24 @@ Public Class SaveAnswerTests
         f.butclose.PerformClick()
         Assert.False(f.Visible)
         Assert.False(File.Exists(Saved))
+    End Sub
+
+    <Fact>
+    Public Sub TheExampleShowsASavedResultForReviewOnly()
+        ShowLab("lab1.exp", 1).butsave.PerformClick()
+        Dim f As frmroutsim = Nothing
+        Dim look As EventHandler = Sub()
+                                       If f Is Nothing Then
+                                           f = Opened(GetType(frmroutsim))
+                                           f.Close()
+                                       End If
+                                   End Sub
+        AddHandler Application.Idle, look
+        Type.GetType("LabExample.LabExample, LabExample").GetMethod("Main").Invoke(Nothing, {New String() {"lab1.con"}})
+        RemoveHandler Application.Idle, look
+        gblnuserres1 = False
+        Assert.False(f.butsave.Enabled)
+        Assert.False(f.butreset.Enabled)
+        Assert.Equal("View Correct Answer", f.butshowans.Text)
     End Sub
 End Class
