@@ -379,8 +379,9 @@ Partial Public Class frmroutsim
         Me.butclose.Anchor = System.Windows.Forms.AnchorStyles.Right
         Me.butclose.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.butclose.Location = New System.Drawing.Point(631, 3)
+        Me.butclose.Margin = New System.Windows.Forms.Padding(3, 2, 3, 3)
         Me.butclose.Name = "butclose"
-        Me.butclose.Size = New System.Drawing.Size(125, 24)
+        Me.butclose.Size = New System.Drawing.Size(125, 25)
         Me.butclose.TabIndex = 5
         Me.butclose.Text = "Cancel && Exit"
         Me.ToolTip1.SetToolTip(Me.butclose, "Any configuration changes will" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "be removed before exiting" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10))
@@ -391,8 +392,9 @@ Partial Public Class frmroutsim
         Me.butsave.Anchor = System.Windows.Forms.AnchorStyles.Right
         Me.butsave.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.butsave.Location = New System.Drawing.Point(469, 3)
+        Me.butsave.Margin = New System.Windows.Forms.Padding(3, 2, 3, 3)
         Me.butsave.Name = "butsave"
-        Me.butsave.Size = New System.Drawing.Size(132, 24)
+        Me.butsave.Size = New System.Drawing.Size(132, 25)
         Me.butsave.TabIndex = 3
         Me.butsave.Text = "Save && Exit"
         Me.ToolTip1.SetToolTip(Me.butsave, "Configuration changes will be" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "saved before exiting" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10))
@@ -403,8 +405,9 @@ Partial Public Class frmroutsim
         Me.butreset.Anchor = System.Windows.Forms.AnchorStyles.Right
         Me.butreset.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.butreset.Location = New System.Drawing.Point(318, 3)
+        Me.butreset.Margin = New System.Windows.Forms.Padding(3, 2, 3, 3)
         Me.butreset.Name = "butreset"
-        Me.butreset.Size = New System.Drawing.Size(132, 24)
+        Me.butreset.Size = New System.Drawing.Size(132, 25)
         Me.butreset.TabIndex = 4
         Me.butreset.Text = "Reset"
         Me.ToolTip1.SetToolTip(Me.butreset, "Resets the configuration to default values")
@@ -415,8 +418,9 @@ Partial Public Class frmroutsim
         Me.butshowans.Anchor = System.Windows.Forms.AnchorStyles.Right
         Me.butshowans.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.butshowans.Location = New System.Drawing.Point(155, 3)
+        Me.butshowans.Margin = New System.Windows.Forms.Padding(3, 2, 3, 3)
         Me.butshowans.Name = "butshowans"
-        Me.butshowans.Size = New System.Drawing.Size(144, 24)
+        Me.butshowans.Size = New System.Drawing.Size(144, 25)
         Me.butshowans.TabIndex = 6
         Me.butshowans.Text = "Show Answer"
         Me.ToolTip1.SetToolTip(Me.butshowans, "Displays correct answer")
@@ -427,8 +431,9 @@ Partial Public Class frmroutsim
         Me.butflashcard.Anchor = System.Windows.Forms.AnchorStyles.Right
         Me.butflashcard.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.butflashcard.Location = New System.Drawing.Point(16, 3)
+        Me.butflashcard.Margin = New System.Windows.Forms.Padding(3, 2, 3, 3)
         Me.butflashcard.Name = "butflashcard"
-        Me.butflashcard.Size = New System.Drawing.Size(132, 24)
+        Me.butflashcard.Size = New System.Drawing.Size(132, 25)
         Me.butflashcard.TabIndex = 11
         Me.butflashcard.Text = "Flash Card"
         Me.ToolTip1.SetToolTip(Me.butflashcard, "Displays Explanation for a question")
