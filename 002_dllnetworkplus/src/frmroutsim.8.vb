@@ -679,10 +679,6 @@ Partial Public Class frmroutsim
                 buffer_str = buffer_str & vbCrLf & buffer1 & _
                     device & prompt
                 buffer1 = ""
-            ElseIf dev_select = True And suspass = False Then
-                buffer_str = buffer_str & buffer1 & vbCrLf & device & prompt
-                dev_select = False
-                buffer1 = ""
 
                 '------CONDITION IF UESR ENTERED INPUT IS TO BE RECIEVED----------
             Else
