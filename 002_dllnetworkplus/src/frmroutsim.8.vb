@@ -486,7 +486,7 @@ Partial Public Class frmroutsim
         Dim buffer_str As String
         buffer_str = ""
 
-        ' In user mode (>) end changes nothing and returns an empty string.
+        ' In user mode (>) end changes no mode: the console gets only a new prompt line.
         If prompt <> ">" Then
             prompt = "#"
             ifacetype = "nill"
@@ -496,6 +496,11 @@ Partial Public Class frmroutsim
             response = "nill"
             int_port = ""
             prot_used = ""
+            buffer_str = functocheckfor_cmdfindtrue()
+        Else
+            cmdfnd = True
+            cmdstatus = True
+            response = "nill"
             buffer_str = functocheckfor_cmdfindtrue()
         End If
         Return buffer_str

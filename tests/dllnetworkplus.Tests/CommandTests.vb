@@ -69,6 +69,8 @@ Public Class CommandTests
         ' The enable password, read at the start, is asked for enable only.
         Invoke("proctoset_enablepass")
         Assert.EndsWith("Router1>", Enter("ping 10.9.9.9"))
+        ' end at > changes nothing: the output stays and a new prompt follows.
+        Assert.Equal("Router1>", Enter("end"))
         Assert.Equal("password:", Enter("enable"))
         Assert.Equal("Router1#", Password("class"))
         Assert.EndsWith(vbCrLf & "Router1(config)#", Enter("configure terminal"))
