@@ -590,6 +590,8 @@ Partial Public Class frmroutsim
             response = "nill"
             Call condforinitmes()
 
+            ' The message is the whole console, as after logout; the display below would empty it.
+            Exit Sub
         End If
 
         Call disprescontintextbox(buffer_str)

@@ -83,6 +83,11 @@ Public Class CommandTests
         Enter("exit")
         Assert.Equal("R2(config-router)#", Enter("router rip"))
         Assert.Equal("rip", GetF("prot_used"))
+        ' exit at > ends the session at the opening message.
+        AtPrompt(">")
+        frm.txtconsole.Text &= "exit" & vbCrLf
+        Invoke("procfor_keyasci13")
+        Assert.Equal("Press ""Enter"" to start", frm.txtconsole.Text)
     End Sub
 
     <Fact>
