@@ -239,6 +239,7 @@ Partial Public Class frmroutsim
                 cmd.Parameters.AddWithValue("@int_name", int_name)
                 cmd.Parameters.AddWithValue("@next_hop_dev", next_hopdev_name)
                 cmd.Parameters.AddWithValue("@next_hop_intname", next_hopint_name)
+                cmd.ExecuteNonQuery()
             End While
             dr1.Close()
         End While
@@ -259,6 +260,7 @@ Partial Public Class frmroutsim
                 cmd.Parameters.AddWithValue("@int_name", int_name)
                 cmd.Parameters.AddWithValue("@next_hop_dev", next_hopdev_name)
                 cmd.Parameters.AddWithValue("@next_hop_intname", next_hopint_name)
+                cmd.ExecuteNonQuery()
             End While
             dr3.Close()
         End While
@@ -323,8 +325,10 @@ Partial Public Class frmroutsim
 
         cmd = New OleDb.OleDbCommand("UPDATE " & eiiptbl & " SET nw_protocol = 'd',ip = 'UA',mask = 'UA',next_hopip = 'UA',next_hopmask = 'UA',nwnum = 'UA',metric = 0,int_status = false,in_acl_num=-1,out_acl_num=-1,nat_outside_int= false ", con)
         cmd.ExecuteNonQuery()
-        cmd = New OleDb.OleDbCommand("UPDATE " & eiiptbl & " SET int_status = true where ref = 4  ")
+        cmd = New OleDb.OleDbCommand("UPDATE " & eiiptbl & " SET int_status = true where ref = 4  ", con)
+        cmd.ExecuteNonQuery()
         cmd = New OleDb.OleDbCommand("DELETE * From " & eiiptbl & " where int_name like '" & c & "' ", con)
+        cmd.ExecuteNonQuery()
 
         ' local_pref goes back to 100, the usual BGP default local preference.
         cmd = New OleDb.OleDbCommand("update " & bgpiptbl & " set nw_protocol = 'd',ip_add = 'UA',mask_add = 'UA',next_hopip = 'UA',next_hopmask = 'UA',as_number=0,metric=0,int_status =false,local_pref=100", con)
