@@ -221,7 +221,7 @@ Partial Public Class frmroutsim
         revcon_rec = query_rec
         routerConfig = functoget_routerconfig()
         Dim WS As String = ""
-        cmd = New OleDbCommand("SELECT [" & rdevtble & "].[dev_name], [" & riptbl & "].[ip] FROM " & rdevtble & " INNER JOIN " & riptbl & " ON [" & rdevtble & "].[dev_no]=[" & riptbl & "].[ref] where [" & rdevtble & "].[dev_name] = 'WS1orPC1' ", con)
+        cmd = New OleDbCommand("SELECT [" & rdevtble & "].[dev_name], [" & riptbl & "].[ip] FROM " & rdevtble & " INNER JOIN " & riptbl & " ON [" & rdevtble & "].[dev_no]=[" & riptbl & "].[ref] where [" & rdevtble & "].[dev_name] = 'WS1' ", con)
         sdr = cmd.ExecuteReader()
         If sdr.HasRows = True Then
             sdr.Read()
@@ -374,6 +374,7 @@ Partial Public Class frmroutsim
         lines = Split(txtconsole.Text, vbCrLf)
         start_linelen = Len(lines(start_buf))
         index_linelen = UBound(lines)
+        end_buf = index_linelen
         end_linelen = Len(device)
         If lines(end_buf) <> "" And Strings.Left(lines(end_buf), end_linelen) = device Then
             revcon_rec_len = Len(lines(end_buf)) - Len(device) - Len(prompt)
@@ -454,6 +455,7 @@ Partial Public Class frmroutsim
         lines = Split(txtconsole.Text, vbCrLf)
         start_linelen = Len(lines(start_buf))
         index_linelen = UBound(lines)
+        end_buf = index_linelen
         end_linelen = Len(device)
         If lines(end_buf) <> "" And Strings.Left(lines(end_buf), end_linelen) = device Then
             revcon_rec_len = Len(lines(end_buf)) - Len(device) - Len(prompt)
