@@ -102,9 +102,8 @@ Partial Public Class frmaccesspoint
             ' Val reads leading digits and yields 0 for non-numeric text. For example, "12ab"
             ' gives 12 and "" gives 0.
             max_dhcpusers = Val(MaxDhcpUsersTextBox.Text)
-            ' This is an implicit String-to-Integer conversion, so the lease box must hold a whole
-            ' number whenever DHCP is enabled. Empty or non-numeric text throws here.
-            cli_leasetime = txtclientlease.Text
+            ' The lease is read the same way, as save_accpointdhcpconf does, so an empty box saves 0.
+            cli_leasetime = Val(txtclientlease.Text)
             dhcp_macadd = "00A0.c914."
             dhcp_macadd = dhcp_macadd & modroutsim.CreateMacAddr()
             ' The router MAC starts equal to the DHCP MAC. It gets its own value only if the local

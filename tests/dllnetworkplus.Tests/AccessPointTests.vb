@@ -201,6 +201,8 @@ Public Class AccessPointTests
         ap.txtssidname.Text = "Lab"
         ap.cmbwirelesschannel.Text = "6- 2.437GHz"
         ap.rdowiremacenable.Checked = True
+        ap.rdodhcpenable.Checked = True
+        ap.txtclientlease.Text = ""
         ap.butwirelesssave.PerformClick()
         Assert.False(blncheckforms)
         Assert.True(ap.IsDisposed)
