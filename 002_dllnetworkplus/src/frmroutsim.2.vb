@@ -466,9 +466,11 @@ Partial Public Class frmroutsim
                     Dim ip1 As String = octet(0)
                     Dim ip2 As String = octet1(0)
 
+                    ' Each later octet is padded to three digits, so the joined numbers order as
+                    ' the addresses do and the highest address is kept.
                     For j = 1 To 3
-                        ip1 = ip1 & octet(j)
-                        ip2 = ip2 & octet1(j)
+                        ip1 = ip1 & octet(j).PadLeft(3, "0"c)
+                        ip2 = ip2 & octet1(j).PadLeft(3, "0"c)
                     Next
                     If CDbl(ip1) < CDbl(ip2) Then
                         str_ipadd = dr2(0)
