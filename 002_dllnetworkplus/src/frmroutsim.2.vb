@@ -440,7 +440,7 @@ Partial Public Class frmroutsim
         Dim dr1, dr2 As OleDbDataReader
         Dim ref As Integer = 0
         Dim str_ipadd As String
-        str_ipadd = ""
+        str_ipadd = "UA"
         cmd = New OleDbCommand("SELECT * from ospf_dev ", con)
         dr1 = cmd.ExecuteReader()
 
@@ -486,8 +486,7 @@ Partial Public Class frmroutsim
             cmd = New OleDbCommand("UPDATE " & osdevtble & " SET  device_id  = ? where dev_no = " & ref & "", con)
             cmd.Parameters.AddWithValue("?", str_ipadd)
             cmd.ExecuteNonQuery()
-            ' After the first device, a device with no ospf_ip rows stores "UA" instead of an
-            ' address.
+            ' A device with no ospf_ip rows stores "UA" instead of an address, the first one too.
             str_ipadd = "UA"
 
         End While
