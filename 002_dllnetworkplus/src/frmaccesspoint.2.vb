@@ -270,7 +270,8 @@ Partial Public Class frmaccesspoint
     Private Sub txtstatic4dns3_TextChanged(sender As Object, e As EventArgs) Handles txtstatic4dns3.TextChanged
         If Len(Me.txtstatic4dns3.Text) >= 3 Then
             If Val(Me.txtstatic4dns3.Text) >= 0 And Val(Me.txtstatic4dns3.Text) <= 255 Then
-                Me.txtstatic3dns3.Focus()
+                ' The third static DNS entry ends at the router name, as the second one does.
+                Me.txtroutername.Focus()
             Else
                 MsgBox("Invalid ip address,please enter the value between 0-255")
                 Me.txtstatic4dns3.Text = ""
