@@ -335,6 +335,7 @@ Partial Public Class frmroutsim
             updtcon = New OleDbConnection("provider=microsoft.jet.oledb.4.0;Data Source=" & App_path() & "\CCST-Networking.mdb;Persist Security Info=True;Jet OLEDB:Database Password=YOUR_DB_PASSWORD")
             updtcon.Open()
         Catch ex As Exception
+            Throw
         End Try
 
         ' Only the resfilename of the row for the current gcurqid changes.
@@ -358,6 +359,7 @@ Partial Public Class frmroutsim
             updtcon = New OleDbConnection("provider=microsoft.jet.oledb.4.0;Data Source=" & App_path() & "\CCST-Networking.mdb;Persist Security Info=True;Jet OLEDB:Database Password=YOUR_DB_PASSWORD")
             updtcon.Open()
         Catch ex As Exception
+            Throw
         End Try
         labpath = labpath + ".con"
         cmd0 = New OleDbCommand("update simulator1qus set resfilename=? where qid=" & gcurqid, updtcon)
