@@ -541,6 +541,7 @@ Partial Public Class frmroutsim
             updtcon = New OleDbConnection("provider=microsoft.jet.oledb.4.0;Data Source=" & App_path() & "\CCST-Networking.mdb;Persist Security Info=True;Jet OLEDB:Database Password=YOUR_DB_PASSWORD")
             updtcon.Open()
         Catch ex As Exception
+            Throw
         End Try
 
         cmd1 = New OleDbCommand("select * from simulator1qus where qid=" & gcurqid, updtcon)
