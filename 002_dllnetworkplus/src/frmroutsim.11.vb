@@ -81,7 +81,9 @@ Partial Public Class frmroutsim
                     proctoseldevandexit()
                     Exit While
                 Else
+                    Dim oldcursor As Cursor = NetworkDiagramPicture.Cursor
                     NetworkDiagramPicture.Cursor = Cursors.Default
+                    If oldcursor IsNot Cursors.Default Then oldcursor.Dispose()
                 End If
             End While
             drnc.Close()
@@ -298,14 +300,19 @@ Partial Public Class frmroutsim
                 Dim ctlhgt As Single = drnc("CtlHeight")
                 Dim ctlwid As Single = drnc("CtlWidth")
                 If clickx >= leftpos And clickx <= leftpos + ctlwid And clicky >= toppos And clicky <= toppos + ctlhgt Then
-                    ' A new Cursor is built from the Hand resource on every move over a device.
+                    ' A new Cursor is built from the Hand resource on every move over a device, and
+                    ' the hand it replaces is disposed (the stock default is shared and kept).
                     Dim ms As New MemoryStream(My.Resources.Hand)
+                    Dim oldcursor As Cursor = NetworkDiagramPicture.Cursor
                     NetworkDiagramPicture.Cursor = New Cursor(ms)
+                    If oldcursor IsNot Cursors.Default Then oldcursor.Dispose()
                     Exit While
                 Else
                     ' Each row that does not match resets the cursor, so it ends as the hand only
                     ' when some row matches.
+                    Dim oldcursor As Cursor = NetworkDiagramPicture.Cursor
                     NetworkDiagramPicture.Cursor = Cursors.Default
+                    If oldcursor IsNot Cursors.Default Then oldcursor.Dispose()
                 End If
             End While
             drnc.Close()
