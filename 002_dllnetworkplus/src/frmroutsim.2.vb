@@ -440,7 +440,7 @@ Partial Public Class frmroutsim
         Dim dr1, dr2 As OleDbDataReader
         Dim ref As Integer = 0
         Dim str_ipadd As String
-        str_ipadd = ""
+        str_ipadd = "UA"
         cmd = New OleDbCommand("SELECT * from ospf_dev ", con)
         dr1 = cmd.ExecuteReader()
 
@@ -466,9 +466,11 @@ Partial Public Class frmroutsim
                     Dim ip1 As String = octet(0)
                     Dim ip2 As String = octet1(0)
 
+                    ' Each later octet is padded to three digits, so the joined numbers order as
+                    ' the addresses do and the highest address is kept.
                     For j = 1 To 3
-                        ip1 = ip1 & octet(j)
-                        ip2 = ip2 & octet1(j)
+                        ip1 = ip1 & octet(j).PadLeft(3, "0"c)
+                        ip2 = ip2 & octet1(j).PadLeft(3, "0"c)
                     Next
                     If CDbl(ip1) < CDbl(ip2) Then
                         str_ipadd = dr2(0)
@@ -484,8 +486,7 @@ Partial Public Class frmroutsim
             cmd = New OleDbCommand("UPDATE " & osdevtble & " SET  device_id  = ? where dev_no = " & ref & "", con)
             cmd.Parameters.AddWithValue("?", str_ipadd)
             cmd.ExecuteNonQuery()
-            ' After the first device, a device with no ospf_ip rows stores "UA" instead of an
-            ' address.
+            ' A device with no ospf_ip rows stores "UA" instead of an address, the first one too.
             str_ipadd = "UA"
 
         End While
