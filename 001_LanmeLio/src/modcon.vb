@@ -194,7 +194,7 @@ Module modcon
         If blnRandQuest = True Then
             Dim cmdrand As OleDbCommand
             ' Both ends of BETWEEN are inclusive, so start 1 with max 50 covers QIDs 1 to 50.
-            cmdrand = New OleDbCommand("SELECT min(QId),max(QID) FROM " + strTblName + " where QID between " & intStartInd & " and " & (intStartInd + intMaxQuests - 1), con)
+            cmdrand = New OleDbCommand("SELECT min(QId),max(QID),count(QId) FROM " + strTblName + " where QID between " & intStartInd & " and " & (intStartInd + intMaxQuests - 1), con)
             Dim drrand As OleDbDataReader
             Dim intminId, intmaxId As Int16
             drrand = cmdrand.ExecuteReader
@@ -203,6 +203,8 @@ Module modcon
                 ' If no QID lies in the range, MIN and MAX return NULL, which is read as 0.
                 intminId = IIf(IsDBNull(drrand.Item(0)), 0, drrand.Item(0))
                 intmaxId = IIf(IsDBNull(drrand.Item(1)), 0, drrand.Item(1))
+                ' A pool holding fewer questions than asked gives only as many.
+                If drrand.Item(2) < intMaxQuests Then intMaxQuests = drrand.Item(2)
                 drrand.Close()
             End If
             Do
@@ -237,10 +239,10 @@ Module modcon
                     End If
                     drchkids.Close()
                 End If
+                drrand.Close()
                 If intTotQuest >= intMaxQuests Then
                     Exit Do
                 End If
-                drrand.Close()
             Loop
         Else
             proctodisp_quesinnormalorder(strTblName, intMaxQuests, intStartInd)
@@ -262,16 +264,17 @@ Module modcon
         Dim intLastInd, intSel, intTotQuest As Int16
         If blnRandQuest = True Then
             Dim cmdrand As OleDbCommand
-            ' Here the whole table is the pool, with no QID range and no NULL check on MIN and
-            ' MAX.
-            cmdrand = New OleDbCommand("select min(Qid),max(Qid) from " + strtbl, con)
+            ' Here the whole table is the pool, with no QID range. An empty table gives NULL, read
+            ' as 0.
+            cmdrand = New OleDbCommand("select min(Qid),max(Qid),count(Qid) from " + strtbl, con)
             Dim drrand As OleDbDataReader
             Dim intminId, intmaxId As Int16
             drrand = cmdrand.ExecuteReader
             If drrand.HasRows Then
                 drrand.Read()
-                intminId = drrand.Item(0)
-                intmaxId = drrand.Item(1)
+                intminId = IIf(IsDBNull(drrand.Item(0)), 0, drrand.Item(0))
+                intmaxId = IIf(IsDBNull(drrand.Item(1)), 0, drrand.Item(1))
+                If drrand.Item(2) < intMaxQuests Then intMaxQuests = drrand.Item(2)
             End If
             drrand.Close()
             Do
@@ -299,10 +302,10 @@ Module modcon
                     End If
                     drchkids.Close()
                 End If
+                drrand.Close()
                 If intTotQuest >= intMaxQuests Then
                     Exit Do
                 End If
-                drrand.Close()
             Loop
         Else
             procto_dispcustquesinnormalorder(strtbl)
@@ -373,7 +376,7 @@ Module modcon
                 Do
                     Randomize()
                     intSel = Int(((intMaxAnsInd - intMinAnsInd) + 1) * Rnd() + intMinAnsInd)
-                    cmdrand = New OleDbCommand("SELECT Count (*) FROM Answers where [Index] = " & intSel & " and QId = " & intQId, con)
+                    cmdrand = New OleDbCommand("SELECT * FROM Answers where [Index] = " & intSel & " and QId = " & intQId, con)
                     drrand1 = cmdrand.ExecuteReader
                     If drrand1.HasRows Then
                         cmdrand = New OleDbCommand("SELECT * FROM AnsIds where AnsId = " & intSel & " and QId = " & intQId, con)
@@ -398,8 +401,8 @@ Module modcon
                             intSelInd = intSelInd + 1
                         End If
                         dransqid.Close()
-                        drrand1.Close()
                     End If
+                    drrand1.Close()
                     If intSelInd >= intAnsCount Then
                         Exit Do
                     End If
@@ -491,7 +494,7 @@ Module modcon
         If blnRandQuest = True Then
             Dim cmdrand As OleDbCommand
             'The where clause is removed to take all the questions of the category based test
-            cmdrand = New OleDbCommand("SELECT min(QId),max(QID) FROM " + strTblName, con)
+            cmdrand = New OleDbCommand("SELECT min(QId),max(QID),count(QId) FROM " + strTblName, con)
             Dim drrand As OleDbDataReader
             Dim intminId, intmaxId As Int16
             drrand = cmdrand.ExecuteReader
@@ -499,6 +502,7 @@ Module modcon
                 drrand.Read()
                 intminId = IIf(IsDBNull(drrand.Item(0)), 0, drrand.Item(0))
                 intmaxId = IIf(IsDBNull(drrand.Item(1)), 0, drrand.Item(1))
+                If drrand.Item(2) < intMaxQuests Then intMaxQuests = drrand.Item(2)
                 drrand.Close()
             End If
             Do
@@ -526,10 +530,10 @@ Module modcon
                     End If
                     drchkids.Close()
                 End If
+                drrand.Close()
                 If intTotQuest >= intMaxQuests Then
                     Exit Do
                 End If
-                drrand.Close()
             Loop
         Else
             proctodisp_quesinnormalorder_forcategory(strTblName, intMaxQuests, intStartInd)

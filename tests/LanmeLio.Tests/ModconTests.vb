@@ -18,6 +18,23 @@ Public Class ModconTests
         Return Rows("select QId from QuestIds order by QId")
     End Function
 
+    ''' <summary>Runs the fetch on a thread and fails when it has not ended within five seconds.</summary>
+    Private Sub Ends(fetch As Action)
+        Dim err As Exception = Nothing
+        Dim t As New Threading.Thread(Sub()
+                                          Try
+                                              fetch()
+                                          Catch ex As Exception
+                                              err = ex
+                                          End Try
+                                      End Sub)
+        t.Start()
+        Dim ended = t.Join(5000)
+        If Not ended Then t.Abort()
+        Assert.True(ended, "the fetch never ends")
+        If err IsNot Nothing Then Throw New Exception(err.Message, err)
+    End Sub
+
     <Fact>
     Public Sub FetchQuestInOrderTakesTheCountFromTheStartWithAnswersInOrder()
         FetchQuest("Questions", 3, False, False, 1)
@@ -30,6 +47,9 @@ Public Class ModconTests
         FetchQuest("Questions", 3, True, False, 4)
         Assert.Equal("4;5;6", SortedPicks())
         Assert.Equal("1;2;3", Rows("select [Index] from QuestIds order by [Index]"))
+        Exec("delete from QuestIds")
+        Ends(Sub() FetchQuest("Questions", 3, True, False, 7))
+        Assert.Equal("7;8", SortedPicks())
     End Sub
 
     <Fact>
@@ -43,12 +63,15 @@ Public Class ModconTests
 
     <Fact>
     Public Sub FetchCustQuestTakesTheWholeTable()
-        fetch_custquest("Questions", 7, True, True)
+        Ends(Sub() fetch_custquest("Questions", 9, True, True))
         Assert.Equal("1;2;4;5;6;7;8", SortedPicks())
         Assert.Equal(14, Rows("select AnsId from AnsIds").Split(";"c).Distinct().Count())
         Exec("delete from QuestIds")
         fetch_custquest("Questions", 2, False, False)
         Assert.Equal("1;2;4;5;6;7;8", Picked())
+        Exec("delete from QuestIds") : Exec("delete from Questions")
+        Ends(Sub() fetch_custquest("Questions", 2, True, False))
+        Assert.Equal("", Picked())
     End Sub
 
     <Fact>
@@ -56,7 +79,7 @@ Public Class ModconTests
         Fetchquesfor_categoryexam("Questions", 2, False, False, 5)
         Assert.Equal("1;2", Picked())
         Exec("delete from QuestIds")
-        Fetchquesfor_categoryexam("Questions", 7, True, False, 5)
+        Ends(Sub() Fetchquesfor_categoryexam("Questions", 9, True, False, 5))
         Assert.Equal("1;2;4;5;6;7;8", SortedPicks())
     End Sub
 
