@@ -119,11 +119,10 @@ Public Class frmsavedres
         Dim Eligibility As Int16
         Dim Result As String
         Dim candid As Integer = gintcid
-        ' This uses the same candidate id as the grid but filters on CandidateName, where the grid
-        ' filters on UserName. Score, pass, max and percentage go into Int16 locals, so a DBNull
-        ' or a value above 32767 throws.
-        Dim dad As New OleDbDataAdapter("SELECT CandidateName,ExamName,ExDate,ExTime,Score,PassScore,MaxScore,Percentage,Result,FileName FROM Muser_ResultsBrief where CandidateName=? and [Index]=" & candid, con)
-        dad.SelectCommand.Parameters.AddWithValue("@CandidateName", If(strcname, ""))
+        ' This filters and orders as the grid does, on UserName and the candidate id. Score, pass,
+        ' max and percentage go into Int16 locals, so a DBNull or a value above 32767 throws.
+        Dim dad As New OleDbDataAdapter("SELECT CandidateName,ExamName,ExDate,ExTime,Score,PassScore,MaxScore,Percentage,Result,FileName FROM Muser_ResultsBrief where UserName=? and [Index]=" & candid & " order by Index ", con)
+        dad.SelectCommand.Parameters.AddWithValue("@UserName", If(strcname, ""))
 
         Dim dt As New DataTable
         dad.Fill(dt)
@@ -163,8 +162,8 @@ Public Class frmsavedres
         Dim Eligibility As Int16
         Dim Result As String
         Dim candid As Integer = gintcid
-        Dim dad As New OleDbDataAdapter("SELECT CandidateName,ExamName,ExDate,ExTime,Score,PassScore,MaxScore,Percentage,Result,FileName FROM ResultsBrief where CandidateName=? and [Index]=" & candid, con)
-        dad.SelectCommand.Parameters.AddWithValue("@CandidateName", If(strcname, ""))
+        Dim dad As New OleDbDataAdapter("SELECT CandidateName,ExamName,ExDate,ExTime,Score,PassScore,MaxScore,Percentage,Result,FileName FROM ResultsBrief where UserName=? and [Index]=" & candid, con)
+        dad.SelectCommand.Parameters.AddWithValue("@UserName", If(strcname, ""))
         Dim dt As New DataTable
         dad.Fill(dt)
         If dt.Rows.Count = 0 Then
@@ -1011,9 +1010,9 @@ Public Class frmsavedres
         If MsgBox("Do you want to delete a row", MsgBoxStyle.YesNo) = MsgBoxResult.No Then
             Exit Sub
         End If
-        For i As Integer = 0 To dgsavedres.Rows.Count - 1
-            ' The For bound is fixed when the loop starts, but removing a row shrinks Rows.Count.
-            ' This check stops the loop from indexing past the last remaining row.
+        For i As Integer = dgsavedres.Rows.Count - 1 To 0 Step -1
+            ' Rows are visited from the last one back, so removing a row moves none of the rows
+            ' still to visit, and the row's place among the query's rows stays its grid index.
             If i < dgsavedres.Rows.Count Then
 
                 If dgsavedres.Rows(i).Selected = True Then
@@ -1021,15 +1020,16 @@ Public Class frmsavedres
                     irowind = dgsavedres.CurrentRow.Index
                     introwIndicestemp = i
                     If gblnmuser Then
-                        dasel = New OleDb.OleDbCommand("select FileName FROM Muser_ResultsBrief where CandidateName=? and [Index]=" & gintcid, con)
+                        dasel = New OleDb.OleDbCommand("select FileName FROM Muser_ResultsBrief where UserName=? and [Index]=" & gintcid & " order by Index ", con)
 
                     Else
-                        dasel = New OleDb.OleDbCommand("select FileName FROM ResultsBrief where CandidateName=? and [Index]=" & gintcid, con)
+                        dasel = New OleDb.OleDbCommand("select FileName FROM ResultsBrief where UserName=? and [Index]=" & gintcid, con)
                     End If
-                    dasel.Parameters.AddWithValue("@CandidateName", If(gstrcname, ""))
+                    dasel.Parameters.AddWithValue("@UserName", If(gstrcname, ""))
                     dargsel = dasel.ExecuteReader
                     For intr As Integer = 0 To i : dargsel.Read() : Next
                     strfil = dargsel.Item("FileName")
+                    dargsel.Close()
                     'Get the file name at this row index***************table ResultsBrief
                     Dim strfullFn As String = App_path() & "\results\" & strfil
                     'Delete the file from the file system

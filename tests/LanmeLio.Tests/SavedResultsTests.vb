@@ -49,6 +49,7 @@ Public Class SavedResultsTests
     <InlineData(True, "Muser_ResultsBrief")>
     Public Sub DoubleClickOpensTheGradeScreenWithThatResult(muser As Boolean, table As String)
         gblnmuser = muser
+        Exec("insert into " & table & " (UserName,CandidateName,[Index],FileName) values ('Bob','Ann',7,'b.txt')")
         Result(table, "r1.txt", 80, "Pass", "qid:1")
         Result(table, "r2.txt", 40, "Fail", "qid:2" & vbCrLf & "qid:3")
         Exec("insert into AnsSelected values (9,9)")
@@ -120,7 +121,8 @@ Public Class SavedResultsTests
     End Sub
 
     <Fact>
-    Public Sub DeleteRemovesTheSelectedResultFromGridTableAndFolder()
+    Public Sub DeleteRemovesTheSelectedResultsFromGridTableAndFolder()
+        Exec("insert into ResultsBrief (UserName,CandidateName,[Index],FileName) values ('Bob','Ann',7,'b.txt')")
         Result("ResultsBrief", "r1.txt", 80, "Pass", "qid:1")
         Result("ResultsBrief", "r2.txt", 40, "Fail", "qid:2")
         Result("ResultsBrief", "r4.txt", 60, "Fail", "qid:4")
@@ -129,11 +131,12 @@ Public Class SavedResultsTests
         ' A click on the row header selects the row and leaves the first one current.
         f.dgsavedres.ClearSelection()
         f.dgsavedres.Rows(1).Selected = True
+        f.dgsavedres.Rows(2).Selected = True
         f.butdelete.PerformClick()
         Assert.Equal("|Do you want to delete a row", Boxes.Single().Substring(Boxes.Single().IndexOf("|")))
-        Assert.Equal({80, 60}, f.dgsavedres.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells(4).Value)))
-        Assert.Equal("r1.txt;r4.txt", Rows("select FileName from ResultsBrief"))
-        Assert.Equal({"r1.txt", "r4.txt"}, Directory.GetFiles(Path.Combine(Dir, "results")).Select(Function(p) Path.GetFileName(p)).OrderBy(Function(n) n))
+        Assert.Equal({80}, f.dgsavedres.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells(4).Value)))
+        Assert.Equal("b.txt;r1.txt", Rows("select FileName from ResultsBrief"))
+        Assert.Equal({"r1.txt"}, Directory.GetFiles(Path.Combine(Dir, "results")).Select(Function(p) Path.GetFileName(p)))
     End Sub
 
     <Fact>
