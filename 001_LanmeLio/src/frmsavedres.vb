@@ -92,7 +92,8 @@ Public Class frmsavedres
             frmexam.Dispose()
         End If
         Dim frmm As frmmode
-        frmm = New frmmode
+        frmm = frmmode
+        frmm.Show()
         frmm.Activate()
         Me.Close()
         Me.Dispose(False)

@@ -70,7 +70,12 @@ Public MustInherit Class Fixture
                            End Sub
         t.Start()
         con.Close()
+        ' Main's idle handler stays after it returns and would end a later test's message box.
+        Dim drv = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI").GetField("driver", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Dim idle = drv.GetType().GetField("Idle", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim handlers = idle.GetValue(drv)
         Main({"Ann", "7"})
+        idle.SetValue(drv, handlers)
         t.Dispose()
         If err IsNot Nothing Then Throw New Exception(err.Message, err)
     End Sub

@@ -2,7 +2,7 @@ Public Class SavedResultsTests
     Inherits Fixture
 
     <Fact>
-    Public Sub StartListsTheCandidatesResultsAndCloseEndsTheProgram()
+    Public Sub StartListsTheCandidatesResultsAndCloseReturnsToTheModeScreen()
         Result("ResultsBrief", "r1.txt", 80, "Pass")
         Result("ResultsBrief", "r2.txt", 40, "Fail")
         Exec("insert into ResultsBrief (UserName,CandidateName,[Index],FileName) values ('Bob','Bob',8,'b.txt')")
@@ -12,7 +12,7 @@ Public Class SavedResultsTests
                   Assert.Equal("Candidate Name|Exam Name|Date|Time|Score|Percentage|Result", String.Join("|", g.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText)))
                   Assert.Equal("Ann|CCNA|5 Mar 2024|2:5:7|40|40|Fail", String.Join("|", g.Rows(1).Cells.Cast(Of DataGridViewCell).Select(Function(c) c.FormattedValue)))
                   f.butclose.PerformClick()
-                  Assert.Empty(Application.OpenForms)
+                  Assert.IsType(Of frmmode)(Application.OpenForms.Cast(Of Form).Single())
               End Sub)
     End Sub
 
