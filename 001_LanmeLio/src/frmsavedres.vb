@@ -75,8 +75,8 @@ Public Class frmsavedres
         dgsavedres.Columns("ExDate").DefaultCellStyle = dateStyleDN
         'datagrid time format
         Dim dateStyle As New DataGridViewCellStyle()
-        ' h is the 12-hour clock, and h, m and s are all unpadded, so 14:05:07 displays as 2:5:7.
-        dateStyle.Format = "h:m:s"
+        ' HH is the 24-hour clock, and all three parts are padded, so 14:05:07 displays as is.
+        dateStyle.Format = "HH:mm:ss"
         dgsavedres.Columns("ExTime").HeaderCell.Value = "Time"
         dgsavedres.Columns("ExTime").DefaultCellStyle = dateStyle
 
@@ -504,7 +504,7 @@ Public Class frmsavedres
         ' Rows are matched on profile name and the current qid. If none match, nothing changes and
         ' no error is raised. The profile name parameter is added last because its marker is last,
         ' in the WHERE clause.
-        sql = "update tbl_wlans set wlanstatus=" & blnstatus & ",radiopolicy=?,interfacegroup=?,mcastvlanfeature =" & blnmcastign & ",broadcastssid=" & blnbroadign & ",layer2security=?,macfiltering=" & blnmaccfilter & ",wpapolicy=" & blnetwpapolicy & ",wpa2policy=" & blnetwpa2policy & ",wpa2encryption=?,authkeymgmt=?,pskformat=?,pskvalue=?,qosvalue=?,WMMpolicy=?,apcac=" & blnapCAC & ",clientcac=" & blnclientCAC & ",maxallowclient=" & intmaxAllowedclients & ",Anscor=" & strAnsCor & " where wlanprofname=? and qid=" & intQid
+        sql = "update tbl_wlans set wlanstatus=" & blnstatus & ",radiopolicy=?,interfacegroup=?,mcastvlanfeature =" & blnmcastign & ",broadcastssid=" & blnbroadign & ",layer2security=?,macfiltering=" & blnmaccfilter & ",wpapolicy=" & blnetwpapolicy & ",wpa2policy=" & blnetwpa2policy & ",wpa2encryption=?,authkeymgmt=?,pskformat=?,pskvalue=?,qosvalue=?,WMMpolicy=?,apcac=" & blnapCAC & ",clientcac=" & blnclientCAC & ",maxallowclient=" & intmaxAllowedclients & ",userstatus=" & strAnsSel & ",Anscor=" & strAnsCor & " where wlanprofname=? and qid=" & intQid
         sqlins = New OleDbCommand(sql, con)
         sqlins.Parameters.AddWithValue("@radiopolicy", strradiopolicy)
         sqlins.Parameters.AddWithValue("@interfacegroup", strbrdign)
@@ -547,7 +547,7 @@ Public Class frmsavedres
         strmacadd = Trim(strWord(4))
         strWord(5) = Trim(strWord(5))
         strPortnumStr = strWord(5)
-        Dim intportnum1 As Integer
+        Dim intportnum1 As Integer = CInt(strPortnumStr)
         intportnum = CInt(strWord(6))
         strVlanid = Trim(strWord(7))
         stripaddr = Trim(strWord(8))
@@ -664,7 +664,7 @@ Public Class frmsavedres
 
     Private Sub procto_insertunotes(ByVal strnline As String)
         Dim strword() As String
-        strword = Split(strnline, ":")
+        strword = Split(strnline, ":", 2)
         strword(1) = Trim(strword(1))
         Dim strunotes As String
         strunotes = strword(1)

@@ -10,7 +10,7 @@ Public Class SavedResultsTests
                   Dim g = f.dgsavedres
                   Assert.Equal(2, g.Rows.Count)
                   Assert.Equal("Candidate Name|Exam Name|Date|Time|Score|Percentage|Result", String.Join("|", g.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText)))
-                  Assert.Equal("Ann|CCNA|5 Mar 2024|2:5:7|40|40|Fail", String.Join("|", g.Rows(1).Cells.Cast(Of DataGridViewCell).Select(Function(c) c.FormattedValue)))
+                  Assert.Equal("Ann|CCNA|5 Mar 2024|14:05:07|40|40|Fail", String.Join("|", g.Rows(1).Cells.Cast(Of DataGridViewCell).Select(Function(c) c.FormattedValue)))
                   f.butclose.PerformClick()
                   Assert.IsType(Of frmmode)(Application.OpenForms.Cast(Of Form).Single())
               End Sub)
@@ -89,8 +89,8 @@ Public Class SavedResultsTests
     <InlineData("sim1macdet#0011.2233.4455-True-False#AABB.CCDD.EEFF-False-True#", "select * from accpoint_macfilter", "AP1,0011.2233.4455,True,False,5,True;AP1,AABB.CCDD.EEFF,False,True,5,True")>
     <InlineData("wlcdet#qos#5#gold#Video#WMM#x#True#True", "select * from tbl_qosprofile where qos_profname='gold'", "5,gold,Video,WMM,True,True")>
     <InlineData("wlcdet#wlan#new#new#WLAN#W2#SSID2#2#True#All#Mgmt#False#True#WPA+WPA2#False#False#True#AES#PSK#ASCII#key#Gold#Allowed#False#False#5#x#x#x#x#x#x#x#x#x#x#x#x#x#x#True#True", "select * from tbl_wlans where wlanprofname='W2'", "WLAN,W2,SSID2,2,True,All,Mgmt,False,True,WPA+WPA2,False,False,True,AES,PSK,ASCII,key,Gold,Allowed,False,False,5,5,True,True")>
-    <InlineData("wlcdet#wlan#enabledisable#enabledisable#WLAN#W1#SSID1#1#True#All#Mgmt#False#True#WPA+WPA2#False#False#True#AES#PSK#ASCII#key#Gold#Allowed#False#False#5#x#x#x#x#x#x#x#x#x#x#x#x#x#x#False#True", "select wlanstatus,qosvalue,maxallowclient,userstatus,Anscor from tbl_wlans", "True,Gold,5,True,True")>
-    <InlineData("wlcdet#controller#1#management#00:11:22:33:44:55#1#10#192.168.1.2#255.255.255.0#192.168.1.1#192.168.1.5#192.168.1.6#acl1#x#True#False", "select * from tbl_controller_interfacedetails", "management,00:11:22:33:44:55,0,10,192.168.1.2,255.255.255.0,192.168.1.1,192.168.1.5,192.168.1.6,acl1,5,True,False")>
+    <InlineData("wlcdet#wlan#enabledisable#enabledisable#WLAN#W1#SSID1#1#True#All#Mgmt#False#True#WPA+WPA2#False#False#True#AES#PSK#ASCII#key#Gold#Allowed#False#False#5#x#x#x#x#x#x#x#x#x#x#x#x#x#x#False#True", "select wlanstatus,qosvalue,maxallowclient,userstatus,Anscor from tbl_wlans", "True,Gold,5,False,True")>
+    <InlineData("wlcdet#controller#1#management#00:11:22:33:44:55#1#10#192.168.1.2#255.255.255.0#192.168.1.1#192.168.1.5#192.168.1.6#acl1#x#True#False", "select * from tbl_controller_interfacedetails", "management,00:11:22:33:44:55,1,10,192.168.1.2,255.255.255.0,192.168.1.1,192.168.1.5,192.168.1.6,acl1,5,True,False")>
     <InlineData("wlcdet#radius#1#2#10.0.0.5#ASCII#secret#False#1812#True#True#2#True#False#False#x#True#True", "select * from tbl_radiusauthentication", "2,10.0.0.5,ASCII,secret,False,1812,True,True,2,True,False,False,5,True,True")>
     <InlineData("removewlcdet#x#a#b#c", "select userans from tbl_wirelesscontroller_qusans", "a#b#c")>
     Public Sub EachLineKindOfAResultFileLandsInItsTable(line As String, query As String, expected As String)
