@@ -75,8 +75,8 @@ Public Class frmsavedres
         dgsavedres.Columns("ExDate").DefaultCellStyle = dateStyleDN
         'datagrid time format
         Dim dateStyle As New DataGridViewCellStyle()
-        ' h is the 12-hour clock, and h, m and s are all unpadded, so 14:05:07 displays as 2:5:7.
-        dateStyle.Format = "h:m:s"
+        ' HH is the 24-hour clock, and all three parts are padded, so 14:05:07 displays as is.
+        dateStyle.Format = "HH:mm:ss"
         dgsavedres.Columns("ExTime").HeaderCell.Value = "Time"
         dgsavedres.Columns("ExTime").DefaultCellStyle = dateStyle
 
@@ -92,7 +92,8 @@ Public Class frmsavedres
             frmexam.Dispose()
         End If
         Dim frmm As frmmode
-        frmm = New frmmode
+        frmm = frmmode
+        frmm.Show()
         frmm.Activate()
         Me.Close()
         Me.Dispose(False)
@@ -119,11 +120,10 @@ Public Class frmsavedres
         Dim Eligibility As Int16
         Dim Result As String
         Dim candid As Integer = gintcid
-        ' This uses the same candidate id as the grid but filters on CandidateName, where the grid
-        ' filters on UserName. Score, pass, max and percentage go into Int16 locals, so a DBNull
-        ' or a value above 32767 throws.
-        Dim dad As New OleDbDataAdapter("SELECT CandidateName,ExamName,ExDate,ExTime,Score,PassScore,MaxScore,Percentage,Result,FileName FROM Muser_ResultsBrief where CandidateName=? and [Index]=" & candid, con)
-        dad.SelectCommand.Parameters.AddWithValue("@CandidateName", If(strcname, ""))
+        ' This filters and orders as the grid does, on UserName and the candidate id. Score, pass,
+        ' max and percentage go into Int16 locals, so a DBNull or a value above 32767 throws.
+        Dim dad As New OleDbDataAdapter("SELECT CandidateName,ExamName,ExDate,ExTime,Score,PassScore,MaxScore,Percentage,Result,FileName FROM Muser_ResultsBrief where UserName=? and [Index]=" & candid & " order by Index ", con)
+        dad.SelectCommand.Parameters.AddWithValue("@UserName", If(strcname, ""))
 
         Dim dt As New DataTable
         dad.Fill(dt)
@@ -163,8 +163,8 @@ Public Class frmsavedres
         Dim Eligibility As Int16
         Dim Result As String
         Dim candid As Integer = gintcid
-        Dim dad As New OleDbDataAdapter("SELECT CandidateName,ExamName,ExDate,ExTime,Score,PassScore,MaxScore,Percentage,Result,FileName FROM ResultsBrief where CandidateName=? and [Index]=" & candid, con)
-        dad.SelectCommand.Parameters.AddWithValue("@CandidateName", If(strcname, ""))
+        Dim dad As New OleDbDataAdapter("SELECT CandidateName,ExamName,ExDate,ExTime,Score,PassScore,MaxScore,Percentage,Result,FileName FROM ResultsBrief where UserName=? and [Index]=" & candid, con)
+        dad.SelectCommand.Parameters.AddWithValue("@UserName", If(strcname, ""))
         Dim dt As New DataTable
         dad.Fill(dt)
         If dt.Rows.Count = 0 Then
@@ -504,7 +504,7 @@ Public Class frmsavedres
         ' Rows are matched on profile name and the current qid. If none match, nothing changes and
         ' no error is raised. The profile name parameter is added last because its marker is last,
         ' in the WHERE clause.
-        sql = "update tbl_wlans set wlanstatus=" & blnstatus & ",radiopolicy=?,interfacegroup=?,mcastvlanfeature =" & blnmcastign & ",broadcastssid=" & blnbroadign & ",layer2security=?,macfiltering=" & blnmaccfilter & ",wpapolicy=" & blnetwpapolicy & ",wpa2policy=" & blnetwpa2policy & ",wpa2encryption=?,authkeymgmt=?,pskformat=?,pskvalue=?,qosvalue=?,WMMpolicy=?,apcac=" & blnapCAC & ",clientcac=" & blnclientCAC & ",maxallowclient=" & intmaxAllowedclients & ",Anscor=" & strAnsCor & " where wlanprofname=? and qid=" & intQid
+        sql = "update tbl_wlans set wlanstatus=" & blnstatus & ",radiopolicy=?,interfacegroup=?,mcastvlanfeature =" & blnmcastign & ",broadcastssid=" & blnbroadign & ",layer2security=?,macfiltering=" & blnmaccfilter & ",wpapolicy=" & blnetwpapolicy & ",wpa2policy=" & blnetwpa2policy & ",wpa2encryption=?,authkeymgmt=?,pskformat=?,pskvalue=?,qosvalue=?,WMMpolicy=?,apcac=" & blnapCAC & ",clientcac=" & blnclientCAC & ",maxallowclient=" & intmaxAllowedclients & ",userstatus=" & strAnsSel & ",Anscor=" & strAnsCor & " where wlanprofname=? and qid=" & intQid
         sqlins = New OleDbCommand(sql, con)
         sqlins.Parameters.AddWithValue("@radiopolicy", strradiopolicy)
         sqlins.Parameters.AddWithValue("@interfacegroup", strbrdign)
@@ -547,7 +547,7 @@ Public Class frmsavedres
         strmacadd = Trim(strWord(4))
         strWord(5) = Trim(strWord(5))
         strPortnumStr = strWord(5)
-        Dim intportnum1 As Integer
+        Dim intportnum1 As Integer = CInt(strPortnumStr)
         intportnum = CInt(strWord(6))
         strVlanid = Trim(strWord(7))
         stripaddr = Trim(strWord(8))
@@ -664,7 +664,7 @@ Public Class frmsavedres
 
     Private Sub procto_insertunotes(ByVal strnline As String)
         Dim strword() As String
-        strword = Split(strnline, ":")
+        strword = Split(strnline, ":", 2)
         strword(1) = Trim(strword(1))
         Dim strunotes As String
         strunotes = strword(1)
@@ -1011,9 +1011,9 @@ Public Class frmsavedres
         If MsgBox("Do you want to delete a row", MsgBoxStyle.YesNo) = MsgBoxResult.No Then
             Exit Sub
         End If
-        For i As Integer = 0 To dgsavedres.Rows.Count - 1
-            ' The For bound is fixed when the loop starts, but removing a row shrinks Rows.Count.
-            ' This check stops the loop from indexing past the last remaining row.
+        For i As Integer = dgsavedres.Rows.Count - 1 To 0 Step -1
+            ' Rows are visited from the last one back, so removing a row moves none of the rows
+            ' still to visit, and the row's place among the query's rows stays its grid index.
             If i < dgsavedres.Rows.Count Then
 
                 If dgsavedres.Rows(i).Selected = True Then
@@ -1021,15 +1021,16 @@ Public Class frmsavedres
                     irowind = dgsavedres.CurrentRow.Index
                     introwIndicestemp = i
                     If gblnmuser Then
-                        dasel = New OleDb.OleDbCommand("select FileName FROM Muser_ResultsBrief where CandidateName=? and [Index]=" & gintcid, con)
+                        dasel = New OleDb.OleDbCommand("select FileName FROM Muser_ResultsBrief where UserName=? and [Index]=" & gintcid & " order by Index ", con)
 
                     Else
-                        dasel = New OleDb.OleDbCommand("select FileName FROM ResultsBrief where CandidateName=? and [Index]=" & gintcid, con)
+                        dasel = New OleDb.OleDbCommand("select FileName FROM ResultsBrief where UserName=? and [Index]=" & gintcid, con)
                     End If
-                    dasel.Parameters.AddWithValue("@CandidateName", If(gstrcname, ""))
+                    dasel.Parameters.AddWithValue("@UserName", If(gstrcname, ""))
                     dargsel = dasel.ExecuteReader
                     For intr As Integer = 0 To i : dargsel.Read() : Next
                     strfil = dargsel.Item("FileName")
+                    dargsel.Close()
                     'Get the file name at this row index***************table ResultsBrief
                     Dim strfullFn As String = App_path() & "\results\" & strfil
                     'Delete the file from the file system
