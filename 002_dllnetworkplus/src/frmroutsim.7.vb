@@ -94,6 +94,7 @@ Partial Public Class frmroutsim
                     checkthe_helpcommandin_seclevel()
                 ElseIf (dr1.Item(13) = False And cmdlevel > 0) Then
                 End If
+                dr1.Close()
 
             End If
 
@@ -389,6 +390,7 @@ Partial Public Class frmroutsim
         Do While dr1.Read
             count = count + 1
         Loop
+        dr1.Close()
         If count = 0 Then
             anglebrac_checkin_fourthlevel()
         ElseIf count >= 2 Then
@@ -432,6 +434,7 @@ Partial Public Class frmroutsim
 
                 ElseIf (dr1.Item(7) = False And cmdlevel > 3) Then
                 End If
+                dr1.Close()
             End If
 
         End If

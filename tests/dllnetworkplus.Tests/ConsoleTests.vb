@@ -223,4 +223,13 @@ Public Class ConsoleTests
         Assert.Equal("6- 2.437GHz", ap.cmbwirelesschannel.Text)
         ap.Close()
     End Sub
+
+    <Fact>
+    Public Sub HelpLeavesTheLabFreeToReset()
+        Enable()
+        Keys("configure terminal", "{ENTER}", "ip access-list extended A", "{ENTER}", "deny ip any any ?")
+        Ends("", "<carriage return>", "Router1(config-ext-nacl)#deny ip any any", "")
+        f.butreset.PerformClick()
+        Ends("Press ""Enter"" to start")
+    End Sub
 End Class
