@@ -164,6 +164,7 @@ Partial Public Class frmroutsim
         Do While dr1.Read
             count = count + 1
         Loop
+        dr1.Close()
         ' No keyword starts with the typed word, so anglebrac_checkin_seclevel is tried.
         If count = 0 Then
             CommandFound = False
