@@ -490,6 +490,8 @@ Partial Public Class frmroutsim
 
         ElseIf (cmdcntr = 1) Then
 
+            CommandFound = True
+
             ' A unique match is listed only when help is asked at this word.
             If (cmdlevel = 9) Then
 
