@@ -97,6 +97,7 @@ end_proc:
         For i = 0 To UBound(scmds)
             scmds(i) = ""
         Next
+        CommandFound = False
         i = 0
         Dim lLoc1 As Integer
         Dim lLoc2 As Integer

@@ -118,6 +118,8 @@ Public Class ConsoleTests
         Ends("", "Router1#conf", "", LSet("configure", 40) & "Enter configuration mode", "Router1#conf", "")
         Keys("igure ?")
         Ends("", "Router1#configure ", "", LSet("terminal", 40) & "Configure from the terminal", "Router1#configure ", "")
+        Keys("{ENTER}", "xyz?")
+        Ends("incomplete command", "Router1#xyz", "", "", "Router1#xyz", "")
     End Sub
 
     <Fact>
