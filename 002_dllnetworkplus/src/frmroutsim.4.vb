@@ -255,6 +255,7 @@ end_proc:
                     dr1.Read()
                     CommandFound = True
                     tblind(0) = dr1(0)
+                    dr1.Close()
                     Call checkthe_commandforhelp_inseclevel_withoutspace()
                 Else
                 End If
@@ -279,8 +280,8 @@ end_proc:
             ElseIf cmdlevel = 0 Then
                 CommandFound = True
                 SuggestedCommands = SuggestedCommands & vbNewLine & dr(3) & Space(40 - Len(dr(3))) & dr(15)
-                dr.Close()
             End If
+            dr.Close()
         End If
     End Sub
     Private Sub checkthe_commandforhelp_inseclevel_withoutspace()

@@ -68,6 +68,9 @@ Partial Public Class frmroutsim
 
             End If
         End While
+
+        rescmderr.Close()
+
     End Sub
 
     ''' <summary>
@@ -242,6 +245,9 @@ Partial Public Class frmroutsim
 
             End If
         End While
+
+        rescmderr.Close()
+
     End Sub
 
     ''' <summary>
@@ -414,6 +420,9 @@ Partial Public Class frmroutsim
 
             End If
         End While
+
+        rescmderr.Close()
+
     End Sub
 
     ''' <summary>

@@ -58,6 +58,7 @@ Partial Public Class frmroutsim
                 ' deeper tables keep the word in column 1 instead.
                 tblind(0) = dr1.Item(0)
                 scmds(0) = dr1.Item(3)
+                dr1.Close()
                 If cmdlevel > 0 Then
                     checkthe_helpcommandin_seclevel1()
                 Else
