@@ -327,8 +327,8 @@ end_proc:
             ElseIf cmdlevel = 1 Then
                 CommandFound = True
                 SuggestedCommands = SuggestedCommands & vbNewLine & dr(1) & Space(40 - Len(dr(1))) & dr(9)
-                dr.Close()
             End If
+            dr.Close()
         End If
         Exit Sub
 
@@ -365,9 +365,11 @@ angleconbrakcheck:
                 End If
                 If dr(7) = False And cmdlevel > 1 Then
                 End If
+                dr.Close()
                 Exit Sub
             End If
         End While
+        dr.Close()
     End Sub
     Private Sub checkthe_commandforhelp_inthirdlevel_withoutspace()
         Dim k As Integer
@@ -413,8 +415,8 @@ angleconbrakcheck:
             ElseIf cmdlevel = 2 Then
                 CommandFound = True
                 SuggestedCommands = SuggestedCommands & vbNewLine & dr(1) & Space(40 - Len(dr(1))) & dr(9)
-                dr.Close()
             End If
+            dr.Close()
         End If
         Exit Sub
 
@@ -447,9 +449,11 @@ angleconbrakcheck:
                 End If
                 If dr(7) = False And cmdlevel > 2 Then
                 End If
+                dr.Close()
                 Exit Sub
             End If
         End While
+        dr.Close()
 
     End Sub
 End Class

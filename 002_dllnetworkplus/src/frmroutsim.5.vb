@@ -63,9 +63,9 @@ Partial Public Class frmroutsim
                 If cmdlevel = 3 Then
                     CommandFound = True
                     SuggestedCommands = SuggestedCommands & vbNewLine & Dr(1) & Space(40 - Len(Dr(1))) & Dr(9)
-                    Dr.Close()
                 End If 'here ends if cmdlevel = 3
             End If
+            Dr.Close()
         End If 'here ends if i = 1
 
 
@@ -103,10 +103,12 @@ Partial Public Class frmroutsim
                 End If
                 If Dr(7) = False And cmdlevel > 3 Then
                 End If
+                Dr.Close()
                 Exit Sub
             End If
 
         End While
+        Dr.Close()
     End Sub
 
     ''' <summary>
@@ -156,9 +158,9 @@ Partial Public Class frmroutsim
                 If cmdlevel = 4 Then
                     CommandFound = True
                     SuggestedCommands = SuggestedCommands & vbNewLine & Dr(1) & Space(40 - Len(Dr(1))) & Dr(9)
-                    Dr.Close()
                 End If 'here ends if cmdlevel = 4
             End If
+            Dr.Close()
         End If 'here ends if i = 1
 
 
@@ -191,10 +193,12 @@ Partial Public Class frmroutsim
                 End If
                 If Dr(7) = False And cmdlevel > 4 Then
                 End If
+                Dr.Close()
                 Exit Sub
             End If
 
         End While
+        Dr.Close()
     End Sub
 
     ''' <summary>
@@ -242,9 +246,9 @@ Partial Public Class frmroutsim
                 If cmdlevel = 5 Then
                     CommandFound = True
                     SuggestedCommands = SuggestedCommands & vbNewLine & Dr(1) & Space(40 - Len(Dr(1))) & Dr(9)
-                    Dr.Close()
                 End If 'here ends if cmdlevel = 5
             End If
+            Dr.Close()
         End If 'here ends if i = 1
 
 
@@ -275,10 +279,12 @@ Partial Public Class frmroutsim
                 End If
                 If Dr(7) = False And cmdlevel > 5 Then
                 End If
+                Dr.Close()
                 Exit Sub
             End If
 
         End While
+        Dr.Close()
     End Sub
 
     ''' <summary>
@@ -326,9 +332,9 @@ Partial Public Class frmroutsim
                 If cmdlevel = 6 Then
                     CommandFound = True
                     SuggestedCommands = SuggestedCommands & vbNewLine & Dr(1) & Space(40 - Len(Dr(1))) & Dr(9)
-                    Dr.Close()
                 End If 'here ends if cmdlevel = 6
             End If
+            Dr.Close()
         End If 'here ends if i = 1
 
 

@@ -180,9 +180,11 @@ Partial Public Class frmroutsim
 
                 CommandFound = True
                 SuggestedCommands = SuggestedCommands & vbCrLf & rescmderr(1) & Space(40 - Len(rescmderr(1))) & rescmderr(9)
-                rescmderr.Close()
 
             End If
+
+            rescmderr.Close()
+
         End If
     End Sub
 
@@ -351,9 +353,10 @@ Partial Public Class frmroutsim
 
                 SuggestedCommands = SuggestedCommands & vbCrLf & rescmderr(1) & Space(40 - Len(rescmderr(1))) & rescmderr(9)
 
-                rescmderr.Close()
-
             End If
+
+            rescmderr.Close()
+
         End If
     End Sub
 

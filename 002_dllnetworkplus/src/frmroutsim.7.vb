@@ -364,14 +364,17 @@ Partial Public Class frmroutsim
 
                         End If
                     Loop
+                    dr2.Close()
 
                     '{{ If level 3 is the presnt level then do the help on this level avoid level 4}}
                 End If
                 ' Stops at the first fitting row even when nothing was listed. If no row fits,
                 ' CommandFound and SuggestedCommands are left as they were.
+                dr1.Close()
                 Exit Sub
             End If
         Loop
+        dr1.Close()
     End Sub
     ''' <summary>
     ''' Fourth-level check for cmds(3) under the rows in tblind(0) to tblind(2). It is reached only
@@ -490,10 +493,13 @@ Partial Public Class frmroutsim
                             SuggestedCommands = SuggestedCommands + vbCrLf & scmd & Space(40 - Len(scmd)) & cmdhelp
                         End If
                     Loop
+                    dr2.Close()
                 End If
+                dr1.Close()
                 Exit Sub
             End If
         Loop
+        dr1.Close()
 
     End Sub
 End Class
