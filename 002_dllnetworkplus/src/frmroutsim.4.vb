@@ -97,6 +97,7 @@ end_proc:
         For i = 0 To UBound(scmds)
             scmds(i) = ""
         Next
+        CommandFound = False
         i = 0
         Dim lLoc1 As Integer
         Dim lLoc2 As Integer
@@ -254,6 +255,7 @@ end_proc:
                     dr1.Read()
                     CommandFound = True
                     tblind(0) = dr1(0)
+                    dr1.Close()
                     Call checkthe_commandforhelp_inseclevel_withoutspace()
                 Else
                 End If
@@ -278,8 +280,8 @@ end_proc:
             ElseIf cmdlevel = 0 Then
                 CommandFound = True
                 SuggestedCommands = SuggestedCommands & vbNewLine & dr(3) & Space(40 - Len(dr(3))) & dr(15)
-                dr.Close()
             End If
+            dr.Close()
         End If
     End Sub
     Private Sub checkthe_commandforhelp_inseclevel_withoutspace()
@@ -325,8 +327,8 @@ end_proc:
             ElseIf cmdlevel = 1 Then
                 CommandFound = True
                 SuggestedCommands = SuggestedCommands & vbNewLine & dr(1) & Space(40 - Len(dr(1))) & dr(9)
-                dr.Close()
             End If
+            dr.Close()
         End If
         Exit Sub
 
@@ -363,9 +365,11 @@ angleconbrakcheck:
                 End If
                 If dr(7) = False And cmdlevel > 1 Then
                 End If
+                dr.Close()
                 Exit Sub
             End If
         End While
+        dr.Close()
     End Sub
     Private Sub checkthe_commandforhelp_inthirdlevel_withoutspace()
         Dim k As Integer
@@ -411,8 +415,8 @@ angleconbrakcheck:
             ElseIf cmdlevel = 2 Then
                 CommandFound = True
                 SuggestedCommands = SuggestedCommands & vbNewLine & dr(1) & Space(40 - Len(dr(1))) & dr(9)
-                dr.Close()
             End If
+            dr.Close()
         End If
         Exit Sub
 
@@ -445,9 +449,11 @@ angleconbrakcheck:
                 End If
                 If dr(7) = False And cmdlevel > 2 Then
                 End If
+                dr.Close()
                 Exit Sub
             End If
         End While
+        dr.Close()
 
     End Sub
 End Class

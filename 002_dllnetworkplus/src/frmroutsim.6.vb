@@ -68,6 +68,9 @@ Partial Public Class frmroutsim
 
             End If
         End While
+
+        rescmderr.Close()
+
     End Sub
 
     ''' <summary>
@@ -177,9 +180,11 @@ Partial Public Class frmroutsim
 
                 CommandFound = True
                 SuggestedCommands = SuggestedCommands & vbCrLf & rescmderr(1) & Space(40 - Len(rescmderr(1))) & rescmderr(9)
-                rescmderr.Close()
 
             End If
+
+            rescmderr.Close()
+
         End If
     End Sub
 
@@ -242,6 +247,9 @@ Partial Public Class frmroutsim
 
             End If
         End While
+
+        rescmderr.Close()
+
     End Sub
 
     ''' <summary>
@@ -345,9 +353,10 @@ Partial Public Class frmroutsim
 
                 SuggestedCommands = SuggestedCommands & vbCrLf & rescmderr(1) & Space(40 - Len(rescmderr(1))) & rescmderr(9)
 
-                rescmderr.Close()
-
             End If
+
+            rescmderr.Close()
+
         End If
     End Sub
 
@@ -414,6 +423,9 @@ Partial Public Class frmroutsim
 
             End If
         End While
+
+        rescmderr.Close()
+
     End Sub
 
     ''' <summary>
@@ -489,6 +501,8 @@ Partial Public Class frmroutsim
             End If
 
         ElseIf (cmdcntr = 1) Then
+
+            CommandFound = True
 
             ' A unique match is listed only when help is asked at this word.
             If (cmdlevel = 9) Then

@@ -58,6 +58,7 @@ Partial Public Class frmroutsim
                 ' deeper tables keep the word in column 1 instead.
                 tblind(0) = dr1.Item(0)
                 scmds(0) = dr1.Item(3)
+                dr1.Close()
                 If cmdlevel > 0 Then
                     checkthe_helpcommandin_seclevel1()
                 Else
@@ -94,6 +95,7 @@ Partial Public Class frmroutsim
                     checkthe_helpcommandin_seclevel()
                 ElseIf (dr1.Item(13) = False And cmdlevel > 0) Then
                 End If
+                dr1.Close()
 
             End If
 
@@ -163,6 +165,7 @@ Partial Public Class frmroutsim
         Do While dr1.Read
             count = count + 1
         Loop
+        dr1.Close()
         ' No keyword starts with the typed word, so anglebrac_checkin_seclevel is tried.
         If count = 0 Then
             CommandFound = False
@@ -361,14 +364,17 @@ Partial Public Class frmroutsim
 
                         End If
                     Loop
+                    dr2.Close()
 
                     '{{ If level 3 is the presnt level then do the help on this level avoid level 4}}
                 End If
                 ' Stops at the first fitting row even when nothing was listed. If no row fits,
                 ' CommandFound and SuggestedCommands are left as they were.
+                dr1.Close()
                 Exit Sub
             End If
         Loop
+        dr1.Close()
     End Sub
     ''' <summary>
     ''' Fourth-level check for cmds(3) under the rows in tblind(0) to tblind(2). It is reached only
@@ -389,6 +395,7 @@ Partial Public Class frmroutsim
         Do While dr1.Read
             count = count + 1
         Loop
+        dr1.Close()
         If count = 0 Then
             anglebrac_checkin_fourthlevel()
         ElseIf count >= 2 Then
@@ -432,6 +439,7 @@ Partial Public Class frmroutsim
 
                 ElseIf (dr1.Item(7) = False And cmdlevel > 3) Then
                 End If
+                dr1.Close()
             End If
 
         End If
@@ -485,10 +493,13 @@ Partial Public Class frmroutsim
                             SuggestedCommands = SuggestedCommands + vbCrLf & scmd & Space(40 - Len(scmd)) & cmdhelp
                         End If
                     Loop
+                    dr2.Close()
                 End If
+                dr1.Close()
                 Exit Sub
             End If
         Loop
+        dr1.Close()
 
     End Sub
 End Class

@@ -118,6 +118,8 @@ Public Class ConsoleTests
         Ends("", "Router1#conf", "", LSet("configure", 40) & "Enter configuration mode", "Router1#conf", "")
         Keys("igure ?")
         Ends("", "Router1#configure ", "", LSet("terminal", 40) & "Configure from the terminal", "Router1#configure ", "")
+        Keys("{ENTER}", "xyz?")
+        Ends("incomplete command", "Router1#xyz", "", "", "Router1#xyz", "")
     End Sub
 
     <Fact>
@@ -222,5 +224,14 @@ Public Class ConsoleTests
         Assert.Equal("255.255.255.0", ap.cmblocalsubmask.Text)
         Assert.Equal("6- 2.437GHz", ap.cmbwirelesschannel.Text)
         ap.Close()
+    End Sub
+
+    <Fact>
+    Public Sub HelpLeavesTheLabFreeToReset()
+        Enable()
+        Keys("configure terminal", "{ENTER}", "ip access-list extended A", "{ENTER}", "deny ip any any ?")
+        Ends("", "<carriage return>", "Router1(config-ext-nacl)#deny ip any any", "")
+        f.butreset.PerformClick()
+        Ends("Press ""Enter"" to start")
     End Sub
 End Class
