@@ -14,12 +14,10 @@ namespace UserCtlSim
 
         private void Init()
         {
-            IConnectionPoint point = null;
             Guid guid = new Guid(new byte[] { 0x90, 120, 0x2d, 0xb7, 200, 0x3b, 0xa5, 0x48, 0xb7, 0, 15, 0x49, 3, 0x55, 0x42, 0x6e });
             // Looks up the connection point for the event interface this GUID identifies; a
             // failing HRESULT surfaces as an exception.
-            this.m_ConnectionPointContainer.FindConnectionPoint(ref guid, out point);
-            this.m_ConnectionPoint = point;
+            this.m_ConnectionPointContainer.FindConnectionPoint(ref guid, out this.m_ConnectionPoint);
             this.m_aEventSinkHelpers = new ArrayList();
         }
 
