@@ -10,14 +10,12 @@ Public Class frmflashcard
     End Sub
 
     Private Sub frmflashcard_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        Dim cancel As Boolean = e.Cancel
         Select Case e.CloseReason
             Case CloseReason.UserClosing
                 Me.TopMost = False
                 ' Only user closes, including the Close button, clear the shared open flag; other
                 ' close reasons leave it set.
                 blncheckisformopen = False
-                cancel = False
         End Select
 
     End Sub

@@ -41,13 +41,9 @@ Public Class frmmacaddfilterlist
     End Sub
 
     Private Sub frmmacaddfilterlist_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        Dim cancel As Boolean = e.Cancel
-        Dim reason As CloseReason = e.CloseReason
-
-        If reason = CloseReason.UserClosing Then
+        If e.CloseReason = CloseReason.UserClosing Then
             blncheckforms = False
             blncheckisformopen = False
-            cancel = False
         End If
     End Sub
 
