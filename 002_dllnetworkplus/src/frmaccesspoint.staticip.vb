@@ -71,9 +71,9 @@ Partial Public Class frmaccesspoint
     Private Sub save_accpointstaticipconf()
         Dim mycmd As OleDbCommand
         Dim myreader As OleDbDataReader
-        Dim interface_type, sm1, sm2 As String
-        sm1 = ""
-        sm2 = ""
+        Dim interface_type, submask, defgateway As String
+        submask = ""
+        defgateway = ""
         interface_type = "FastEthernet0"
         Dim cli_leasetime, max_dhcpusers As Integer
         Dim localipadd As String = ""
@@ -138,16 +138,15 @@ Partial Public Class frmaccesspoint
         Else
             localipadd = "UA"
         End If
-        ' sm1 holds the subnet mask and sm2 the default gateway.
         If Not txtsetupsubmask1.Text = "" And Not txtsetupsubmask2.Text = "" And Not txtsetupsubmask3.Text = "" And Not txtsetupsubmask4.Text = "" Then
-            sm1 = txtsetupsubmask1.Text & "." & txtsetupsubmask2.Text & "." & txtsetupsubmask3.Text & "." & txtsetupsubmask4.Text
+            submask = txtsetupsubmask1.Text & "." & txtsetupsubmask2.Text & "." & txtsetupsubmask3.Text & "." & txtsetupsubmask4.Text
         Else
-            sm1 = "UA"
+            submask = "UA"
         End If
         If Not txtsetupgateway1.Text = "" And Not txtsetupgateway2.Text = "" And Not txtsetupgateway3.Text = "" And Not txtsetupgateway4.Text = "" Then
-            sm2 = txtsetupgateway1.Text & "." & txtsetupgateway2.Text & "." & txtsetupgateway3.Text & "." & txtsetupgateway4.Text
+            defgateway = txtsetupgateway1.Text & "." & txtsetupgateway2.Text & "." & txtsetupgateway3.Text & "." & txtsetupgateway4.Text
         Else
-            sm2 = "UA"
+            defgateway = "UA"
         End If
         mycmd = New OleDbCommand("select * from accpoint_setup_staticip where hostname=? ", con)
         ' Concatenating with "" turns a Nothing deviceused into an empty string, so the parameter
@@ -159,8 +158,8 @@ Partial Public Class frmaccesspoint
             ' must follow the ? order exactly, with hostname last here.
             mycmd = New OleDbCommand("update accpoint_setup_staticip set localip_add=?,local_subnetmask=?,def_gateway=?, dhcp_startadd=?,max_dhcpusers=?,client_leasetime=?,staticdns1=?,staticdns2=?,interfacetype=?,dhcpmacadd=?,router_macadd=?,router_name=?,host_name=?,domain_name=? where hostname=? ", con)
             mycmd.Parameters.AddWithValue("@localip_add", localipadd)
-            mycmd.Parameters.AddWithValue("@local_subnetmask", sm1)
-            mycmd.Parameters.AddWithValue("@def_gateway", sm2)
+            mycmd.Parameters.AddWithValue("@local_subnetmask", submask)
+            mycmd.Parameters.AddWithValue("@def_gateway", defgateway)
             mycmd.Parameters.AddWithValue("@dhcp_startadd", dhcp_stad)
             mycmd.Parameters.AddWithValue("@max_dhcpusers", max_dhcpusers)
             mycmd.Parameters.AddWithValue("@client_leasetime", cli_leasetime)
@@ -179,8 +178,8 @@ Partial Public Class frmaccesspoint
             ' in the update.
             mycmd = New OleDbCommand("insert into accpoint_setup_staticip(localip_add,local_subnetmask,def_gateway,dhcp_startadd,max_dhcpusers,client_leasetime,staticdns1,staticdns2,hostname,interfacetype,dhcpmacadd,router_macadd,router_name,host_name,domain_name) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)", con)
             mycmd.Parameters.AddWithValue("@localip_add", localipadd)
-            mycmd.Parameters.AddWithValue("@local_subnetmask", sm1)
-            mycmd.Parameters.AddWithValue("@def_gateway", sm2)
+            mycmd.Parameters.AddWithValue("@local_subnetmask", submask)
+            mycmd.Parameters.AddWithValue("@def_gateway", defgateway)
             mycmd.Parameters.AddWithValue("@dhcp_startadd", dhcp_stad)
             mycmd.Parameters.AddWithValue("@max_dhcpusers", max_dhcpusers)
             mycmd.Parameters.AddWithValue("@client_leasetime", cli_leasetime)

@@ -349,7 +349,7 @@ Partial Public Class frmaccesspoint
 
         Dim setupstaticip_localadd As String = ""
         Dim setupstaticip_subnetmask As String = ""
-        Dim setupstaticip_field2 As String = ""
+        Dim setupstaticip_defgateway As String = ""
         Dim setupstaticip_dhcpstartadd As String = ""
         Dim setupstaticip_staticdns1 As String = ""
         Dim setupstaticip_staticdns2 As String = ""
@@ -371,7 +371,7 @@ Partial Public Class frmaccesspoint
             ' Integer.
             setupstaticip_localadd = sqlr(0)
             setupstaticip_subnetmask = sqlr(1)
-            setupstaticip_field2 = sqlr(2)
+            setupstaticip_defgateway = sqlr(2)
             setupstaticip_dhcpstartadd = sqlr(3)
             setupstaticip_maxdhcpusers = sqlr(4)
             setupstaticip_clientleaseminutes = sqlr(5)
@@ -388,7 +388,7 @@ Partial Public Class frmaccesspoint
         ' An empty or "UA" value splits into a single element, so each UBound > 0 test below means
         ' a dotted address was stored. Such an address must have four parts, because indexes 0 to
         ' 3 are read.
-        Dim tokens1() As String = Split(setupstaticip_localadd, ".")
+        Dim splitip() As String = Split(setupstaticip_localadd, ".")
         Dim dhcpstartip1() As String = Split(setupstaticip_dhcpstartadd, ".")
         Dim splitdns1() As String = Split(setupstaticip_staticdns1, ".")
         Dim splitdns2() As String = Split(setupstaticip_staticdns2, ".")
@@ -410,12 +410,12 @@ Partial Public Class frmaccesspoint
 
         End If
 
-        If UBound(tokens1) > 0 Then
+        If UBound(splitip) > 0 Then
 
-            txtsetuplocalip1.Text = tokens1(0)
-            txtsetuplocalip2.Text = tokens1(1)
-            txtsetuplocalip3.Text = tokens1(2)
-            txtsetuplocalip4.Text = tokens1(3)
+            txtsetuplocalip1.Text = splitip(0)
+            txtsetuplocalip2.Text = splitip(1)
+            txtsetuplocalip3.Text = splitip(2)
+            txtsetuplocalip4.Text = splitip(3)
 
         End If
 
@@ -423,21 +423,21 @@ Partial Public Class frmaccesspoint
         ' non-empty mask other than "UA" must have four parts.
         If setupstaticip_subnetmask <> "UA" And setupstaticip_subnetmask <> "" Then
 
-            tokens1 = Split(setupstaticip_subnetmask, ".")
-            txtsetupsubmask1.Text = tokens1(0)
-            txtsetupsubmask2.Text = tokens1(1)
-            txtsetupsubmask3.Text = tokens1(2)
-            txtsetupsubmask4.Text = tokens1(3)
+            splitip = Split(setupstaticip_subnetmask, ".")
+            txtsetupsubmask1.Text = splitip(0)
+            txtsetupsubmask2.Text = splitip(1)
+            txtsetupsubmask3.Text = splitip(2)
+            txtsetupsubmask4.Text = splitip(3)
 
         End If
 
-        If setupstaticip_field2 <> "UA" And setupstaticip_field2 <> "" Then
+        If setupstaticip_defgateway <> "UA" And setupstaticip_defgateway <> "" Then
 
-            tokens1 = Split(setupstaticip_field2, ".")
-            txtsetupgateway1.Text = tokens1(0)
-            txtsetupgateway2.Text = tokens1(1)
-            txtsetupgateway3.Text = tokens1(2)
-            txtsetupgateway4.Text = tokens1(3)
+            splitip = Split(setupstaticip_defgateway, ".")
+            txtsetupgateway1.Text = splitip(0)
+            txtsetupgateway2.Text = splitip(1)
+            txtsetupgateway3.Text = splitip(2)
+            txtsetupgateway4.Text = splitip(3)
 
         End If
 
@@ -540,19 +540,19 @@ Partial Public Class frmaccesspoint
         If setupautodhcp_subnetmask <> "UA" Then
             cmblocalsubmask.Text = setupautodhcp_subnetmask
         End If
-        Dim tokens1() As String = Split(setupautodhcp_dhcpstartadd, ".")
-        Dim tokens2() As String = Split(setupautodhcp_localadd, ".")
-        Dim tokens3() As String = Split(setupautodhcp_staticdns1, ".")
-        Dim tokens4() As String = Split(setupautodhcp_staticdns2, ".")
+        Dim dhcpstartip1() As String = Split(setupautodhcp_dhcpstartadd, ".")
+        Dim splitip() As String = Split(setupautodhcp_localadd, ".")
+        Dim splitdns1() As String = Split(setupautodhcp_staticdns1, ".")
+        Dim splitdns2() As String = Split(setupautodhcp_staticdns2, ".")
 
         'If there is a value in the dhcp start ip field, bring value to the dhcp enable fields, and disable the dhcp disable fields.
-        If UBound(tokens1) > 0 Then
+        If UBound(dhcpstartip1) > 0 Then
 
             rdodhcpdisable.Checked = False
             rdodhcpenable.Checked = True
             enabledhpcontrols()
-            lbldhcpstartip1.Text = tokens1(0) + "." + tokens1(1) + "." + tokens1(2) + "."
-            DhcpStartIp1TextBox.Text = tokens1(3)
+            lbldhcpstartip1.Text = dhcpstartip1(0) + "." + dhcpstartip1(1) + "." + dhcpstartip1(2) + "."
+            DhcpStartIp1TextBox.Text = dhcpstartip1(3)
 
         Else
 
@@ -562,30 +562,30 @@ Partial Public Class frmaccesspoint
 
         End If
 
-        If UBound(tokens2) > 0 Then
+        If UBound(splitip) > 0 Then
 
-            txtlocalip1.Text = tokens2(0)
-            txtlocalip2.Text = tokens2(1)
-            txtlocalip3.Text = tokens2(2)
-            txtlocalip4.Text = tokens2(3)
-
-        End If
-
-        If UBound(tokens3) > 0 Then
-
-            Dns1Ip1TextBox.Text = tokens3(0)
-            Dns1Ip2TextBox.Text = tokens3(1)
-            Dns1Ip3TextBox.Text = tokens3(2)
-            Dns1Ip4TextBox.Text = tokens3(3)
+            txtlocalip1.Text = splitip(0)
+            txtlocalip2.Text = splitip(1)
+            txtlocalip3.Text = splitip(2)
+            txtlocalip4.Text = splitip(3)
 
         End If
 
-        If UBound(tokens4) > 0 Then
+        If UBound(splitdns1) > 0 Then
 
-            Dns2Ip1TextBox.Text = tokens4(0)
-            Dns2Ip2TextBox.Text = tokens4(1)
-            Dns2Ip3TextBox.Text = tokens4(2)
-            Dns2Ip4TextBox.Text = tokens4(3)
+            Dns1Ip1TextBox.Text = splitdns1(0)
+            Dns1Ip2TextBox.Text = splitdns1(1)
+            Dns1Ip3TextBox.Text = splitdns1(2)
+            Dns1Ip4TextBox.Text = splitdns1(3)
+
+        End If
+
+        If UBound(splitdns2) > 0 Then
+
+            Dns2Ip1TextBox.Text = splitdns2(0)
+            Dns2Ip2TextBox.Text = splitdns2(1)
+            Dns2Ip3TextBox.Text = splitdns2(2)
+            Dns2Ip4TextBox.Text = splitdns2(3)
 
         End If
 
