@@ -31,7 +31,7 @@ CREATE TABLE tbl_wirelesscontroller_qusans (qid INT, tblname TEXT, fieldtype TEX
 CREATE TABLE dhcpserver_tbl (servipadd TEXT, servsubmask TEXT, servdefgateway TEXT, startipadd TEXT, endipadd TEXT, subnetmask TEXT, defgateway TEXT, dns1add TEXT, dns2add TEXT, hostname TEXT);
 CREATE TABLE pcipv4prop (hostname TEXT, ipadd TEXT, macaddr TEXT, ipautomatic YESNO, submask TEXT);
 CREATE TABLE dhcp_userlogin (username TEXT, passwd TEXT);
--- router simulator: lab tables (issue 6)
+-- router simulator: lab tables
 CREATE TABLE routervariables (Config_Variable TEXT);
 CREATE TABLE config_template (Config_Variable TEXT);
 INSERT INTO config_template VALUES ('HostName');
@@ -84,14 +84,14 @@ CREATE TABLE stp_portinfo (dev_name TEXT, int_name TEXT, port_role TEXT, port_st
 CREATE TABLE redist_tbl (dev_name TEXT, to_protocol TEXT, from_protocol TEXT, metric TEXT);
 CREATE TABLE rout_map_tbl (dev_name TEXT, map_name TEXT, map_action TEXT, seq_num INT);
 CREATE TABLE pcwirelessconf (hostname TEXT, wirelessmode TEXT, ssid TEXT, channel TEXT, security TEXT, seckey TEXT);
--- router simulator: questions (issue 9)
+-- router simulator: questions
 CREATE TABLE simulator1qus (qid INT, question TEXT, labfile TEXT, answer TEXT, userans TEXT, flashcard TEXT, resfilename TEXT, anstype TEXT, ansfield TEXT);
 INSERT INTO simulator1qus VALUES (1, 'Give the access point the network name (SSID) office, then Save & Exit.', 'lab1.exp', 'office', 'NA', 'An access point joins wireless clients to the wired network under its network name (SSID).', 'NA', 'accwireless', 'ssidname');
 INSERT INTO simulator1qus VALUES (2, 'Put the access point''s wireless network on channel 11, then Save & Exit.', 'lab1.exp', '11- 2.462GHz', 'NA', 'Channels 1, 6 and 11 do not overlap.', 'NA', 'accwireless', 'channel');
 INSERT INTO simulator1qus VALUES (3, 'Give the access point the static address 192.168.1.1 with mask 255.255.255.0, then Save & Exit.', 'lab1.exp', '192.168.1.1#255.255.255.0', 'NA', '', 'NA', 'accstaticip', 'staticip');
 INSERT INTO simulator1qus VALUES (4, 'Join the laptop to the wireless network office, then Save & Exit.', 'lab1.exp', 'office', 'NA', '', 'NA', 'pcwireless', 'ssid');
 INSERT INTO simulator1qus VALUES (5, 'Set the access point''s local address to 192.168.1.1 with mask 255.255.255.0, then Save & Exit.', 'lab1.exp', '192.168.1.1255.255.255.0', 'NA', '', 'NA', 'NA', 'NA');
--- router simulator: command tables (issue 7)
+-- router simulator: command tables
 -- Read by ordinal and by name. tblsublabcmds (level 0): 0 tbl_index, 1 ref (device.dev_index), 2 commandprompt, 3 command, 4 nextprompt (the mode the command enters, else NULL), 5 cmdstatus (enabled; listed by Tab), 13 nextlevel (takes further words), 15 commanddesc (help).
 -- tblsublabcmds1..9 (level n): 0 tbl_index, 1 command, 2 ref (tbl_index of the parent row one level up), 3 nextprompt, 7 nextlevel, 9 commanddesc. A command beginning with < is a placeholder (<a-b>, <a-b/c-d>, <A.B.C.D>, <H.H.H>, <WORD>, <LINE>); end_cmd marks that the command may end there.
 CREATE TABLE tblsublabcmds (tbl_index INT, ref INT, commandprompt TEXT, command TEXT COLLATE NOCASE, nextprompt TEXT, cmdstatus YESNO, col6 TEXT, col7 TEXT, col8 TEXT, col9 TEXT, col10 TEXT, col11 TEXT, col12 TEXT, nextlevel YESNO, col14 TEXT, commanddesc TEXT);
