@@ -1,6 +1,5 @@
 Imports System.Data
 Imports System.Data.OleDb
-Imports LanmeLio.gFunctionZenreMex
 
 ''' <summary>
 ''' This module holds the shared connection and the state for the exam session and its settings. The
