@@ -292,8 +292,8 @@ Public Class frmsavedres
         Dim strprottype As String
         Dim strqidstr As String
         Dim intqidval As Integer
-        Dim strAnsSel As Boolean
-        Dim strAnsCor As Boolean
+        Dim blnAnsSel As Boolean
+        Dim blnAnsCor As Boolean
         Dim sqlins As OleDb.OleDbCommand
         ' Fields are read by fixed position. Field 6 is skipped, and a line needs at least nine
         ' #-separated fields or this throws IndexOutOfRangeException.
@@ -305,15 +305,15 @@ Public Class frmsavedres
         strWord(7) = Trim(strWord(7))
         ' Assigning a String to a Boolean accepts True or False in any case, or a number, where
         ' zero is False. Any other text throws InvalidCastException and ends the load.
-        strAnsSel = strWord(7)
+        blnAnsSel = strWord(7)
         strWord(8) = Trim(strWord(8))
-        strAnsCor = strWord(8)
+        blnAnsCor = strWord(8)
 
 
         ' OleDb ignores parameter names and binds the ? markers by position. The AddWithValue
         ' calls must follow marker order: description, protocol type, then profile name. Booleans
         ' concatenate as the words True and False, which Access SQL reads as boolean literals.
-        sqlins = New OleDbCommand("update tbl_qosprofile set qos_description=?,qos_prottype=?,userstatus=" & strAnsSel & ",AnsCor=" & strAnsCor & " where qos_profname=? and qid=" & intQid, con)
+        sqlins = New OleDbCommand("update tbl_qosprofile set qos_description=?,qos_prottype=?,userstatus=" & blnAnsSel & ",AnsCor=" & blnAnsCor & " where qos_profname=? and qid=" & intQid, con)
         sqlins.Parameters.AddWithValue("@qos_description", strQosdesc)
         sqlins.Parameters.AddWithValue("@qos_prottype", strprottype)
         sqlins.Parameters.AddWithValue("@qos_profname", strqosprofname)
@@ -323,7 +323,7 @@ Public Class frmsavedres
     Private Sub procto_insert_wlantable(ByVal strnewline As String)
         Dim strWord() As String = Split(strnewline, "#")
         Dim strMode As String
-        Dim strWlanindex As String = ""
+        Dim strwlantype As String = ""
         Dim strnetname As String = ""
         Dim strnetssid As String
         Dim strnetid As String
@@ -331,7 +331,7 @@ Public Class frmsavedres
         Dim strnetstatus As String
         Dim blnstatus As Boolean
         Dim strradiopolicy As String = ""
-        Dim strbrdign As String
+        Dim strifgrp As String
         Dim blnbroadign As Boolean
         Dim blnmcastign As Boolean
         Dim strlayer2sec As String
@@ -349,8 +349,8 @@ Public Class frmsavedres
         Dim blnclientCAC As Boolean
         Dim intmaxAllowedclients As Integer
 
-        Dim strAnsSel As Boolean
-        Dim strAnsCor As Boolean
+        Dim blnAnsSel As Boolean
+        Dim blnAnsCor As Boolean
 
         Dim sqlins As OleDb.OleDbCommand
 
@@ -361,7 +361,7 @@ Public Class frmsavedres
         ' one of the two paths.
         If strMode <> "remove" And strMode <> "enabledisable" Then
             'if remove was selected and the user chooses 'yes' then 'No' records in the save results file and 'No' records in temp file.
-            strWlanindex = Trim(strWord(4))
+            strwlantype = Trim(strWord(4))
             ' The profile name is not trimmed, so it is stored with any surrounding spaces.
             ' update_wlantable matches on it the same untrimmed way.
             strnetname = strWord(5)
@@ -371,7 +371,7 @@ Public Class frmsavedres
             strnetstatus = Trim(strWord(8))
             blnstatus = strnetstatus
             strradiopolicy = Trim(strWord(9))
-            strbrdign = Trim(strWord(10))
+            strifgrp = Trim(strWord(10))
             strWord(11) = Trim(strWord(11))
             blnmcastign = strWord(11)
             strWord(12) = Trim(strWord(12))
@@ -400,18 +400,18 @@ Public Class frmsavedres
             ' Fields 26 to 39 are not read. Even so, a line needs fields up to index 41, or this
             ' throws IndexOutOfRangeException.
             strWord(40) = Trim(strWord(40))
-            strAnsSel = strWord(40)
+            blnAnsSel = strWord(40)
             strWord(41) = Trim(strWord(41))
-            strAnsCor = strWord(41)
+            blnAnsCor = strWord(41)
 
             Dim sql As String
-            sql = "insert into tbl_wlans(wlantype,wlanprofname,wlanSSID,wlanid,wlanstatus,radiopolicy,interfacegroup,mcastvlanfeature,broadcastssid,layer2security,macfiltering,wpapolicy,wpa2policy,wpa2encryption,authkeymgmt,pskformat,pskvalue,qosvalue,WMMpolicy,apcac,clientcac,maxallowclient,qid,userstatus,Anscor) values(?,?,?," & intnetid & "," & blnstatus & ",?,?," & blnmcastign & "," & blnbroadign & ",?," & blnmaccfilter & "," & blnetwpapolicy & "," & blnetwpa2policy & ",?,?,?,?,?,?," & blnapCAC & "," & blnclientCAC & "," & intmaxAllowedclients & "," & intQid & "," & strAnsSel & "," & strAnsCor & ")"
+            sql = "insert into tbl_wlans(wlantype,wlanprofname,wlanSSID,wlanid,wlanstatus,radiopolicy,interfacegroup,mcastvlanfeature,broadcastssid,layer2security,macfiltering,wpapolicy,wpa2policy,wpa2encryption,authkeymgmt,pskformat,pskvalue,qosvalue,WMMpolicy,apcac,clientcac,maxallowclient,qid,userstatus,Anscor) values(?,?,?," & intnetid & "," & blnstatus & ",?,?," & blnmcastign & "," & blnbroadign & ",?," & blnmaccfilter & "," & blnetwpapolicy & "," & blnetwpa2policy & ",?,?,?,?,?,?," & blnapCAC & "," & blnclientCAC & "," & intmaxAllowedclients & "," & intQid & "," & blnAnsSel & "," & blnAnsCor & ")"
             sqlins = New OleDbCommand(sql, con)
-            sqlins.Parameters.AddWithValue("@wlantype", strWlanindex)
+            sqlins.Parameters.AddWithValue("@wlantype", strwlantype)
             sqlins.Parameters.AddWithValue("@wlanprofname", strnetname)
             sqlins.Parameters.AddWithValue("@wlanSSID", strnetssid)
             sqlins.Parameters.AddWithValue("@radiopolicy", strradiopolicy)
-            sqlins.Parameters.AddWithValue("@interfacegroup", strbrdign)
+            sqlins.Parameters.AddWithValue("@interfacegroup", strifgrp)
             sqlins.Parameters.AddWithValue("@layer2security", strlayer2sec)
             sqlins.Parameters.AddWithValue("@wpa2encryption", strwpa2encryption)
             sqlins.Parameters.AddWithValue("@authkeymgmt", strauthkey)
@@ -429,7 +429,7 @@ Public Class frmsavedres
     Private Sub update_wlantable(ByVal strnewline As String)
         Dim strWord() As String
         Dim strMode As String
-        Dim strWlanindex As String = ""
+        Dim strwlantype As String = ""
         Dim strnetname As String = ""
         Dim strnetssid As String
         Dim strnetid As String
@@ -437,7 +437,7 @@ Public Class frmsavedres
         Dim strnetstatus As String
         Dim blnstatus As Boolean
         Dim strradiopolicy As String = ""
-        Dim strbrdign As String
+        Dim strifgrp As String
         Dim blnbroadign As Boolean
         Dim blnmcastign As Boolean
         Dim strlayer2sec As String
@@ -453,8 +453,8 @@ Public Class frmsavedres
         Dim blnapCAC As Boolean
         Dim blnclientCAC As Boolean
         Dim intmaxAllowedclients As Integer
-        Dim strAnsSel As Boolean
-        Dim strAnsCor As Boolean
+        Dim blnAnsSel As Boolean
+        Dim blnAnsCor As Boolean
         Dim sqlins As OleDb.OleDbCommand
 
         Dim sql As String
@@ -462,7 +462,7 @@ Public Class frmsavedres
         ' Here the mode is read from field 3, one later than in procto_insert_wlantable, and field
         ' 2 is not read. The other fields sit at the same indices as for an insert.
         strMode = Trim(strWord(3))
-        strWlanindex = Trim(strWord(4))
+        strwlantype = Trim(strWord(4))
         strnetname = strWord(5)
         strnetssid = Trim(strWord(6))
         strnetid = Trim(strWord(7))
@@ -470,7 +470,7 @@ Public Class frmsavedres
         strnetstatus = Trim(strWord(8))
         blnstatus = strnetstatus
         strradiopolicy = Trim(strWord(9))
-        strbrdign = Trim(strWord(10))
+        strifgrp = Trim(strWord(10))
         strWord(11) = Trim(strWord(11))
         blnmcastign = strWord(11)
         strWord(12) = Trim(strWord(12))
@@ -497,17 +497,17 @@ Public Class frmsavedres
         intmaxAllowedclients = CInt(strWord(25))
 
         strWord(40) = Trim(strWord(40))
-        strAnsSel = strWord(40)
+        blnAnsSel = strWord(40)
         strWord(41) = Trim(strWord(41))
-        strAnsCor = strWord(41)
+        blnAnsCor = strWord(41)
 
         ' Rows are matched on profile name and the current qid. If none match, nothing changes and
         ' no error is raised. The profile name parameter is added last because its marker is last,
         ' in the WHERE clause.
-        sql = "update tbl_wlans set wlanstatus=" & blnstatus & ",radiopolicy=?,interfacegroup=?,mcastvlanfeature =" & blnmcastign & ",broadcastssid=" & blnbroadign & ",layer2security=?,macfiltering=" & blnmaccfilter & ",wpapolicy=" & blnetwpapolicy & ",wpa2policy=" & blnetwpa2policy & ",wpa2encryption=?,authkeymgmt=?,pskformat=?,pskvalue=?,qosvalue=?,WMMpolicy=?,apcac=" & blnapCAC & ",clientcac=" & blnclientCAC & ",maxallowclient=" & intmaxAllowedclients & ",userstatus=" & strAnsSel & ",Anscor=" & strAnsCor & " where wlanprofname=? and qid=" & intQid
+        sql = "update tbl_wlans set wlanstatus=" & blnstatus & ",radiopolicy=?,interfacegroup=?,mcastvlanfeature =" & blnmcastign & ",broadcastssid=" & blnbroadign & ",layer2security=?,macfiltering=" & blnmaccfilter & ",wpapolicy=" & blnetwpapolicy & ",wpa2policy=" & blnetwpa2policy & ",wpa2encryption=?,authkeymgmt=?,pskformat=?,pskvalue=?,qosvalue=?,WMMpolicy=?,apcac=" & blnapCAC & ",clientcac=" & blnclientCAC & ",maxallowclient=" & intmaxAllowedclients & ",userstatus=" & blnAnsSel & ",Anscor=" & blnAnsCor & " where wlanprofname=? and qid=" & intQid
         sqlins = New OleDbCommand(sql, con)
         sqlins.Parameters.AddWithValue("@radiopolicy", strradiopolicy)
-        sqlins.Parameters.AddWithValue("@interfacegroup", strbrdign)
+        sqlins.Parameters.AddWithValue("@interfacegroup", strifgrp)
         sqlins.Parameters.AddWithValue("@layer2security", strlayer2sec)
         sqlins.Parameters.AddWithValue("@wpa2encryption", strwpa2encryption)
         sqlins.Parameters.AddWithValue("@authkeymgmt", strauthkey)
@@ -526,13 +526,13 @@ Public Class frmsavedres
         Dim stridStr As String
         Dim strmacadd As String
         Dim strPortnumStr As String
-        Dim intportnum As Integer
-        Dim strVlanid As String
+        Dim intvlanid As Integer
         Dim stripaddr As String
         Dim strnetmask As String
         Dim strgateway As String
         Dim strprimdhcpadd As String
         Dim strsecdhcpadd As String
+        Dim straclname As String
         Dim strAnsSelStr As String
         Dim strAnsCorStr As String
         Dim blnAnsSel As Boolean
@@ -547,14 +547,14 @@ Public Class frmsavedres
         strmacadd = Trim(strWord(4))
         strWord(5) = Trim(strWord(5))
         strPortnumStr = strWord(5)
-        Dim intportnum1 As Integer = CInt(strPortnumStr)
-        intportnum = CInt(strWord(6))
-        strVlanid = Trim(strWord(7))
-        stripaddr = Trim(strWord(8))
-        strnetmask = Trim(strWord(9))
-        strgateway = Trim(strWord(10))
-        strprimdhcpadd = Trim(strWord(11))
-        strsecdhcpadd = Trim(strWord(12))
+        Dim intportnum As Integer = CInt(strPortnumStr)
+        intvlanid = CInt(strWord(6))
+        stripaddr = Trim(strWord(7))
+        strnetmask = Trim(strWord(8))
+        strgateway = Trim(strWord(9))
+        strprimdhcpadd = Trim(strWord(10))
+        strsecdhcpadd = Trim(strWord(11))
+        straclname = Trim(strWord(12))
         ' Field 13 is not read. Fields 14 and 15 carry the selected and correct flags.
         strWord(14) = Trim(strWord(14))
         strAnsSelStr = strWord(14)
@@ -563,15 +563,15 @@ Public Class frmsavedres
         strAnsCorStr = strWord(15)
         blnAnsCor = strAnsCorStr
 
-        sqlins = New OleDbCommand("insert into tbl_controller_interfacedetails(int_name,mac_add,port_num,vlan_identifier,ip_add,net_mask,gateway,primarydhcpserver,secdhcpserver,aclname,qid,userstatus,Anscor) values(?,?," & intportnum1 & "," & intportnum & ",?,?,?,?,?,?," & intQid & "," & blnAnsSel & "," & blnAnsCor & ")", con)
+        sqlins = New OleDbCommand("insert into tbl_controller_interfacedetails(int_name,mac_add,port_num,vlan_identifier,ip_add,net_mask,gateway,primarydhcpserver,secdhcpserver,aclname,qid,userstatus,Anscor) values(?,?," & intportnum & "," & intvlanid & ",?,?,?,?,?,?," & intQid & "," & blnAnsSel & "," & blnAnsCor & ")", con)
         sqlins.Parameters.AddWithValue("@int_name", strintname)
         sqlins.Parameters.AddWithValue("@mac_add", strmacadd)
-        sqlins.Parameters.AddWithValue("@ip_add", strVlanid)
-        sqlins.Parameters.AddWithValue("@net_mask", stripaddr)
-        sqlins.Parameters.AddWithValue("@gateway", strnetmask)
-        sqlins.Parameters.AddWithValue("@primarydhcpserver", strgateway)
-        sqlins.Parameters.AddWithValue("@secdhcpserver", strprimdhcpadd)
-        sqlins.Parameters.AddWithValue("@aclname", strsecdhcpadd)
+        sqlins.Parameters.AddWithValue("@ip_add", stripaddr)
+        sqlins.Parameters.AddWithValue("@net_mask", strnetmask)
+        sqlins.Parameters.AddWithValue("@gateway", strgateway)
+        sqlins.Parameters.AddWithValue("@primarydhcpserver", strprimdhcpadd)
+        sqlins.Parameters.AddWithValue("@secdhcpserver", strsecdhcpadd)
+        sqlins.Parameters.AddWithValue("@aclname", straclname)
         sqlins.ExecuteNonQuery()
 
     End Sub
@@ -589,7 +589,7 @@ Public Class frmsavedres
         Dim blnservstatus As Boolean
         Dim blnrfcsup As Boolean
         Dim blnnetUserAuth As Boolean
-        Dim intMANACC As Integer
+        Dim intservtimeout As Integer
         Dim blnManagement As Boolean
         Dim blnIPSECSupport As Boolean
         Dim strAnsSelStr As String
@@ -617,7 +617,7 @@ Public Class frmsavedres
         strWord(10) = Trim(strWord(10))
         blnrfcsup = strWord(10)
         strWord(11) = Trim(strWord(11))
-        intMANACC = CInt(strWord(11))
+        intservtimeout = CInt(strWord(11))
         strWord(12) = Trim(strWord(12))
         blnnetUserAuth = strWord(12)
         strWord(13) = Trim(strWord(13))
@@ -636,7 +636,7 @@ Public Class frmsavedres
         ' serv_index takes the value of field 3. Only the three text fields are parameters, and
         ' numbers and booleans are written into the SQL text. So the three AddWithValue calls must
         ' stay in marker order.
-        sqlins = New OleDbCommand("insert into tbl_radiusauthentication(serv_index,server_address,sharedsecretformat,sharedscrettext, keywrap,portnum,serverstatus,supportrfc,servertimeout,networkuser,Management,ipsec,qid,userstatus,AnsCor) values (" & intservnw & ",?,?,?," & blnKeyWrap & "," & intportnum & "," & blnservstatus & "," & blnrfcsup & "," & intMANACC & "," & blnnetUserAuth & "," & blnManagement & "," & blnIPSECSupport & "," & intQid & "," & blnAnsSel & "," & blnAnsCor & ")", con)
+        sqlins = New OleDbCommand("insert into tbl_radiusauthentication(serv_index,server_address,sharedsecretformat,sharedscrettext, keywrap,portnum,serverstatus,supportrfc,servertimeout,networkuser,Management,ipsec,qid,userstatus,AnsCor) values (" & intservnw & ",?,?,?," & blnKeyWrap & "," & intportnum & "," & blnservstatus & "," & blnrfcsup & "," & intservtimeout & "," & blnnetUserAuth & "," & blnManagement & "," & blnIPSECSupport & "," & intQid & "," & blnAnsSel & "," & blnAnsCor & ")", con)
         sqlins.Parameters.AddWithValue("@server_address", strSerAdd)
         sqlins.Parameters.AddWithValue("@sharedsecretformat", strshareFm)
         sqlins.Parameters.AddWithValue("@sharedscrettext", strshareus)
