@@ -194,8 +194,8 @@ Public Class frmsavedres
         ' If the file is missing, the grading screen is still shown, with the tables cleared and
         ' nothing loaded.
         If IO.File.Exists(strfilename) Then
-            Dim filename As New IO.FileStream(strfilename, IO.FileMode.Open, IO.FileAccess.Read)
-            Dim content As New IO.StreamReader(filename)
+            Dim fsresfile As New IO.FileStream(strfilename, IO.FileMode.Open, IO.FileAccess.Read)
+            Dim content As New IO.StreamReader(fsresfile)
 
             ' Each line is dispatched by its leading keyword, and the handlers rely on state set
             ' by earlier lines. A qid line sets the question id that every following line is
