@@ -254,8 +254,7 @@ Public Class frmsavedres
 
         End If
         gblnResOpen = True
-        Dim frmGrading As frmgrade = frmgrade
-        frmGrading.Show()
+        frmgrade.Show()
         ' This form closes and disposes itself once the grading screen is up. The qid counters and
         ' current question state then start from zero the next time it opens.
         Me.Close()

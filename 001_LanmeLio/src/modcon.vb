@@ -456,8 +456,6 @@ Module modcon
             frmgrade.mintPassScore = drprevres("PassScore")
             frmgrade.mintScoreObt = drprevres("Score")
             frmgrade.mintPerObt = drprevres("Percentage")
-            Dim intper As Integer
-            intper = drprevres("Percentage")
             frmgrade.lblresult.Text = drprevres("Result")
         End If
         drprevres.Close()
