@@ -113,7 +113,7 @@ Module modcon
         Dim cmdadvopt As OleDbCommand
         Dim strsplt() As String
         Dim strsettval As String = ""
-        Dim str1stin, str2ndin, str3rdin, str4thin, str5thin, str6thin, str7thin, str8thin, str9thin As Boolean
+        Dim blnmultiuser, blncruserac, blnedituserac, blndisalmode, blnenafinalexam, blndisaexamresview, blnemailrep, blndisaexamconf, blndisaexamreview As Boolean
         ' Expects "examnum#flag1#...#flag9". For example, "5#yes#enabled#disabled#..." gives
         ' examnum "5", multiuser True, cruserac False and edituserac True. With no "#" at all,
         ' examnum stays "" and every flag stays False.
@@ -121,49 +121,49 @@ Module modcon
         If UBound(strsplt) > 0 Then
             strsettval = strsplt(0)
             If strsplt(1) = "yes" Then
-                str1stin = True
+                blnmultiuser = True
             Else
-                str1stin = False
+                blnmultiuser = False
             End If
             If strsplt(2) = "enabled" Then
-                str2ndin = False
+                blncruserac = False
             Else
-                str2ndin = True
+                blncruserac = True
             End If
             If strsplt(3) = "enabled" Then
-                str3rdin = False
+                blnedituserac = False
             Else
-                str3rdin = True
+                blnedituserac = True
             End If
             If strsplt(4) = "enabled" Then
-                str4thin = True
+                blndisalmode = True
             Else
-                str4thin = False
+                blndisalmode = False
             End If
             If strsplt(5) = "enabled" Then
-                str5thin = True
+                blnenafinalexam = True
             Else
-                str5thin = False
+                blnenafinalexam = False
             End If
             If strsplt(6) = "enabled" Then
-                str8thin = True
+                blndisaexamconf = True
             Else
-                str8thin = False
+                blndisaexamconf = False
             End If
             If strsplt(7) = "enabled" Then
-                str6thin = True
+                blndisaexamresview = True
             Else
-                str6thin = False
+                blndisaexamresview = False
             End If
             If strsplt(8) = "enabled" Then
-                str7thin = True
+                blnemailrep = True
             Else
-                str7thin = False
+                blnemailrep = False
             End If
             If strsplt(9) = "enabled" Then
-                str9thin = True
+                blndisaexamreview = True
             Else
-                str9thin = False
+                blndisaexamreview = False
             End If
         End If
         ' The table is cleared before the insert, so it holds the single settings row that the
@@ -174,7 +174,7 @@ Module modcon
         ' disaexamreview in turn. Fields 2 and 3 are inverted: "enabled" stores False in cruserac
         ' and edituserac. VB renders each Boolean as True or False, which Jet reads as a yes/no
         ' literal. Only examnum goes in as a parameter.
-        cmdadvopt = New OleDbCommand("insert into advanceopt_det(examnum,multiuser,cruserac,edituserac,disalmode,enafinalexam,disaexamconf,disaexamresview,emailrep,disaexamreview) values (?," & str1stin & "," & str2ndin & "," & str3rdin & "," & str4thin & "," & str5thin & "," & str8thin & "," & str6thin & "," & str7thin & "," & str9thin & ")", con)
+        cmdadvopt = New OleDbCommand("insert into advanceopt_det(examnum,multiuser,cruserac,edituserac,disalmode,enafinalexam,disaexamconf,disaexamresview,emailrep,disaexamreview) values (?," & blnmultiuser & "," & blncruserac & "," & blnedituserac & "," & blndisalmode & "," & blnenafinalexam & "," & blndisaexamconf & "," & blndisaexamresview & "," & blnemailrep & "," & blndisaexamreview & ")", con)
         cmdadvopt.Parameters.AddWithValue("?", strsettval)
         cmdadvopt.ExecuteNonQuery()
     End Sub
@@ -614,15 +614,15 @@ Module modcon
             Dim strtblname As String = drwlan.Item("tblname")
             Dim strtbltype As String = drwlan.Item("fieldtype")
             ' Column 0 of tbl_wirelesscontroller_qusans becomes the qid of the seeded WLAN.
-            Dim stridwlan As Integer = drwlan.Item(0)
+            Dim intqid As Integer = drwlan.Item(0)
             ' Each question row seeds one default WLAN tagged with its first column as qid. Rows
             ' for the interface table use the same seeding as "remove".
             If strtblname = "tbl_wlans" And strtbltype = "remove" Then
-                insertinto_wlantable_removewlan(stridwlan)
+                insertinto_wlantable_removewlan(intqid)
             ElseIf strtblname = "tbl_wlans" And strtbltype = "enabledisable" Then
-                insertinto_wlantable_enabledisable(stridwlan)
+                insertinto_wlantable_enabledisable(intqid)
             ElseIf strtblname = "tbl_controller_interfacedetails" Then
-                insertinto_wlantable_removewlan(stridwlan)
+                insertinto_wlantable_removewlan(intqid)
             End If
         End While
         drwlan.Close()
