@@ -1,5 +1,5 @@
 ' The window's own buttons: Save & Exit, Reset, Cancel & Exit and Show Answer, and the writers of
-' the .con sections that the saved-configuration loaders read and frmroutsim.12.vb does not write.
+' the .con sections that the saved-configuration loaders read and frmroutsim.sections.vb does not write.
 Partial Public Class frmroutsim
 
     ''' <summary>
@@ -120,7 +120,7 @@ Partial Public Class frmroutsim
     End Sub
 
     ''' <summary>
-    ''' A section of the table's rows as the table dumps of frmroutsim.12.vb write them: the header,
+    ''' A section of the table's rows as the table dumps of frmroutsim.sections.vb write them: the header,
     ''' then per row one line per column (a blank line for an empty value) and a line "EOR".
     ''' </summary>
     Private Sub save_tblrecordstofile(ByVal sw As StreamWriter, ByVal header As String, ByVal tblname As String)
