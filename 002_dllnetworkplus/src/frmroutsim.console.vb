@@ -1,5 +1,5 @@
 ''' <summary>
-''' The console's keys, help lists, completion and layer 2 checks (issue 7).
+''' The console's keys, help lists, completion and layer 2 checks.
 ''' </summary>
 Partial Public Class frmroutsim
     Inherits System.Windows.Forms.Form

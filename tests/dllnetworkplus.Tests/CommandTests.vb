@@ -1,4 +1,4 @@
-' The command interpreter (issue 8) on the shipped lab, driven as Enter drives it: a line typed
+' The command interpreter on the shipped lab, driven as Enter drives it: a line typed
 ' after the prompt, then procfor_keyasci13.
 <Collection("database")>
 Public Class CommandTests
