@@ -88,7 +88,7 @@ Partial Public Class frmroutsim
             scmd01 = Dr(1)
             ' Rows are ordered by command, and the first one that syntaxtblecheck accepts is used.
             ' Exit Sub stops any later placeholder from also matching.
-            If syntaxtblecheck(CStr(scmd01), cmds(3)) Then
+            If syntaxtblecheck(scmd01, cmds(3)) Then
                 CommandFound = True
                 If Dr(7) = True And cmdlevel > 3 Then
                     ' tblind(3) must be set before descending, because the fifth-level query
@@ -179,7 +179,7 @@ Partial Public Class frmroutsim
         Dr = cmd0.ExecuteReader
         While Dr.Read
             scmd01 = Dr(1)
-            If syntaxtblecheck(CStr(scmd01), cmds(4)) Then
+            If syntaxtblecheck(scmd01, cmds(4)) Then
                 CommandFound = True
                 If Dr(7) = True And cmdlevel > 4 Then
                     ' Set before descending so the sixth-level query can chain on it.
@@ -266,7 +266,7 @@ Partial Public Class frmroutsim
         Dr = cmd0.ExecuteReader
         While Dr.Read
             scmd01 = Dr(1)
-            If syntaxtblecheck(CStr(scmd01), cmds(5)) Then
+            If syntaxtblecheck(scmd01, cmds(5)) Then
                 CommandFound = True
                 If Dr(7) = True And cmdlevel > 5 Then
                     tblind(5) = Dr(0)

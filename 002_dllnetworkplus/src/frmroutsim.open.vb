@@ -131,14 +131,14 @@ Partial Public Class frmroutsim
     ''' </summary>
     Private Sub proctosetfontfor_controls()
 
-        lblqus.Font = New System.Drawing.Font("Microsoft Sans Serif", CType(gintfontsize, Single), System.Drawing.FontStyle.Regular)
-        lblinstructions.Font = New System.Drawing.Font("Microsoft Sans Serif", CType(gintfontsize, Single), System.Drawing.FontStyle.Regular)
-        txtinstructions.Font = New System.Drawing.Font("Microsoft Sans Serif", CType(gintfontsize, Single), System.Drawing.FontStyle.Regular)
-        lblinst.Font = New System.Drawing.Font("Microsoft Sans Serif", CType(gintfontsize, Single), System.Drawing.FontStyle.Regular)
-        lblnw.Font = New System.Drawing.Font("Microsoft Sans Serif", CType(gintfontsize, Single), System.Drawing.FontStyle.Regular)
+        lblqus.Font = New System.Drawing.Font("Microsoft Sans Serif", gintfontsize, System.Drawing.FontStyle.Regular)
+        lblinstructions.Font = New System.Drawing.Font("Microsoft Sans Serif", gintfontsize, System.Drawing.FontStyle.Regular)
+        txtinstructions.Font = New System.Drawing.Font("Microsoft Sans Serif", gintfontsize, System.Drawing.FontStyle.Regular)
+        lblinst.Font = New System.Drawing.Font("Microsoft Sans Serif", gintfontsize, System.Drawing.FontStyle.Regular)
+        lblnw.Font = New System.Drawing.Font("Microsoft Sans Serif", gintfontsize, System.Drawing.FontStyle.Regular)
 
-        lblseldev.Font = New System.Drawing.Font("Microsoft Sans Serif", CType(gintfontsize, Single), System.Drawing.FontStyle.Regular)
-        cboDevicelist.Font = New System.Drawing.Font("Microsoft Sans Serif", CType(gintfontsize, Single), System.Drawing.FontStyle.Regular)
+        lblseldev.Font = New System.Drawing.Font("Microsoft Sans Serif", gintfontsize, System.Drawing.FontStyle.Regular)
+        cboDevicelist.Font = New System.Drawing.Font("Microsoft Sans Serif", gintfontsize, System.Drawing.FontStyle.Regular)
 
 
     End Sub
