@@ -338,8 +338,6 @@ angleconbrakcheck:
     End Sub
     Private Sub anglebrac_checkin_seclevel_forwithoutspace()
         Dim k As String
-        Dim ep As String
-        Dim cp As String
         k = "<%"
         ' This is reset, so a word that fits no placeholder adds no "<carriage return>".
         CommandFound = False
@@ -347,13 +345,9 @@ angleconbrakcheck:
         Dim dr As OleDbDataReader
         dr = cmds2.ExecuteReader()
         While dr.Read
-            ep = dr(1)
-            cp = cmds(1)
-            Dim bool_synch As Boolean
             ' Rows whose command begins with "<" are matched by syntaxtblecheck against the typed
             ' word, not by prefix. The first row that fits ends the search.
-            bool_synch = syntaxtblecheck(ep, cp)
-            If bool_synch = True Then
+            If syntaxtblecheck(dr(1), cmds(1)) = True Then
                 CommandFound = True
                 If dr(7) = True And cmdlevel > 1 Then
                     tblind(1) = dr(0)
@@ -426,18 +420,12 @@ angleconbrakcheck:
     End Sub
     Private Sub anglebrac_checkin_thirdlevel_forwithoutspace()
         Dim k As String
-        Dim ep As String
-        Dim cp As String
         k = "<%"
         CommandFound = False
         Dim cmds2 As New OleDbCommand("SELECT * From tblsublabcmds2 WHERE tblsublabcmds2.command like '" & k & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " )) order by tblsublabcmds2.command ", con)
         Dim dr As OleDbDataReader = cmds2.ExecuteReader()
         While dr.Read
-            ep = dr(1)
-            cp = cmds(2)
-            Dim bool_synch As Boolean
-            bool_synch = syntaxtblecheck(ep, cp)
-            If bool_synch = True Then
+            If syntaxtblecheck(dr(1), cmds(2)) = True Then
                 CommandFound = True
                 If dr(7) = True And cmdlevel > 2 Then
                     tblind(2) = dr(0)

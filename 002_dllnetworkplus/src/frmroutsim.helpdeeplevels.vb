@@ -27,15 +27,9 @@ Partial Public Class frmroutsim
 
         While rescmderr.Read()
 
-            Dim comm As String
-            comm = rescmderr(1)
-
-            Dim com As String
-            com = cmds(6)
-
             ' Only the first row in command order that passes syntaxtblecheck is used; Exit While
             ' skips the rest.
-            If (syntaxtblecheck(comm, com)) Then
+            If (syntaxtblecheck(rescmderr(1), cmds(6))) Then
 
                 CommandFound = True
                 ' More words follow and column 7 allows going deeper, so the row is recorded and
@@ -213,13 +207,7 @@ Partial Public Class frmroutsim
 
         While rescmderr.Read()
 
-            Dim comm As String
-            comm = rescmderr(1)
-
-            Dim com As String
-            com = cmds(7)
-
-            If (syntaxtblecheck(comm, com)) Then
+            If (syntaxtblecheck(rescmderr(1), cmds(7))) Then
 
                 CommandFound = True
 
@@ -386,14 +374,7 @@ Partial Public Class frmroutsim
 
         While rescmderr.Read()
 
-
-            Dim comm As String
-            comm = rescmderr(1)
-
-            Dim com As String
-            com = cmds(8)
-
-            If (syntaxtblecheck(comm, com)) Then
+            If (syntaxtblecheck(rescmderr(1), cmds(8))) Then
 
                 CommandFound = True
 
@@ -554,13 +535,7 @@ Partial Public Class frmroutsim
 
         While rescmderr.Read()
 
-            Dim comm As String
-            comm = rescmderr(1)
-
-            Dim com As String
-            com = cmds(9)
-
-            If (syntaxtblecheck(comm, com)) Then
+            If (syntaxtblecheck(rescmderr(1), cmds(9))) Then
 
                 CommandFound = True
 

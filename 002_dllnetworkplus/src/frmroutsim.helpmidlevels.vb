@@ -79,16 +79,14 @@ Partial Public Class frmroutsim
         Dim tbl As String = "<%"
         CommandFound = False
         Dim Dr As OleDb.OleDbDataReader
-        Dim scmd01 As String
         ' The pattern is the fixed "<%", so placeholder rows are the only candidates here.
         Dim cmd0 As New OleDb.OleDbCommand("SELECT * From tblsublabcmds3 WHERE tblsublabcmds3.command like '" & tbl & "' and ref in(SELECT tblsublabcmds2.tbl_index From tblsublabcmds2 WHERE tblsublabcmds2.tbl_index  like '" & tblind(2) & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " ))) order by tblsublabcmds3.command ", con)
 
         Dr = cmd0.ExecuteReader
         While Dr.Read
-            scmd01 = Dr(1)
             ' Rows are ordered by command, and the first one that syntaxtblecheck accepts is used.
             ' Exit Sub stops any later placeholder from also matching.
-            If syntaxtblecheck(scmd01, cmds(3)) Then
+            If syntaxtblecheck(Dr(1), cmds(3)) Then
                 CommandFound = True
                 If Dr(7) = True And cmdlevel > 3 Then
                     ' tblind(3) must be set before descending, because the fifth-level query
@@ -173,13 +171,11 @@ Partial Public Class frmroutsim
         Dim tbl As String = "<%"
         CommandFound = False
         Dim Dr As OleDb.OleDbDataReader
-        Dim scmd01 As String
         Dim cmd0 As New OleDb.OleDbCommand("SELECT * From tblsublabcmds4 WHERE tblsublabcmds4.command like '" & tbl & "' and ref in(SELECT tblsublabcmds3.tbl_index From tblsublabcmds3 WHERE tblsublabcmds3.tbl_index like '" & tblind(3) & "' and ref in(SELECT tblsublabcmds2.tbl_index From tblsublabcmds2 WHERE tblsublabcmds2.tbl_index  like '" & tblind(2) & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " )))) order by tblsublabcmds4.command ", con)
 
         Dr = cmd0.ExecuteReader
         While Dr.Read
-            scmd01 = Dr(1)
-            If syntaxtblecheck(scmd01, cmds(4)) Then
+            If syntaxtblecheck(Dr(1), cmds(4)) Then
                 CommandFound = True
                 If Dr(7) = True And cmdlevel > 4 Then
                     ' Set before descending so the sixth-level query can chain on it.
@@ -260,13 +256,11 @@ Partial Public Class frmroutsim
         Dim tbl As String = "<%"
         CommandFound = False
         Dim Dr As OleDb.OleDbDataReader
-        Dim scmd01 As String
         Dim cmd0 As New OleDb.OleDbCommand("SELECT * From tblsublabcmds5 WHERE tblsublabcmds5.command like '" & tbl & "' and ref in(SELECT tblsublabcmds4.tbl_index From tblsublabcmds4 WHERE tblsublabcmds4.tbl_index like '" & tblind(4) & "' " & " and ref in(SELECT tblsublabcmds3.tbl_index From tblsublabcmds3 WHERE tblsublabcmds3.tbl_index like '" & tblind(3) & "' and ref in(SELECT tblsublabcmds2.tbl_index From tblsublabcmds2 WHERE tblsublabcmds2.tbl_index  like '" & tblind(2) & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " ))))) order by tblsublabcmds5.command ", con)
 
         Dr = cmd0.ExecuteReader
         While Dr.Read
-            scmd01 = Dr(1)
-            If syntaxtblecheck(scmd01, cmds(5)) Then
+            If syntaxtblecheck(Dr(1), cmds(5)) Then
                 CommandFound = True
                 If Dr(7) = True And cmdlevel > 5 Then
                     tblind(5) = Dr(0)

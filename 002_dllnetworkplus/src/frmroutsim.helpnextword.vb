@@ -15,7 +15,6 @@ Partial Public Class frmroutsim
         Dim dr1 As OleDbDataReader
         Dim comm1 As OleDbCommand
         Dim count As Integer
-        Dim commonlyua As String
         Dim user_inp_go As String
         ' The "%" makes this a prefix match, so "sh" finds every command starting with "sh".
         user_inp_go = cmdtyped + "%"
@@ -78,7 +77,6 @@ Partial Public Class frmroutsim
                 CommandFound = True
                 scmds(0) = dr1.Item(3)
                 tblind(0) = dr1.Item(0)
-                commonlyua = dr1.Item(3)
 
 
                 ' Column 13 marks a command that takes further words. With cmdlevel above zero,
@@ -186,8 +184,6 @@ Partial Public Class frmroutsim
                 ' word and column 7 the flag for further words.
                 scmds(1) = dr1.Item(1)
                 tblind(1) = dr1.Item(0)
-                Dim cmdnme As String
-                cmdnme = dr1.Item(1)
                 ' Column 7 plays the role column 13 has at the first level. cmdlevel above 1 goes
                 ' down a level; cmdlevel equal to 1 lists the children from tblsublabcmds2.
                 If (dr1.Item(7) = True And cmdlevel > 1) Then
@@ -315,9 +311,6 @@ Partial Public Class frmroutsim
     Private Sub anglebrac_checkin_thirdlevel()
 
         Dim user_inp_go As String = "<%"
-        Dim trytext As String
-        Dim itext As String
-
 
         Dim comm1 As OleDbCommand
         comm1 = New OleDbCommand("SELECT * From tblsublabcmds2 WHERE tblsublabcmds2.command like '" & user_inp_go & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " )) order by tblsublabcmds2.command ", con)
@@ -326,9 +319,7 @@ Partial Public Class frmroutsim
         Dim dr1 As OleDbDataReader
         dr1 = comm1.ExecuteReader
         Do While dr1.Read
-            trytext = dr1.Item(1)
-            itext = cmds(2)
-            If syntaxtblecheck(trytext, itext) = True Then
+            If syntaxtblecheck(dr1.Item(1), cmds(2)) = True Then
                 CommandFound = True
 
                 '{{ Now call the next level command check }}  [No need to check the command that is not there but check for command and go to the next level]
@@ -454,9 +445,6 @@ Partial Public Class frmroutsim
         Dim user_inp_go As String
         user_inp_go = "<%"
 
-        Dim trytext As String
-        Dim itext As String
-
         Dim comm1 As OleDbCommand
         'search in the third level herachy for the anglebrac
         comm1 = New OleDbCommand("SELECT * From tblsublabcmds3 WHERE tblsublabcmds3.command like '" & user_inp_go & "' and ref in(SELECT tblsublabcmds2.tbl_index From tblsublabcmds2 WHERE tblsublabcmds2.tbl_index  like '" & tblind(2) & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " ))) order by tblsublabcmds3.command ", con)
@@ -464,9 +452,7 @@ Partial Public Class frmroutsim
         dr1 = comm1.ExecuteReader
 
         Do While dr1.Read
-            trytext = dr1.Item(1)
-            itext = cmds(3)
-            If syntaxtblecheck(trytext, itext) = True Then
+            If syntaxtblecheck(dr1.Item(1), cmds(3)) = True Then
                 CommandFound = True
                 If dr1.Item(7) = True And cmdlevel > 3 Then
                     tblind(3) = dr1.Item(0)

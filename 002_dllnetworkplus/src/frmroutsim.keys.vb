@@ -10,7 +10,6 @@ Partial Public Class frmroutsim
         Dim buffer_str As String
         Dim cmdstr As String
         Dim cmdstr1 As String
-        Dim totcmdtyped As String
         Dim lines() As String
         Dim strng() As String
 
@@ -133,8 +132,6 @@ Partial Public Class frmroutsim
         Dim cmdstr2 As String
         Dim cmd_comb As OleDbCommand
         Dim rs_cmd As OleDbDataReader
-        Dim i As Integer
-        Dim k As Integer
 
         cmdstr2 = cmdtyped
         ' The % wildcard makes LIKE match every command that begins with the typed text, e.g. "sh"

@@ -33,22 +33,18 @@ Partial Public Class frmroutsim
     ''' Application.Exit, are never cancelled here.
     ''' </summary>
     Private Sub frmroutsim_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Dim cancel As Boolean = e.Cancel
-        Dim reason As CloseReason = e.CloseReason
-        If reason = CloseReason.UserClosing Then
+        If e.CloseReason = CloseReason.UserClosing Then
             ' The close goes ahead only when all three helper-window flags are False. If any is
             ' still True, the close is cancelled and a message is shown.
             If blncheckforms = False And blncheckisformopen = False And blnrevcoransopen = False Then
                 ' Both branches clear TopMost on the helper windows, so they no longer stay above
                 ' this window or the message box.
                 checktopmostofforms()
-                cancel = False
             Else
                 checktopmostofforms()
 
                 MsgBox("Please close all the opened forms before exiting the main window", MsgBoxStyle.OkOnly)
-                cancel = True
-                e.Cancel = cancel
+                e.Cancel = True
             End If
 
 
@@ -179,8 +175,7 @@ Partial Public Class frmroutsim
     Private Function extract_labpath() As String
         Dim words() As String
         words = Split(expfilepath, ".")
-        Dim extract_string As String = words(1)
-        Return extract_string
+        Return words(1)
 
     End Function
 
@@ -191,9 +186,8 @@ Partial Public Class frmroutsim
     Private Function extract_labpath1() As String
         Dim words() As String
         words = Split(expfilepath, ".")
-        Dim extract_string As String = words(0)
 
-        Return extract_string
+        Return words(0)
 
     End Function
     Private Sub loadlab_click()
@@ -323,12 +317,9 @@ Partial Public Class frmroutsim
         cboDevicelist.SelectedIndex = 0
 
     End Sub
-    Private Sub proctoload_conffile(ByVal lab_path As String)
+    Private Sub proctoload_conffile(ByVal filepath As String)
 
         Dim cmd As OleDbCommand
-        Dim filepath As String
-
-        filepath = lab_path
 
         Select Case filepath
 
@@ -522,9 +513,7 @@ Partial Public Class frmroutsim
     End Sub
 
     Private Sub assigntblnameto_variable()
-        Dim tbl As String = "routervariables"
-
-        rvblestble = tbl
+        rvblestble = "routervariables"
         rdevtble = "rout_dev"
         riptbl = "route_ip"
 
