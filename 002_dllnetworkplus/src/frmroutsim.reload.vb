@@ -28,10 +28,9 @@ Partial Public Class frmroutsim
 
     Private Function proctocheckfor_reloadcommand(ByVal buffer As String) As String
         rcommand = "" : outputdisp = True
-        Dim ans As Integer = MessageBox.Show("Do you like to save the changes to the configuration", "reload", MessageBoxButtons.YesNoCancel)
-        ' DialogResult values: 6 is Yes, 7 is No and 2 is Cancel. Closing a YesNoCancel box
-        ' without choosing also returns Cancel.
-        If ans = 6 Then  ' yes configuration 
+        Dim ans As DialogResult = MessageBox.Show("Do you like to save the changes to the configuration", "reload", MessageBoxButtons.YesNoCancel)
+        ' Closing a YesNoCancel box without choosing also returns Cancel.
+        If ans = DialogResult.Yes Then  ' yes configuration 
             prompt = ">"
             buffer1 = "Building configuration" & vbCrLf & vbCrLf & vbCrLf & "Simulated Bootstrap, Version 5.0, RELEASE SOF " & vbCrLf
             buffer = buffer & vbCrLf & buffer1
@@ -39,7 +38,7 @@ Partial Public Class frmroutsim
             ' than "nill", the secret password's text and length overwrite the enable password's.
             checkfor_enable_password()
             checkfor_secretpassword()
-        ElseIf ans = 7 Then  'no manual 
+        ElseIf ans = DialogResult.No Then  'no manual 
             device = prevdev
             deviceused = prevdevused
             buffer = txtconsole.Text
@@ -58,7 +57,7 @@ Partial Public Class frmroutsim
             ElseIf rvblestble = "routervariables_def" Then
                 set_defaultcondtotable()
             End If
-        ElseIf ans = 2 Then ' cancel
+        ElseIf ans = DialogResult.Cancel Then ' cancel
             ' Cancel leaves all data untouched and only ends the current line.
             buffer = buffer & vbCrLf
         End If
