@@ -400,7 +400,7 @@ Partial Public Class frmroutsim
 
     Private Sub condfor_moredisp_inkeydown(ByVal intkey As Integer)
         Dim vstr As String
-        If moredisp = True And intkey <> 32 Then
+        If moredisp = True And intkey <> Keys.Space Then
             moredisp = False
             txtconsole.SelectionStart = 0
             txtconsole.SelectionLength = Len(txtconsole.Text) - 10
@@ -608,7 +608,7 @@ Partial Public Class frmroutsim
 
     Private Sub condfor_moredisp_inkeydown_frontkey(ByVal intkey As Integer)
         Dim vstr As String
-        If moredisp = True And intkey <> 32 Then
+        If moredisp = True And intkey <> Keys.Space Then
             moredisp = False
             txtconsole.SelectionStart = 0
             txtconsole.SelectionLength = Len(txtconsole.Text) - 10
@@ -634,7 +634,7 @@ Partial Public Class frmroutsim
         If updisp = True Then
             updisp = False
         Else
-            If moredisp = True And intkey <> 32 Then
+            If moredisp = True And intkey <> Keys.Space Then
                 moredisp = False
                 txtconsole.SelectionStart = 0
                 txtconsole.SelectionLength = Len(txtconsole.Text) - 10
