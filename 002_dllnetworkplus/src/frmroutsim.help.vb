@@ -337,11 +337,11 @@ angleconbrakcheck:
         Exit Sub
     End Sub
     Private Sub anglebrac_checkin_seclevel_forwithoutspace()
-        Dim k As String
-        k = "<%"
+        Dim pattern As String
+        pattern = "<%"
         ' This is reset, so a word that fits no placeholder adds no "<carriage return>".
         CommandFound = False
-        Dim cmds2 As New OleDbCommand("SELECT * From tblsublabcmds1 WHERE command like '" & k & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " ) order by tblsublabcmds1.command ", con)
+        Dim cmds2 As New OleDbCommand("SELECT * From tblsublabcmds1 WHERE command like '" & pattern & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " ) order by tblsublabcmds1.command ", con)
         Dim dr As OleDbDataReader
         dr = cmds2.ExecuteReader()
         While dr.Read
@@ -419,10 +419,10 @@ angleconbrakcheck:
         Exit Sub
     End Sub
     Private Sub anglebrac_checkin_thirdlevel_forwithoutspace()
-        Dim k As String
-        k = "<%"
+        Dim pattern As String
+        pattern = "<%"
         CommandFound = False
-        Dim cmds2 As New OleDbCommand("SELECT * From tblsublabcmds2 WHERE tblsublabcmds2.command like '" & k & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " )) order by tblsublabcmds2.command ", con)
+        Dim cmds2 As New OleDbCommand("SELECT * From tblsublabcmds2 WHERE tblsublabcmds2.command like '" & pattern & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " )) order by tblsublabcmds2.command ", con)
         Dim dr As OleDbDataReader = cmds2.ExecuteReader()
         While dr.Read
             If syntaxtblecheck(dr(1), cmds(2)) = True Then

@@ -8,14 +8,14 @@ Partial Public Class frmroutsim
     ''' </summary>
     Private Sub anglebrac_checkin_seventhlevel_forwithoutspace()
 
-        Dim cmd As String
-        cmd = "<%"
+        Dim pattern As String
+        pattern = "<%"
         CommandFound = False
         ' The nested subqueries walk from the device's root rows through tblind(0) to tblind(5),
         ' so only children of that exact path are returned. There is one closing parenthesis per
         ' subquery, six here.
-        Dim cmderr As OleDb.OleDbCommand = New OleDb.OleDbCommand("SELECT * From tblsublabcmds6 WHERE tblsublabcmds6.command like '" _
-                               & cmd & "' and ref in" & "(SELECT tblsublabcmds5.tbl_index From tblsublabcmds5 WHERE tblsublabcmds5.tbl_index like '" _
+        Dim cmd As OleDb.OleDbCommand = New OleDb.OleDbCommand("SELECT * From tblsublabcmds6 WHERE tblsublabcmds6.command like '" _
+                               & pattern & "' and ref in" & "(SELECT tblsublabcmds5.tbl_index From tblsublabcmds5 WHERE tblsublabcmds5.tbl_index like '" _
                                & tblind(5) & "' and ref in(SELECT tblsublabcmds4.tbl_index From tblsublabcmds4 WHERE tblsublabcmds4.tbl_index like '" _
                                & tblind(4) & "'  and ref in(SELECT tblsublabcmds3.tbl_index From tblsublabcmds3 WHERE tblsublabcmds3.tbl_index like '" _
                                & tblind(3) & "' and ref in(SELECT tblsublabcmds2.tbl_index From tblsublabcmds2 WHERE tblsublabcmds2.tbl_index  like '" _
@@ -23,20 +23,20 @@ Partial Public Class frmroutsim
                                & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" _
                                & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " )))))) order by tblsublabcmds6.command ", con)
 
-        Dim rescmderr As OleDb.OleDbDataReader = cmderr.ExecuteReader()
+        Dim dr As OleDb.OleDbDataReader = cmd.ExecuteReader()
 
-        While rescmderr.Read()
+        While dr.Read()
 
             ' Only the first row in command order that passes syntaxtblecheck is used; Exit While
             ' skips the rest.
-            If (syntaxtblecheck(rescmderr(1), cmds(6))) Then
+            If (syntaxtblecheck(dr(1), cmds(6))) Then
 
                 CommandFound = True
                 ' More words follow and column 7 allows going deeper, so the row is recorded and
                 ' the next level decides CommandFound.
-                If (rescmderr(7) = True And cmdlevel > 6) Then
+                If (dr(7) = True And cmdlevel > 6) Then
 
-                    tblind(6) = rescmderr(0)
+                    tblind(6) = dr(0)
                     CommandFound = False
 
                     checkthe_commandforhelp_ineighthlevel_withoutspace()
@@ -50,11 +50,11 @@ Partial Public Class frmroutsim
                     ' A 12-character command gets 28 spaces, so descriptions line up at column 41.
                     ' Space rejects a negative count, so command text must be 40 characters or
                     ' fewer.
-                    SuggestedCommands = SuggestedCommands & vbCrLf & rescmderr(1) & Space(40 - Len(rescmderr(1))) & rescmderr(9)
+                    SuggestedCommands = SuggestedCommands & vbCrLf & dr(1) & Space(40 - Len(dr(1))) & dr(9)
 
                 End If
 
-                If (rescmderr(7) = False And cmdlevel > 6) Then
+                If (dr(7) = False And cmdlevel > 6) Then
 
                 End If
 
@@ -63,7 +63,7 @@ Partial Public Class frmroutsim
             End If
         End While
 
-        rescmderr.Close()
+        dr.Close()
 
     End Sub
 
@@ -73,15 +73,15 @@ Partial Public Class frmroutsim
     ''' </summary>
     Private Sub checkthe_commandforhelp_ineighthlevel_withoutspace()
 
-        Dim cmd As String
+        Dim pattern As String
         ' Prefix match: a typed "sh" becomes "sh%", which matches both "show" and "shutdown" and
         ' so counts as two.
-        cmd = cmds(7) & "%"
-        Dim cmderr As OleDb.OleDbCommand
-        Dim rescmderr As OleDb.OleDbDataReader
-        Dim queer As String
+        pattern = cmds(7) & "%"
+        Dim cmd As OleDb.OleDbCommand
+        Dim dr As OleDb.OleDbDataReader
+        Dim sqlstr As String
 
-        queer = "SELECT * From tblsublabcmds7 WHERE tblsublabcmds7.command like ?" _
+        sqlstr = "SELECT * From tblsublabcmds7 WHERE tblsublabcmds7.command like ?" _
                   & " and ref in" & "(SELECT tblsublabcmds6.tbl_index From tblsublabcmds6 WHERE tblsublabcmds6.tbl_index like '" _
                   & tblind(6) & "' and ref in(SELECT tblsublabcmds5.tbl_index From tblsublabcmds5 WHERE tblsublabcmds5.tbl_index like '" _
                   & tblind(5) & "' and ref in(SELECT tblsublabcmds4.tbl_index From tblsublabcmds4 WHERE tblsublabcmds4.tbl_index like '" _
@@ -92,23 +92,23 @@ Partial Public Class frmroutsim
                   & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " ))))))) order by tblsublabcmds7.command "
 
 
-        cmderr = New OleDb.OleDbCommand(queer, con)
+        cmd = New OleDb.OleDbCommand(sqlstr, con)
         ' OleDb binds ? by position and ignores the parameter name; this query has only one ?.
-        cmderr.Parameters.AddWithValue("@cmd", cmd)
+        cmd.Parameters.AddWithValue("@cmd", pattern)
 
-        rescmderr = cmderr.ExecuteReader()
+        dr = cmd.ExecuteReader()
 
         Dim cmdcntr As Integer
 
         ' Counting uses up the forward-only reader, so each branch below runs the same query again
         ' to read the rows.
-        While rescmderr.Read()
+        While dr.Read()
 
             cmdcntr = cmdcntr + 1
 
         End While
 
-        rescmderr.Close()
+        dr.Close()
 
 
         ' No keyword starts with the typed word, so the "<" rows at the same level are tried.
@@ -124,19 +124,19 @@ Partial Public Class frmroutsim
 
                 CommandFound = True
 
-                cmderr = New OleDb.OleDbCommand(queer, con)
-                cmderr.Parameters.AddWithValue("@cmd", cmd)
+                cmd = New OleDb.OleDbCommand(sqlstr, con)
+                cmd.Parameters.AddWithValue("@cmd", pattern)
 
-                rescmderr = cmderr.ExecuteReader()
+                dr = cmd.ExecuteReader()
 
-                While rescmderr.Read()
+                While dr.Read()
 
-                    SuggestedCommands = SuggestedCommands & vbCrLf & rescmderr(1) & Space(40 - Len(rescmderr(1))) & rescmderr(9)
+                    SuggestedCommands = SuggestedCommands & vbCrLf & dr(1) & Space(40 - Len(dr(1))) & dr(9)
 
 
                 End While
 
-                rescmderr.Close()
+                dr.Close()
 
             ElseIf (cmdlevel > 7) Then
 
@@ -150,34 +150,34 @@ Partial Public Class frmroutsim
             CommandFound = True
 
 
-            cmderr = New OleDb.OleDbCommand(queer, con)
-            cmderr.Parameters.AddWithValue("@cmd", cmd)
+            cmd = New OleDb.OleDbCommand(sqlstr, con)
+            cmd.Parameters.AddWithValue("@cmd", pattern)
 
-            rescmderr = cmderr.ExecuteReader()
+            dr = cmd.ExecuteReader()
             ' The count above was one, so this Read lands on that single row.
-            rescmderr.Read()
-            scmds(7) = rescmderr(1)
-            tblind(7) = rescmderr(0)
+            dr.Read()
+            scmds(7) = dr(1)
+            tblind(7) = dr(0)
 
 
             ' Descend only when column 7 is True and more words follow.
-            If (rescmderr(7) = True And cmdlevel > 7) Then
+            If (dr(7) = True And cmdlevel > 7) Then
 
                 CommandFound = False
 
                 checkthe_commandforhelp_inninethlevel_withoutspace()
 
 
-            ElseIf (rescmderr(7) = False And cmdlevel > 7) Then
+            ElseIf (dr(7) = False And cmdlevel > 7) Then
 
             ElseIf (cmdlevel = 7) Then
 
                 CommandFound = True
-                SuggestedCommands = SuggestedCommands & vbCrLf & rescmderr(1) & Space(40 - Len(rescmderr(1))) & rescmderr(9)
+                SuggestedCommands = SuggestedCommands & vbCrLf & dr(1) & Space(40 - Len(dr(1))) & dr(9)
 
             End If
 
-            rescmderr.Close()
+            dr.Close()
 
         End If
     End Sub
@@ -188,12 +188,12 @@ Partial Public Class frmroutsim
     ''' </summary>
     Private Sub anglebrac_checkin_eighthlevel_forwithoutspace()
 
-        Dim cmd As String
-        cmd = "<%"
+        Dim pattern As String
+        pattern = "<%"
         CommandFound = False
         ' One closing parenthesis per nested subquery, seven here.
-        Dim cmderr As OleDb.OleDbCommand = New OleDb.OleDbCommand("SELECT * From tblsublabcmds7 WHERE tblsublabcmds7.command like '" _
-                               & cmd & "' and ref in" & "(SELECT tblsublabcmds6.tbl_index From tblsublabcmds6 WHERE tblsublabcmds6.tbl_index like '" _
+        Dim cmd As OleDb.OleDbCommand = New OleDb.OleDbCommand("SELECT * From tblsublabcmds7 WHERE tblsublabcmds7.command like '" _
+                               & pattern & "' and ref in" & "(SELECT tblsublabcmds6.tbl_index From tblsublabcmds6 WHERE tblsublabcmds6.tbl_index like '" _
                                & tblind(6) & "' and ref in(SELECT tblsublabcmds5.tbl_index From tblsublabcmds5 WHERE tblsublabcmds5.tbl_index like '" _
                                & tblind(5) & "' and ref in(SELECT tblsublabcmds4.tbl_index From tblsublabcmds4 WHERE tblsublabcmds4.tbl_index like '" _
                                & tblind(4) & "'  and ref in(SELECT tblsublabcmds3.tbl_index From tblsublabcmds3 WHERE tblsublabcmds3.tbl_index like '" _
@@ -203,17 +203,17 @@ Partial Public Class frmroutsim
                                & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " ))))))) order by tblsublabcmds7.command", con)
 
 
-        Dim rescmderr As OleDb.OleDbDataReader = cmderr.ExecuteReader()
+        Dim dr As OleDb.OleDbDataReader = cmd.ExecuteReader()
 
-        While rescmderr.Read()
+        While dr.Read()
 
-            If (syntaxtblecheck(rescmderr(1), cmds(7))) Then
+            If (syntaxtblecheck(dr(1), cmds(7))) Then
 
                 CommandFound = True
 
-                If (rescmderr(7) = True And cmdlevel > 7) Then
+                If (dr(7) = True And cmdlevel > 7) Then
 
-                    tblind(7) = rescmderr(0)
+                    tblind(7) = dr(0)
                     CommandFound = False
 
                     checkthe_commandforhelp_inninethlevel_withoutspace()
@@ -223,11 +223,11 @@ Partial Public Class frmroutsim
 
                 If (cmdlevel = 7) Then
 
-                    SuggestedCommands = SuggestedCommands & vbCrLf & rescmderr(1) & Space(40 - Len(rescmderr(1))) & rescmderr(9)
+                    SuggestedCommands = SuggestedCommands & vbCrLf & dr(1) & Space(40 - Len(dr(1))) & dr(9)
 
                 End If
 
-                If (rescmderr(7) = False And cmdlevel > 7) Then
+                If (dr(7) = False And cmdlevel > 7) Then
 
                 End If
 
@@ -236,7 +236,7 @@ Partial Public Class frmroutsim
             End If
         End While
 
-        rescmderr.Close()
+        dr.Close()
 
     End Sub
 
@@ -246,13 +246,13 @@ Partial Public Class frmroutsim
     ''' </summary>
     Private Sub checkthe_commandforhelp_inninethlevel_withoutspace()
 
-        Dim cmd As String
-        cmd = cmds(8) & "%"
-        Dim cmderr As OleDb.OleDbCommand
-        Dim rescmderr As OleDb.OleDbDataReader
-        Dim queer As String
+        Dim pattern As String
+        pattern = cmds(8) & "%"
+        Dim cmd As OleDb.OleDbCommand
+        Dim dr As OleDb.OleDbDataReader
+        Dim sqlstr As String
 
-        queer = "SELECT * From tblsublabcmds8 WHERE tblsublabcmds8.command like ?" _
+        sqlstr = "SELECT * From tblsublabcmds8 WHERE tblsublabcmds8.command like ?" _
                   & " and ref in" & "(SELECT tblsublabcmds7.tbl_index From tblsublabcmds7 WHERE tblsublabcmds7.tbl_index like '" _
                   & tblind(7) & "' and ref in(SELECT tblsublabcmds6.tbl_index From tblsublabcmds6 WHERE tblsublabcmds6.tbl_index like '" _
                   & tblind(6) & "' and ref in(SELECT tblsublabcmds5.tbl_index From tblsublabcmds5 WHERE tblsublabcmds5.tbl_index like '" _
@@ -263,23 +263,23 @@ Partial Public Class frmroutsim
                   & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" _
                   & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " )))))))) order by tblsublabcmds8.command "
 
-        cmderr = New OleDb.OleDbCommand(queer, con)
-        cmderr.Parameters.AddWithValue("@cmd", cmd)
+        cmd = New OleDb.OleDbCommand(sqlstr, con)
+        cmd.Parameters.AddWithValue("@cmd", pattern)
 
-        rescmderr = cmderr.ExecuteReader()
+        dr = cmd.ExecuteReader()
 
 
         Dim cmdcntr As Integer
 
 
-        While rescmderr.Read()
+        While dr.Read()
 
             cmdcntr = cmdcntr + 1
 
         End While
 
         ' The reader is closed before the branches below run the query again.
-        rescmderr.Close()
+        dr.Close()
 
 
         If (cmdcntr = 0) Then
@@ -293,18 +293,18 @@ Partial Public Class frmroutsim
 
                 CommandFound = True
 
-                cmderr = New OleDb.OleDbCommand(queer, con)
-                cmderr.Parameters.AddWithValue("@cmd", cmd)
+                cmd = New OleDb.OleDbCommand(sqlstr, con)
+                cmd.Parameters.AddWithValue("@cmd", pattern)
 
-                rescmderr = cmderr.ExecuteReader()
+                dr = cmd.ExecuteReader()
 
-                While rescmderr.Read()
+                While dr.Read()
 
-                    SuggestedCommands = SuggestedCommands & vbCrLf & rescmderr(1) & Space(40 - Len(rescmderr(1))) & rescmderr(9)
+                    SuggestedCommands = SuggestedCommands & vbCrLf & dr(1) & Space(40 - Len(dr(1))) & dr(9)
 
                 End While
 
-                rescmderr.Close()
+                dr.Close()
 
             ElseIf (cmdlevel > 8) Then
 
@@ -316,34 +316,34 @@ Partial Public Class frmroutsim
             CommandFound = True
 
 
-            cmderr = New OleDb.OleDbCommand(queer, con)
-            cmderr.Parameters.AddWithValue("@cmd", cmd)
+            cmd = New OleDb.OleDbCommand(sqlstr, con)
+            cmd.Parameters.AddWithValue("@cmd", pattern)
 
-            rescmderr = cmderr.ExecuteReader()
-            rescmderr.Read()
+            dr = cmd.ExecuteReader()
+            dr.Read()
             ' A unique prefix completes the keyword in scmds(8) and scopes index 9 through
             ' tblind(8).
-            scmds(8) = rescmderr(1)
-            tblind(8) = rescmderr(0)
+            scmds(8) = dr(1)
+            tblind(8) = dr(0)
 
-            If (rescmderr(7) = True And cmdlevel > 8) Then
+            If (dr(7) = True And cmdlevel > 8) Then
 
                 CommandFound = False
 
                 checkthe_commandforhelp_intenthlevel_withoutspace()
 
 
-            ElseIf (rescmderr(7) = False And cmdlevel > 8) Then
+            ElseIf (dr(7) = False And cmdlevel > 8) Then
 
             ElseIf (cmdlevel = 8) Then
 
                 CommandFound = True
 
-                SuggestedCommands = SuggestedCommands & vbCrLf & rescmderr(1) & Space(40 - Len(rescmderr(1))) & rescmderr(9)
+                SuggestedCommands = SuggestedCommands & vbCrLf & dr(1) & Space(40 - Len(dr(1))) & dr(9)
 
             End If
 
-            rescmderr.Close()
+            dr.Close()
 
         End If
     End Sub
@@ -354,12 +354,12 @@ Partial Public Class frmroutsim
     ''' </summary>
     Private Sub anglebrac_checkin_ninethlevel_forwithoutspace()
 
-        Dim cmd As String
-        cmd = "<%"
+        Dim pattern As String
+        pattern = "<%"
         CommandFound = False
         ' One closing parenthesis per nested subquery, eight here.
-        Dim cmderr As OleDb.OleDbCommand = New OleDb.OleDbCommand("SELECT * From tblsublabcmds8 WHERE tblsublabcmds8.command like '" _
-                               & cmd & "' and ref in " _
+        Dim cmd As OleDb.OleDbCommand = New OleDb.OleDbCommand("SELECT * From tblsublabcmds8 WHERE tblsublabcmds8.command like '" _
+                               & pattern & "' and ref in " _
                                & "(SELECT tbl_index From tblsublabcmds7 WHERE tblsublabcmds7.tbl_index like '" _
                                & tblind(7) & "' and ref in ( SELECT tblsublabcmds6.tbl_index From tblsublabcmds6 WHERE tblsublabcmds6.tbl_index like '" _
                                & tblind(6) & "' and ref in(SELECT tblsublabcmds5.tbl_index From tblsublabcmds5 WHERE tblsublabcmds5.tbl_index like '" _
@@ -370,17 +370,17 @@ Partial Public Class frmroutsim
                                & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" _
                                & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & "  )))))))) order by tblsublabcmds8.command ", con)
 
-        Dim rescmderr As OleDb.OleDbDataReader = cmderr.ExecuteReader()
+        Dim dr As OleDb.OleDbDataReader = cmd.ExecuteReader()
 
-        While rescmderr.Read()
+        While dr.Read()
 
-            If (syntaxtblecheck(rescmderr(1), cmds(8))) Then
+            If (syntaxtblecheck(dr(1), cmds(8))) Then
 
                 CommandFound = True
 
-                If (rescmderr(7) = True And cmdlevel > 8) Then
+                If (dr(7) = True And cmdlevel > 8) Then
 
-                    tblind(8) = rescmderr(0)
+                    tblind(8) = dr(0)
                     CommandFound = False
 
                     checkthe_commandforhelp_intenthlevel_withoutspace()
@@ -390,12 +390,12 @@ Partial Public Class frmroutsim
 
                 If (cmdlevel = 8) Then
 
-                    SuggestedCommands = SuggestedCommands & vbCrLf & rescmderr(1) & Space(40 - Len(rescmderr(1))) & rescmderr(9)
+                    SuggestedCommands = SuggestedCommands & vbCrLf & dr(1) & Space(40 - Len(dr(1))) & dr(9)
 
                 End If
 
 
-                If (rescmderr(7) = False And cmdlevel > 8) Then
+                If (dr(7) = False And cmdlevel > 8) Then
 
 
                 End If
@@ -405,7 +405,7 @@ Partial Public Class frmroutsim
             End If
         End While
 
-        rescmderr.Close()
+        dr.Close()
 
     End Sub
 
@@ -416,14 +416,14 @@ Partial Public Class frmroutsim
     Private Sub checkthe_commandforhelp_intenthlevel_withoutspace()
 
 
-        Dim cmd As String
-        cmd = cmds(9) & "%"
-        Dim cmderr As OleDb.OleDbCommand
-        Dim rescmderr As OleDb.OleDbDataReader
-        Dim queer As String
+        Dim pattern As String
+        pattern = cmds(9) & "%"
+        Dim cmd As OleDb.OleDbCommand
+        Dim dr As OleDb.OleDbDataReader
+        Dim sqlstr As String
 
         ' One closing parenthesis per nested subquery, nine here.
-        queer = "SELECT * From tblsublabcmds9 WHERE tblsublabcmds9.command like ?" _
+        sqlstr = "SELECT * From tblsublabcmds9 WHERE tblsublabcmds9.command like ?" _
                   & " and ref in" & "(SELECT tblsublabcmds8.tbl_index From tblsublabcmds8 WHERE tblsublabcmds8.tbl_index like '" _
                   & tblind(8) & "' and ref in(SELECT tblsublabcmds7.tbl_index From tblsublabcmds7 WHERE tblsublabcmds7.tbl_index like '" _
                   & tblind(7) & "' and ref in(SELECT tblsublabcmds6.tbl_index From tblsublabcmds6 WHERE tblsublabcmds6.tbl_index like '" _
@@ -435,21 +435,21 @@ Partial Public Class frmroutsim
                   & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" _
                   & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " ))))))))) order by tblsublabcmds9.command "
 
-        cmderr = New OleDb.OleDbCommand(queer, con)
-        cmderr.Parameters.AddWithValue("@cmd", cmd)
+        cmd = New OleDb.OleDbCommand(sqlstr, con)
+        cmd.Parameters.AddWithValue("@cmd", pattern)
 
-        rescmderr = cmderr.ExecuteReader()
+        dr = cmd.ExecuteReader()
 
         Dim cmdcntr As Integer
 
 
-        While rescmderr.Read()
+        While dr.Read()
 
             cmdcntr = cmdcntr + 1
 
         End While
 
-        rescmderr.Close()
+        dr.Close()
 
 
         If (cmdcntr = 0) Then
@@ -463,18 +463,18 @@ Partial Public Class frmroutsim
 
                 CommandFound = True
 
-                cmderr = New OleDb.OleDbCommand(queer, con)
-                cmderr.Parameters.AddWithValue("@cmd", cmd)
+                cmd = New OleDb.OleDbCommand(sqlstr, con)
+                cmd.Parameters.AddWithValue("@cmd", pattern)
 
-                rescmderr = cmderr.ExecuteReader()
+                dr = cmd.ExecuteReader()
 
-                While rescmderr.Read()
+                While dr.Read()
 
-                    SuggestedCommands = SuggestedCommands & vbCrLf & rescmderr(1) & Space(40 - Len(rescmderr(1))) & rescmderr(9)
+                    SuggestedCommands = SuggestedCommands & vbCrLf & dr(1) & Space(40 - Len(dr(1))) & dr(9)
 
                 End While
 
-                rescmderr.Close()
+                dr.Close()
 
             ElseIf (cmdlevel > 9) Then
 
@@ -488,17 +488,17 @@ Partial Public Class frmroutsim
             ' A unique match is listed only when help is asked at this word.
             If (cmdlevel = 9) Then
 
-                cmderr = New OleDb.OleDbCommand(queer, con)
-                cmderr.Parameters.AddWithValue("@cmd", cmd)
+                cmd = New OleDb.OleDbCommand(sqlstr, con)
+                cmd.Parameters.AddWithValue("@cmd", pattern)
 
-                rescmderr = cmderr.ExecuteReader()
-                rescmderr.Read()
-                SuggestedCommands = SuggestedCommands & vbCrLf & rescmderr(1) & Space(40 - Len(rescmderr(1))) & rescmderr(9)
+                dr = cmd.ExecuteReader()
+                dr.Read()
+                SuggestedCommands = SuggestedCommands & vbCrLf & dr(1) & Space(40 - Len(dr(1))) & dr(9)
 
 
             End If
 
-            rescmderr.Close()
+            dr.Close()
 
             If (cmdlevel > 9) Then
 
@@ -515,11 +515,11 @@ Partial Public Class frmroutsim
     ''' </summary>
     Private Sub anglebrac_checkin_tenthlevel_forwithoutspace()
 
-        Dim cmd As String
-        cmd = "<%"
+        Dim pattern As String
+        pattern = "<%"
         CommandFound = False
-        Dim cmderr As OleDb.OleDbCommand = New OleDb.OleDbCommand("SELECT * From tblsublabcmds9 WHERE tblsublabcmds9.command like '" _
-                               & cmd & "' and ref in" _
+        Dim cmd As OleDb.OleDbCommand = New OleDb.OleDbCommand("SELECT * From tblsublabcmds9 WHERE tblsublabcmds9.command like '" _
+                               & pattern & "' and ref in" _
                                & "(SELECT tblsublabcmds8.tbl_index From tblsublabcmds8 WHERE tblsublabcmds8.tbl_index like '" _
                                & tblind(8) & "' and ref in(SELECT tblsublabcmds7.tbl_index From tblsublabcmds7 WHERE tblsublabcmds7.tbl_index like '" _
                                & tblind(7) & "' and ref in(SELECT tblsublabcmds6.tbl_index From tblsublabcmds6 WHERE tblsublabcmds6.tbl_index like '" _
@@ -531,11 +531,11 @@ Partial Public Class frmroutsim
                                & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" _
                                & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " ))))))))) order by tblsublabcmds9.command ", con)
 
-        Dim rescmderr As OleDb.OleDbDataReader = cmderr.ExecuteReader()
+        Dim dr As OleDb.OleDbDataReader = cmd.ExecuteReader()
 
-        While rescmderr.Read()
+        While dr.Read()
 
-            If (syntaxtblecheck(rescmderr(1), cmds(9))) Then
+            If (syntaxtblecheck(dr(1), cmds(9))) Then
 
                 CommandFound = True
 
@@ -544,7 +544,7 @@ Partial Public Class frmroutsim
                 ' passing row.
                 If (cmdlevel = 9) Then
 
-                    SuggestedCommands = SuggestedCommands & vbCrLf & rescmderr(1) & Space(40 - Len(rescmderr(1))) & rescmderr(9)
+                    SuggestedCommands = SuggestedCommands & vbCrLf & dr(1) & Space(40 - Len(dr(1))) & dr(9)
 
                 End If
 
@@ -560,7 +560,7 @@ Partial Public Class frmroutsim
             End If
         End While
 
-        rescmderr.Close()
+        dr.Close()
 
     End Sub
 

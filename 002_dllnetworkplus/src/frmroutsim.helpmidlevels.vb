@@ -11,13 +11,13 @@ Partial Public Class frmroutsim
         Dim Dr As OleDb.OleDbDataReader
         ' Prefix match, so "sh" becomes "sh%" and matches "show". An empty token becomes "%" and
         ' matches every row at this level.
-        Dim tbl As String = cmds(3) & "%"
+        Dim pattern As String = cmds(3) & "%"
         ' Each nested IN ties a level's ref to its parent's tbl_index, up to the root rows whose
         ' ref equals dev_used_ind.
         Dim sql As String = "SELECT * From tblsublabcmds3 WHERE tblsublabcmds3.command like ? and ref in(SELECT tblsublabcmds2.tbl_index From tblsublabcmds2 WHERE tblsublabcmds2.tbl_index  like '" & tblind(2) & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " ))) order by tblsublabcmds3.command "
         Dim cmd1 As New OleDb.OleDbCommand(sql, con)
         ' OleDb binds "?" by position, so the parameter name is not used.
-        cmd1.Parameters.AddWithValue("@command", tbl)
+        cmd1.Parameters.AddWithValue("@command", pattern)
         Dim i As Integer
         ' This first pass only counts matches, and the count picks the branch below.
         Dr = cmd1.ExecuteReader
@@ -76,11 +76,11 @@ Partial Public Class frmroutsim
     ''' if none fits.
     ''' </summary>
     Private Sub anglebrac_checkin_fourthlevel_forwithoutspace()
-        Dim tbl As String = "<%"
+        Dim pattern As String = "<%"
         CommandFound = False
         Dim Dr As OleDb.OleDbDataReader
         ' The pattern is the fixed "<%", so placeholder rows are the only candidates here.
-        Dim cmd0 As New OleDb.OleDbCommand("SELECT * From tblsublabcmds3 WHERE tblsublabcmds3.command like '" & tbl & "' and ref in(SELECT tblsublabcmds2.tbl_index From tblsublabcmds2 WHERE tblsublabcmds2.tbl_index  like '" & tblind(2) & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " ))) order by tblsublabcmds3.command ", con)
+        Dim cmd0 As New OleDb.OleDbCommand("SELECT * From tblsublabcmds3 WHERE tblsublabcmds3.command like '" & pattern & "' and ref in(SELECT tblsublabcmds2.tbl_index From tblsublabcmds2 WHERE tblsublabcmds2.tbl_index  like '" & tblind(2) & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " ))) order by tblsublabcmds3.command ", con)
 
         Dr = cmd0.ExecuteReader
         While Dr.Read
@@ -116,10 +116,10 @@ Partial Public Class frmroutsim
     Private Sub checkthe_commandforhelp_infifthlevel_withoutspace()
 
         Dim Dr As OleDb.OleDbDataReader
-        Dim tbl As String = cmds(4) & "%"
+        Dim pattern As String = cmds(4) & "%"
         Dim sql As String = "SELECT * From tblsublabcmds4 WHERE tblsublabcmds4.command like ? and ref in(SELECT tblsublabcmds3.tbl_index From tblsublabcmds3 WHERE tblsublabcmds3.tbl_index like '" & tblind(3) & "' and ref in(SELECT tblsublabcmds2.tbl_index From tblsublabcmds2 WHERE tblsublabcmds2.tbl_index  like '" & tblind(2) & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " )))) order by tblsublabcmds4.command "
         Dim cmd1 As New OleDb.OleDbCommand(sql, con)
-        cmd1.Parameters.AddWithValue("@command", tbl)
+        cmd1.Parameters.AddWithValue("@command", pattern)
         Dim i As Integer
         Dr = cmd1.ExecuteReader
 
@@ -168,10 +168,10 @@ Partial Public Class frmroutsim
     ''' syntaxtblecheck accepts wins.
     ''' </summary>
     Private Sub anglebrac_checkin_fifthlevel_forwithoutspace()
-        Dim tbl As String = "<%"
+        Dim pattern As String = "<%"
         CommandFound = False
         Dim Dr As OleDb.OleDbDataReader
-        Dim cmd0 As New OleDb.OleDbCommand("SELECT * From tblsublabcmds4 WHERE tblsublabcmds4.command like '" & tbl & "' and ref in(SELECT tblsublabcmds3.tbl_index From tblsublabcmds3 WHERE tblsublabcmds3.tbl_index like '" & tblind(3) & "' and ref in(SELECT tblsublabcmds2.tbl_index From tblsublabcmds2 WHERE tblsublabcmds2.tbl_index  like '" & tblind(2) & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " )))) order by tblsublabcmds4.command ", con)
+        Dim cmd0 As New OleDb.OleDbCommand("SELECT * From tblsublabcmds4 WHERE tblsublabcmds4.command like '" & pattern & "' and ref in(SELECT tblsublabcmds3.tbl_index From tblsublabcmds3 WHERE tblsublabcmds3.tbl_index like '" & tblind(3) & "' and ref in(SELECT tblsublabcmds2.tbl_index From tblsublabcmds2 WHERE tblsublabcmds2.tbl_index  like '" & tblind(2) & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " )))) order by tblsublabcmds4.command ", con)
 
         Dr = cmd0.ExecuteReader
         While Dr.Read
@@ -203,10 +203,10 @@ Partial Public Class frmroutsim
     Private Sub checkthe_commandforhelp_insixthlevel_withoutspace()
 
         Dim Dr As OleDb.OleDbDataReader
-        Dim tbl As String = cmds(5) & "%"
+        Dim pattern As String = cmds(5) & "%"
         Dim sql As String = "SELECT * From tblsublabcmds5 WHERE tblsublabcmds5.command like ? and ref in(SELECT tblsublabcmds4.tbl_index From tblsublabcmds4 WHERE tblsublabcmds4.tbl_index like '" & tblind(4) & "' " & " and ref in(SELECT tblsublabcmds3.tbl_index From tblsublabcmds3 WHERE tblsublabcmds3.tbl_index like '" & tblind(3) & "' and ref in(SELECT tblsublabcmds2.tbl_index From tblsublabcmds2 WHERE tblsublabcmds2.tbl_index  like '" & tblind(2) & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " ))))) order by tblsublabcmds5.command"
         Dim cmd1 As New OleDb.OleDbCommand(sql, con)
-        cmd1.Parameters.AddWithValue("@command", tbl)
+        cmd1.Parameters.AddWithValue("@command", pattern)
         Dim i As Integer
         Dr = cmd1.ExecuteReader
 
@@ -253,10 +253,10 @@ Partial Public Class frmroutsim
     ''' Placeholder fallback for level six.
     ''' </summary>
     Private Sub anglebrac_checkin_sixthlevel_forwithoutspace()
-        Dim tbl As String = "<%"
+        Dim pattern As String = "<%"
         CommandFound = False
         Dim Dr As OleDb.OleDbDataReader
-        Dim cmd0 As New OleDb.OleDbCommand("SELECT * From tblsublabcmds5 WHERE tblsublabcmds5.command like '" & tbl & "' and ref in(SELECT tblsublabcmds4.tbl_index From tblsublabcmds4 WHERE tblsublabcmds4.tbl_index like '" & tblind(4) & "' " & " and ref in(SELECT tblsublabcmds3.tbl_index From tblsublabcmds3 WHERE tblsublabcmds3.tbl_index like '" & tblind(3) & "' and ref in(SELECT tblsublabcmds2.tbl_index From tblsublabcmds2 WHERE tblsublabcmds2.tbl_index  like '" & tblind(2) & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " ))))) order by tblsublabcmds5.command ", con)
+        Dim cmd0 As New OleDb.OleDbCommand("SELECT * From tblsublabcmds5 WHERE tblsublabcmds5.command like '" & pattern & "' and ref in(SELECT tblsublabcmds4.tbl_index From tblsublabcmds4 WHERE tblsublabcmds4.tbl_index like '" & tblind(4) & "' " & " and ref in(SELECT tblsublabcmds3.tbl_index From tblsublabcmds3 WHERE tblsublabcmds3.tbl_index like '" & tblind(3) & "' and ref in(SELECT tblsublabcmds2.tbl_index From tblsublabcmds2 WHERE tblsublabcmds2.tbl_index  like '" & tblind(2) & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " ))))) order by tblsublabcmds5.command ", con)
 
         Dr = cmd0.ExecuteReader
         While Dr.Read
@@ -287,10 +287,10 @@ Partial Public Class frmroutsim
     Private Sub checkthe_commandforhelp_inseventhlevel_withoutspace()
 
         Dim Dr As OleDb.OleDbDataReader
-        Dim tbl As String = cmds(6) & "%"
+        Dim pattern As String = cmds(6) & "%"
         Dim sql As String = "SELECT * From tblsublabcmds6 WHERE tblsublabcmds6.command like ? and ref in(SELECT tblsublabcmds5.tbl_index From tblsublabcmds5 WHERE tblsublabcmds5.tbl_index like '" & tblind(5) & "' and ref in(SELECT tblsublabcmds4.tbl_index From tblsublabcmds4 WHERE tblsublabcmds4.tbl_index like '" & tblind(4) & "' " & " and ref in(SELECT tblsublabcmds3.tbl_index From tblsublabcmds3 WHERE tblsublabcmds3.tbl_index like '" & tblind(3) & "' and ref in(SELECT tblsublabcmds2.tbl_index From tblsublabcmds2 WHERE tblsublabcmds2.tbl_index  like '" & tblind(2) & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " )))))) order by tblsublabcmds6.command "
         Dim cmd1 As New OleDb.OleDbCommand(sql, con)
-        cmd1.Parameters.AddWithValue("@command", tbl)
+        cmd1.Parameters.AddWithValue("@command", pattern)
         Dim i As Integer
         Dr = cmd1.ExecuteReader
 
