@@ -51,9 +51,9 @@ Partial Public Class frmroutsim
 
         'Read the coordinates from the lab's own folder, as loadlab_click does
         lab_f_coordpath = App_path() & IIf(gblnuserres, "\Simures\", "\userconf_files\") & expfilepath
-        Dim strlabpath As String
-        strlabpath = extract_labpath()
-        If strlabpath = "exp" Then
+        Dim strlabext As String
+        strlabext = extract_labext()
+        If strlabext = "exp" Then
             If File.Exists(lab_f_coordpath) = True Then
                 Dim fs2 As FileStream
                 fs2 = New FileStream(lab_f_coordpath, FileMode.Open, FileAccess.Read)
@@ -103,8 +103,8 @@ Partial Public Class frmroutsim
                 Loop
                 sr2.Close()
             End If
-            'read the coordinates whose labpath is con
-        ElseIf strlabpath = "con" Then
+            'read the coordinates whose lab extension is con
+        ElseIf strlabext = "con" Then
             fetchdevcoordfromconffile_savetotable(lab_f_coordpath)
         End If
 

@@ -172,7 +172,7 @@ Partial Public Class frmroutsim
     ''' Returns the text between the first and second dot, e.g. "lab1.exp" gives "exp". The caller
     ''' compares it with "exp" or "con". expfilepath must contain at least one dot.
     ''' </summary>
-    Private Function extract_labpath() As String
+    Private Function extract_labext() As String
         Dim words() As String
         words = Split(expfilepath, ".")
         Return words(1)
@@ -183,7 +183,7 @@ Partial Public Class frmroutsim
     ''' <summary>
     ''' Returns the text before the first dot, e.g. "lab1.exp" gives "lab1".
     ''' </summary>
-    Private Function extract_labpath1() As String
+    Private Function extract_labname() As String
         Dim words() As String
         words = Split(expfilepath, ".")
 
@@ -194,8 +194,8 @@ Partial Public Class frmroutsim
         gblnopenexp = False
 
         Dim filString As String
-        Dim labpath As String
-        labpath = extract_labpath()
+        Dim labext As String
+        labext = extract_labext()
 
 
 
@@ -212,7 +212,7 @@ Partial Public Class frmroutsim
 
         ' "exp" loads a lab file, "con" loads a saved configuration. Any other extension loads
         ' nothing.
-        If labpath = "exp" Then
+        If labext = "exp" Then
 
 
 
@@ -270,7 +270,7 @@ Partial Public Class frmroutsim
 
             End If
 
-        ElseIf labpath = "con" Then
+        ElseIf labext = "con" Then
             ' filString always has the application path in front here, so the empty-path case in
             ' proctoload_conffile is not reached from this call.
             proctoload_conffile(filString)

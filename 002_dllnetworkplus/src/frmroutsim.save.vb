@@ -20,7 +20,7 @@ Partial Public Class frmroutsim
             Exit Sub
         End If
 
-        labpath = extract_labpath1()
+        labpath = extract_labname()
         Directory.CreateDirectory(App_path() & "\Simures")
         sw = New StreamWriter(App_path() & "\Simures\" & labpath & ".con")
         save_deviceinfotofile(sw)
