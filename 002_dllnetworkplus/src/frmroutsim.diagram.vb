@@ -432,14 +432,14 @@ Partial Public Class frmroutsim
                 dr1 = cmd1.ExecuteReader()
                 If dr1.HasRows = True Then
                     dr1.Read()
-                    Dim ssidn As String = dr1(0)
-                    ssidn = Trim(ssidn)
-                    Dim rssidn As String = dr1(1)
-                    rssidn = Trim(rssidn)
+                    Dim localip As String = dr1(0)
+                    localip = Trim(localip)
+                    Dim localmask As String = dr1(1)
+                    localmask = Trim(localmask)
 
                     ' The trimmed fields are joined with "#" to compare against the stored answer,
                     ' so "a" and "b" give "a#b".
-                    qstansver = ssidn + "#" + rssidn
+                    qstansver = localip + "#" + localmask
                 End If
                 dr1.Close()
 
@@ -503,24 +503,24 @@ Partial Public Class frmroutsim
             dr1 = cmd1.ExecuteReader()
             If dr1.HasRows = True Then
                 dr1.Read()
-                Dim ssidn As String = dr1(0)
-                ssidn = Trim(ssidn)
-                Dim rssidn As String = dr1(1)
-                rssidn = Trim(rssidn)
-                Dim wep As String = dr1(2)
-                wep = Trim(wep)
-                Dim keys As String = dr1(3)
-                keys = Trim(keys)
-                Dim enb As String = dr1(4)
-                enb = Trim(enb)
-                Dim ds As String = dr1(5)
-                ds = Trim(ds)
-                Dim de As String = dr1(6)
-                de = Trim(de)
+                Dim servip As String = dr1(0)
+                servip = Trim(servip)
+                Dim servmask As String = dr1(1)
+                servmask = Trim(servmask)
+                Dim servgateway As String = dr1(2)
+                servgateway = Trim(servgateway)
+                Dim startip As String = dr1(3)
+                startip = Trim(startip)
+                Dim endip As String = dr1(4)
+                endip = Trim(endip)
+                Dim submask As String = dr1(5)
+                submask = Trim(submask)
+                Dim gateway As String = dr1(6)
+                gateway = Trim(gateway)
 
                 ' Seven fields are joined in column order 0 to 6, as in "a#b#c#d#e#f#g". This
                 ' branch ignores column 8.
-                qstansver = ssidn + "#" + rssidn + "#" + wep + "#" + keys + "#" + enb + "#" + ds + "#" + de
+                qstansver = servip + "#" + servmask + "#" + servgateway + "#" + startip + "#" + endip + "#" + submask + "#" + gateway
             End If
             dr1.Close()
 
