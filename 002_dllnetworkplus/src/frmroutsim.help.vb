@@ -371,9 +371,9 @@ angleconbrakcheck:
         cmdtype = cmds(2) & "%"
         Dim cmds2 As OleDbCommand
         Dim dr As OleDbDataReader
-        Dim ar As String
-        ar = "SELECT * From tblsublabcmds2 WHERE tblsublabcmds2.command like ? and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " )) order by tblsublabcmds2.command "
-        cmds2 = New OleDbCommand(ar, con)
+        Dim sqlstr As String
+        sqlstr = "SELECT * From tblsublabcmds2 WHERE tblsublabcmds2.command like ? and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " )) order by tblsublabcmds2.command "
+        cmds2 = New OleDbCommand(sqlstr, con)
         cmds2.Parameters.AddWithValue("@command", cmdtype)
         dr = cmds2.ExecuteReader()
         While dr.Read
@@ -385,7 +385,7 @@ angleconbrakcheck:
         ElseIf k >= 2 Then
             If cmdlevel = 2 Then
                 CommandFound = True
-                cmds2 = New OleDbCommand(ar, con)
+                cmds2 = New OleDbCommand(sqlstr, con)
                 cmds2.Parameters.AddWithValue("@command", cmdtype)
                 dr = cmds2.ExecuteReader()
                 While dr.Read
@@ -396,7 +396,7 @@ angleconbrakcheck:
             End If
         ElseIf k = 1 Then
             CommandFound = True
-            cmds2 = New OleDbCommand(ar, con)
+            cmds2 = New OleDbCommand(sqlstr, con)
             cmds2.Parameters.AddWithValue("@command", cmdtype)
             dr = cmds2.ExecuteReader()
             dr.Read()

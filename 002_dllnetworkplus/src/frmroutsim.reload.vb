@@ -295,7 +295,7 @@ Partial Public Class frmroutsim
     End Sub
     Private Sub proctoset_tabledatatonull()
         Dim cmd As OleDb.OleDbCommand
-        Dim c As String = ""
+        Dim loopbacks As String = ""
         ' Resets every interface row to "UA" placeholders with protocol 'd', metric 0 and no NAT
         ' outside flag. The rows themselves are kept.
         cmd = New OleDb.OleDbCommand("UPDATE " & riptbl & " SET nw_protocol = 'd',ip = 'UA',mask = 'UA',next_hopip = 'UA',next_hopmask = 'UA',nwnum = 'UA',metric = 0,int_status = false,in_acl_num = -1,out_acl_num = -1,nat_outside_int= false,mac_addr='UA'", con)
@@ -303,10 +303,10 @@ Partial Public Class frmroutsim
         ' Rows whose ref is 4 are the only ones left with int_status true.
         cmd = New OleDb.OleDbCommand("UPDATE " & riptbl & " SET int_status = true where ref = 4", con)
         cmd.ExecuteNonQuery()
-        c = "loopback%"
+        loopbacks = "loopback%"
         ' Loopback interfaces are deleted outright rather than reset, and so are rows whose index
         ' is 0.
-        cmd = New OleDb.OleDbCommand("DELETE * From " & riptbl & " where int_name like '" & c & "' ", con)
+        cmd = New OleDb.OleDbCommand("DELETE * From " & riptbl & " where int_name like '" & loopbacks & "' ", con)
         cmd.ExecuteNonQuery()
         cmd = New OleDb.OleDbCommand("DELETE * From " & riptbl & " where rip_index = 0 ", con)
         cmd.ExecuteNonQuery()
@@ -315,7 +315,7 @@ Partial Public Class frmroutsim
         cmd.ExecuteNonQuery()
         cmd = New OleDb.OleDbCommand("UPDATE " & osiptbl & " SET int_status = true where ref = 4  ", con)
         cmd.ExecuteNonQuery()
-        cmd = New OleDb.OleDbCommand("DELETE * From " & osiptbl & " where int_name like '" & c & "' ", con)
+        cmd = New OleDb.OleDbCommand("DELETE * From " & osiptbl & " where int_name like '" & loopbacks & "' ", con)
         cmd.ExecuteNonQuery()
         cmd = New OleDb.OleDbCommand("UPDATE " & osdevtble & " SET device_id = 'UA' ", con)
         cmd.ExecuteNonQuery()
@@ -326,7 +326,7 @@ Partial Public Class frmroutsim
         cmd.ExecuteNonQuery()
         cmd = New OleDb.OleDbCommand("UPDATE " & eiiptbl & " SET int_status = true where ref = 4  ", con)
         cmd.ExecuteNonQuery()
-        cmd = New OleDb.OleDbCommand("DELETE * From " & eiiptbl & " where int_name like '" & c & "' ", con)
+        cmd = New OleDb.OleDbCommand("DELETE * From " & eiiptbl & " where int_name like '" & loopbacks & "' ", con)
         cmd.ExecuteNonQuery()
 
         ' local_pref goes back to 100, the usual BGP default local preference.
