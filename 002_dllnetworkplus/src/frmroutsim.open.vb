@@ -1,10 +1,6 @@
-Imports System.Net.Sockets
 Imports System.IO
 Imports System.Data.OleDb
-Imports System.ComponentModel
 Imports dllnetworkplus.modroutsim
-Imports System.Xml.Serialization
-Imports System.Runtime.InteropServices
 Partial Public Class frmroutsim
     Inherits System.Windows.Forms.Form
 

@@ -1,6 +1,5 @@
 Imports System.Data
 Imports System.Data.OleDb
-Imports System.Data.SqlClient
 Imports System.IO
 Imports Microsoft.VisualBasic
 
