@@ -1,3 +1,5 @@
+' The secret password, the network diagram's mouse handling and device dialogs, the flash card,
+' and the check of the user's answer.
 Imports System.Data.OleDb
 Imports System.IO
 

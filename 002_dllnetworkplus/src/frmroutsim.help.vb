@@ -1,3 +1,4 @@
+' Ctrl+Z, "?" and the help lists; the help for a partly typed word at the first to third word.
 Imports System.Data.OleDb
 Partial Public Class frmroutsim
     Inherits System.Windows.Forms.Form

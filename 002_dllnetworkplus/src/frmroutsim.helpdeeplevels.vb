@@ -1,3 +1,4 @@
+' The help for a partly typed word at the seventh to tenth word.
 Partial Public Class frmroutsim
     Inherits Form
 

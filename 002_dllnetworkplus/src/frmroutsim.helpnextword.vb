@@ -1,3 +1,4 @@
+' The help for the word after a space ("show ?") at the first to fourth word.
 Imports System.Data.OleDb
 Partial Public Class frmroutsim
     Inherits Form

@@ -1,3 +1,5 @@
+' Tab and space completion, Backspace, password keys, Ctrl+^ x and Enter, and the console
+' output of a command.
 Option Explicit On
 
 Imports System.Data.OleDb

@@ -1,3 +1,5 @@
+' The diagram and its device coordinates, the BGP section and the tables of a lab file, and the
+' console's redraws for the arrow keys.
 Imports System.Data.OleDb
 Imports System.IO
 

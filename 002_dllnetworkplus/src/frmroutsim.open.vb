@@ -1,3 +1,4 @@
+' The window's events and the opening of a lab (.exp) or saved configuration (.con).
 Imports System.IO
 Imports System.Data.OleDb
 Imports dllnetworkplus.modroutsim

@@ -1,3 +1,5 @@
+' The copy and tftp prompts, --MORE-- paging, the server login, the password check and the
+' starting prompt with the console and enable passwords.
 Imports System.Data
 Imports System.Data.OleDb
 Imports System.IO

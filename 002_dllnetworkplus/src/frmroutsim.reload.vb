@@ -1,3 +1,5 @@
+' The enable password prompt, reload and the rebuild of the default tables, the device's enable
+' and secret passwords, the messages for a refused command, and the command typed on the last line.
 Imports System.Data.OleDb
 
 Partial Public Class frmroutsim

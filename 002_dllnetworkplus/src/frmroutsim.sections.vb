@@ -1,3 +1,4 @@
+' The answer sections read back from a saved configuration and the writers of its sections.
 Imports System.Data.OleDb
 Imports System.IO
 
