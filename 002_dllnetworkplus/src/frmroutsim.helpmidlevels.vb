@@ -1,3 +1,4 @@
+' The help for a partly typed word at the fourth to seventh word.
 Partial Public Class frmroutsim
     Inherits Form
 
@@ -11,13 +12,13 @@ Partial Public Class frmroutsim
         Dim Dr As OleDb.OleDbDataReader
         ' Prefix match, so "sh" becomes "sh%" and matches "show". An empty token becomes "%" and
         ' matches every row at this level.
-        Dim tbl As String = cmds(3) & "%"
+        Dim pattern As String = cmds(3) & "%"
         ' Each nested IN ties a level's ref to its parent's tbl_index, up to the root rows whose
         ' ref equals dev_used_ind.
         Dim sql As String = "SELECT * From tblsublabcmds3 WHERE tblsublabcmds3.command like ? and ref in(SELECT tblsublabcmds2.tbl_index From tblsublabcmds2 WHERE tblsublabcmds2.tbl_index  like '" & tblind(2) & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " ))) order by tblsublabcmds3.command "
         Dim cmd1 As New OleDb.OleDbCommand(sql, con)
         ' OleDb binds "?" by position, so the parameter name is not used.
-        cmd1.Parameters.AddWithValue("@command", tbl)
+        cmd1.Parameters.AddWithValue("@command", pattern)
         Dim i As Integer
         ' This first pass only counts matches, and the count picks the branch below.
         Dr = cmd1.ExecuteReader
@@ -76,19 +77,17 @@ Partial Public Class frmroutsim
     ''' if none fits.
     ''' </summary>
     Private Sub anglebrac_checkin_fourthlevel_forwithoutspace()
-        Dim tbl As String = "<%"
+        Dim pattern As String = "<%"
         CommandFound = False
         Dim Dr As OleDb.OleDbDataReader
-        Dim scmd01 As String
         ' The pattern is the fixed "<%", so placeholder rows are the only candidates here.
-        Dim cmd0 As New OleDb.OleDbCommand("SELECT * From tblsublabcmds3 WHERE tblsublabcmds3.command like '" & tbl & "' and ref in(SELECT tblsublabcmds2.tbl_index From tblsublabcmds2 WHERE tblsublabcmds2.tbl_index  like '" & tblind(2) & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " ))) order by tblsublabcmds3.command ", con)
+        Dim cmd0 As New OleDb.OleDbCommand("SELECT * From tblsublabcmds3 WHERE tblsublabcmds3.command like '" & pattern & "' and ref in(SELECT tblsublabcmds2.tbl_index From tblsublabcmds2 WHERE tblsublabcmds2.tbl_index  like '" & tblind(2) & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " ))) order by tblsublabcmds3.command ", con)
 
         Dr = cmd0.ExecuteReader
         While Dr.Read
-            scmd01 = Dr(1)
             ' Rows are ordered by command, and the first one that syntaxtblecheck accepts is used.
             ' Exit Sub stops any later placeholder from also matching.
-            If syntaxtblecheck(CStr(scmd01), cmds(3)) Then
+            If syntaxtblecheck(Dr(1), cmds(3)) Then
                 CommandFound = True
                 If Dr(7) = True And cmdlevel > 3 Then
                     ' tblind(3) must be set before descending, because the fifth-level query
@@ -118,10 +117,10 @@ Partial Public Class frmroutsim
     Private Sub checkthe_commandforhelp_infifthlevel_withoutspace()
 
         Dim Dr As OleDb.OleDbDataReader
-        Dim tbl As String = cmds(4) & "%"
+        Dim pattern As String = cmds(4) & "%"
         Dim sql As String = "SELECT * From tblsublabcmds4 WHERE tblsublabcmds4.command like ? and ref in(SELECT tblsublabcmds3.tbl_index From tblsublabcmds3 WHERE tblsublabcmds3.tbl_index like '" & tblind(3) & "' and ref in(SELECT tblsublabcmds2.tbl_index From tblsublabcmds2 WHERE tblsublabcmds2.tbl_index  like '" & tblind(2) & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " )))) order by tblsublabcmds4.command "
         Dim cmd1 As New OleDb.OleDbCommand(sql, con)
-        cmd1.Parameters.AddWithValue("@command", tbl)
+        cmd1.Parameters.AddWithValue("@command", pattern)
         Dim i As Integer
         Dr = cmd1.ExecuteReader
 
@@ -170,16 +169,14 @@ Partial Public Class frmroutsim
     ''' syntaxtblecheck accepts wins.
     ''' </summary>
     Private Sub anglebrac_checkin_fifthlevel_forwithoutspace()
-        Dim tbl As String = "<%"
+        Dim pattern As String = "<%"
         CommandFound = False
         Dim Dr As OleDb.OleDbDataReader
-        Dim scmd01 As String
-        Dim cmd0 As New OleDb.OleDbCommand("SELECT * From tblsublabcmds4 WHERE tblsublabcmds4.command like '" & tbl & "' and ref in(SELECT tblsublabcmds3.tbl_index From tblsublabcmds3 WHERE tblsublabcmds3.tbl_index like '" & tblind(3) & "' and ref in(SELECT tblsublabcmds2.tbl_index From tblsublabcmds2 WHERE tblsublabcmds2.tbl_index  like '" & tblind(2) & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " )))) order by tblsublabcmds4.command ", con)
+        Dim cmd0 As New OleDb.OleDbCommand("SELECT * From tblsublabcmds4 WHERE tblsublabcmds4.command like '" & pattern & "' and ref in(SELECT tblsublabcmds3.tbl_index From tblsublabcmds3 WHERE tblsublabcmds3.tbl_index like '" & tblind(3) & "' and ref in(SELECT tblsublabcmds2.tbl_index From tblsublabcmds2 WHERE tblsublabcmds2.tbl_index  like '" & tblind(2) & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " )))) order by tblsublabcmds4.command ", con)
 
         Dr = cmd0.ExecuteReader
         While Dr.Read
-            scmd01 = Dr(1)
-            If syntaxtblecheck(CStr(scmd01), cmds(4)) Then
+            If syntaxtblecheck(Dr(1), cmds(4)) Then
                 CommandFound = True
                 If Dr(7) = True And cmdlevel > 4 Then
                     ' Set before descending so the sixth-level query can chain on it.
@@ -207,10 +204,10 @@ Partial Public Class frmroutsim
     Private Sub checkthe_commandforhelp_insixthlevel_withoutspace()
 
         Dim Dr As OleDb.OleDbDataReader
-        Dim tbl As String = cmds(5) & "%"
+        Dim pattern As String = cmds(5) & "%"
         Dim sql As String = "SELECT * From tblsublabcmds5 WHERE tblsublabcmds5.command like ? and ref in(SELECT tblsublabcmds4.tbl_index From tblsublabcmds4 WHERE tblsublabcmds4.tbl_index like '" & tblind(4) & "' " & " and ref in(SELECT tblsublabcmds3.tbl_index From tblsublabcmds3 WHERE tblsublabcmds3.tbl_index like '" & tblind(3) & "' and ref in(SELECT tblsublabcmds2.tbl_index From tblsublabcmds2 WHERE tblsublabcmds2.tbl_index  like '" & tblind(2) & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " ))))) order by tblsublabcmds5.command"
         Dim cmd1 As New OleDb.OleDbCommand(sql, con)
-        cmd1.Parameters.AddWithValue("@command", tbl)
+        cmd1.Parameters.AddWithValue("@command", pattern)
         Dim i As Integer
         Dr = cmd1.ExecuteReader
 
@@ -257,16 +254,14 @@ Partial Public Class frmroutsim
     ''' Placeholder fallback for level six.
     ''' </summary>
     Private Sub anglebrac_checkin_sixthlevel_forwithoutspace()
-        Dim tbl As String = "<%"
+        Dim pattern As String = "<%"
         CommandFound = False
         Dim Dr As OleDb.OleDbDataReader
-        Dim scmd01 As String
-        Dim cmd0 As New OleDb.OleDbCommand("SELECT * From tblsublabcmds5 WHERE tblsublabcmds5.command like '" & tbl & "' and ref in(SELECT tblsublabcmds4.tbl_index From tblsublabcmds4 WHERE tblsublabcmds4.tbl_index like '" & tblind(4) & "' " & " and ref in(SELECT tblsublabcmds3.tbl_index From tblsublabcmds3 WHERE tblsublabcmds3.tbl_index like '" & tblind(3) & "' and ref in(SELECT tblsublabcmds2.tbl_index From tblsublabcmds2 WHERE tblsublabcmds2.tbl_index  like '" & tblind(2) & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " ))))) order by tblsublabcmds5.command ", con)
+        Dim cmd0 As New OleDb.OleDbCommand("SELECT * From tblsublabcmds5 WHERE tblsublabcmds5.command like '" & pattern & "' and ref in(SELECT tblsublabcmds4.tbl_index From tblsublabcmds4 WHERE tblsublabcmds4.tbl_index like '" & tblind(4) & "' " & " and ref in(SELECT tblsublabcmds3.tbl_index From tblsublabcmds3 WHERE tblsublabcmds3.tbl_index like '" & tblind(3) & "' and ref in(SELECT tblsublabcmds2.tbl_index From tblsublabcmds2 WHERE tblsublabcmds2.tbl_index  like '" & tblind(2) & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " ))))) order by tblsublabcmds5.command ", con)
 
         Dr = cmd0.ExecuteReader
         While Dr.Read
-            scmd01 = Dr(1)
-            If syntaxtblecheck(CStr(scmd01), cmds(5)) Then
+            If syntaxtblecheck(Dr(1), cmds(5)) Then
                 CommandFound = True
                 If Dr(7) = True And cmdlevel > 5 Then
                     tblind(5) = Dr(0)
@@ -293,10 +288,10 @@ Partial Public Class frmroutsim
     Private Sub checkthe_commandforhelp_inseventhlevel_withoutspace()
 
         Dim Dr As OleDb.OleDbDataReader
-        Dim tbl As String = cmds(6) & "%"
+        Dim pattern As String = cmds(6) & "%"
         Dim sql As String = "SELECT * From tblsublabcmds6 WHERE tblsublabcmds6.command like ? and ref in(SELECT tblsublabcmds5.tbl_index From tblsublabcmds5 WHERE tblsublabcmds5.tbl_index like '" & tblind(5) & "' and ref in(SELECT tblsublabcmds4.tbl_index From tblsublabcmds4 WHERE tblsublabcmds4.tbl_index like '" & tblind(4) & "' " & " and ref in(SELECT tblsublabcmds3.tbl_index From tblsublabcmds3 WHERE tblsublabcmds3.tbl_index like '" & tblind(3) & "' and ref in(SELECT tblsublabcmds2.tbl_index From tblsublabcmds2 WHERE tblsublabcmds2.tbl_index  like '" & tblind(2) & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " )))))) order by tblsublabcmds6.command "
         Dim cmd1 As New OleDb.OleDbCommand(sql, con)
-        cmd1.Parameters.AddWithValue("@command", tbl)
+        cmd1.Parameters.AddWithValue("@command", pattern)
         Dim i As Integer
         Dr = cmd1.ExecuteReader
 

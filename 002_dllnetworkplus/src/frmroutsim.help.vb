@@ -1,3 +1,4 @@
+' Ctrl+Z, "?" and the help lists; the help for a partly typed word at the first to third word.
 Imports System.Data.OleDb
 Partial Public Class frmroutsim
     Inherits System.Windows.Forms.Form
@@ -337,23 +338,17 @@ angleconbrakcheck:
         Exit Sub
     End Sub
     Private Sub anglebrac_checkin_seclevel_forwithoutspace()
-        Dim k As String
-        Dim ep As String
-        Dim cp As String
-        k = "<%"
+        Dim pattern As String
+        pattern = "<%"
         ' This is reset, so a word that fits no placeholder adds no "<carriage return>".
         CommandFound = False
-        Dim cmds2 As New OleDbCommand("SELECT * From tblsublabcmds1 WHERE command like '" & k & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " ) order by tblsublabcmds1.command ", con)
+        Dim cmds2 As New OleDbCommand("SELECT * From tblsublabcmds1 WHERE command like '" & pattern & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " ) order by tblsublabcmds1.command ", con)
         Dim dr As OleDbDataReader
         dr = cmds2.ExecuteReader()
         While dr.Read
-            ep = dr(1)
-            cp = cmds(1)
-            Dim bool_synch As Boolean
             ' Rows whose command begins with "<" are matched by syntaxtblecheck against the typed
             ' word, not by prefix. The first row that fits ends the search.
-            bool_synch = syntaxtblecheck(ep, cp)
-            If bool_synch = True Then
+            If syntaxtblecheck(dr(1), cmds(1)) = True Then
                 CommandFound = True
                 If dr(7) = True And cmdlevel > 1 Then
                     tblind(1) = dr(0)
@@ -377,9 +372,9 @@ angleconbrakcheck:
         cmdtype = cmds(2) & "%"
         Dim cmds2 As OleDbCommand
         Dim dr As OleDbDataReader
-        Dim ar As String
-        ar = "SELECT * From tblsublabcmds2 WHERE tblsublabcmds2.command like ? and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " )) order by tblsublabcmds2.command "
-        cmds2 = New OleDbCommand(ar, con)
+        Dim sqlstr As String
+        sqlstr = "SELECT * From tblsublabcmds2 WHERE tblsublabcmds2.command like ? and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " )) order by tblsublabcmds2.command "
+        cmds2 = New OleDbCommand(sqlstr, con)
         cmds2.Parameters.AddWithValue("@command", cmdtype)
         dr = cmds2.ExecuteReader()
         While dr.Read
@@ -391,7 +386,7 @@ angleconbrakcheck:
         ElseIf k >= 2 Then
             If cmdlevel = 2 Then
                 CommandFound = True
-                cmds2 = New OleDbCommand(ar, con)
+                cmds2 = New OleDbCommand(sqlstr, con)
                 cmds2.Parameters.AddWithValue("@command", cmdtype)
                 dr = cmds2.ExecuteReader()
                 While dr.Read
@@ -402,7 +397,7 @@ angleconbrakcheck:
             End If
         ElseIf k = 1 Then
             CommandFound = True
-            cmds2 = New OleDbCommand(ar, con)
+            cmds2 = New OleDbCommand(sqlstr, con)
             cmds2.Parameters.AddWithValue("@command", cmdtype)
             dr = cmds2.ExecuteReader()
             dr.Read()
@@ -425,19 +420,13 @@ angleconbrakcheck:
         Exit Sub
     End Sub
     Private Sub anglebrac_checkin_thirdlevel_forwithoutspace()
-        Dim k As String
-        Dim ep As String
-        Dim cp As String
-        k = "<%"
+        Dim pattern As String
+        pattern = "<%"
         CommandFound = False
-        Dim cmds2 As New OleDbCommand("SELECT * From tblsublabcmds2 WHERE tblsublabcmds2.command like '" & k & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " )) order by tblsublabcmds2.command ", con)
+        Dim cmds2 As New OleDbCommand("SELECT * From tblsublabcmds2 WHERE tblsublabcmds2.command like '" & pattern & "' and ref in(SELECT tblsublabcmds1.tbl_index  From tblsublabcmds1 WHERE tblsublabcmds1.tbl_index like '" & tblind(1) & "' and ref in(select tblsublabcmds.tbl_index from tblsublabcmds where tblsublabcmds.tbl_index like '" & tblind(0) & "' and tblsublabcmds.ref = " & dev_used_ind & " )) order by tblsublabcmds2.command ", con)
         Dim dr As OleDbDataReader = cmds2.ExecuteReader()
         While dr.Read
-            ep = dr(1)
-            cp = cmds(2)
-            Dim bool_synch As Boolean
-            bool_synch = syntaxtblecheck(ep, cp)
-            If bool_synch = True Then
+            If syntaxtblecheck(dr(1), cmds(2)) = True Then
                 CommandFound = True
                 If dr(7) = True And cmdlevel > 2 Then
                     tblind(2) = dr(0)

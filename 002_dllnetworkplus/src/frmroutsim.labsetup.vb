@@ -1,3 +1,5 @@
+' The diagram and its device coordinates, the BGP section and the tables of a lab file, and the
+' console's redraws for the arrow keys.
 Imports System.Data.OleDb
 Imports System.IO
 
@@ -51,9 +53,9 @@ Partial Public Class frmroutsim
 
         'Read the coordinates from the lab's own folder, as loadlab_click does
         lab_f_coordpath = App_path() & IIf(gblnuserres, "\Simures\", "\userconf_files\") & expfilepath
-        Dim strlabpath As String
-        strlabpath = extract_labpath()
-        If strlabpath = "exp" Then
+        Dim strlabext As String
+        strlabext = extract_labext()
+        If strlabext = "exp" Then
             If File.Exists(lab_f_coordpath) = True Then
                 Dim fs2 As FileStream
                 fs2 = New FileStream(lab_f_coordpath, FileMode.Open, FileAccess.Read)
@@ -103,8 +105,8 @@ Partial Public Class frmroutsim
                 Loop
                 sr2.Close()
             End If
-            'read the coordinates whose labpath is con
-        ElseIf strlabpath = "con" Then
+            'read the coordinates whose lab extension is con
+        ElseIf strlabext = "con" Then
             fetchdevcoordfromconffile_savetotable(lab_f_coordpath)
         End If
 
@@ -400,7 +402,7 @@ Partial Public Class frmroutsim
 
     Private Sub condfor_moredisp_inkeydown(ByVal intkey As Integer)
         Dim vstr As String
-        If moredisp = True And intkey <> 32 Then
+        If moredisp = True And intkey <> Keys.Space Then
             moredisp = False
             txtconsole.SelectionStart = 0
             txtconsole.SelectionLength = Len(txtconsole.Text) - 10
@@ -608,7 +610,7 @@ Partial Public Class frmroutsim
 
     Private Sub condfor_moredisp_inkeydown_frontkey(ByVal intkey As Integer)
         Dim vstr As String
-        If moredisp = True And intkey <> 32 Then
+        If moredisp = True And intkey <> Keys.Space Then
             moredisp = False
             txtconsole.SelectionStart = 0
             txtconsole.SelectionLength = Len(txtconsole.Text) - 10
@@ -634,7 +636,7 @@ Partial Public Class frmroutsim
         If updisp = True Then
             updisp = False
         Else
-            If moredisp = True And intkey <> 32 Then
+            If moredisp = True And intkey <> Keys.Space Then
                 moredisp = False
                 txtconsole.SelectionStart = 0
                 txtconsole.SelectionLength = Len(txtconsole.Text) - 10

@@ -1,10 +1,7 @@
-Imports System.Net.Sockets
+' The window's events and the opening of a lab (.exp) or saved configuration (.con).
 Imports System.IO
 Imports System.Data.OleDb
-Imports System.ComponentModel
 Imports dllnetworkplus.modroutsim
-Imports System.Xml.Serialization
-Imports System.Runtime.InteropServices
 Partial Public Class frmroutsim
     Inherits System.Windows.Forms.Form
 
@@ -33,22 +30,18 @@ Partial Public Class frmroutsim
     ''' Application.Exit, are never cancelled here.
     ''' </summary>
     Private Sub frmroutsim_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Dim cancel As Boolean = e.Cancel
-        Dim reason As CloseReason = e.CloseReason
-        If reason = CloseReason.UserClosing Then
+        If e.CloseReason = CloseReason.UserClosing Then
             ' The close goes ahead only when all three helper-window flags are False. If any is
             ' still True, the close is cancelled and a message is shown.
             If blncheckforms = False And blncheckisformopen = False And blnrevcoransopen = False Then
                 ' Both branches clear TopMost on the helper windows, so they no longer stay above
                 ' this window or the message box.
                 checktopmostofforms()
-                cancel = False
             Else
                 checktopmostofforms()
 
                 MsgBox("Please close all the opened forms before exiting the main window", MsgBoxStyle.OkOnly)
-                cancel = True
-                e.Cancel = cancel
+                e.Cancel = True
             End If
 
 
@@ -131,14 +124,14 @@ Partial Public Class frmroutsim
     ''' </summary>
     Private Sub proctosetfontfor_controls()
 
-        lblqus.Font = New System.Drawing.Font("Microsoft Sans Serif", CType(gintfontsize, Single), System.Drawing.FontStyle.Regular)
-        lblinstructions.Font = New System.Drawing.Font("Microsoft Sans Serif", CType(gintfontsize, Single), System.Drawing.FontStyle.Regular)
-        txtinstructions.Font = New System.Drawing.Font("Microsoft Sans Serif", CType(gintfontsize, Single), System.Drawing.FontStyle.Regular)
-        lblinst.Font = New System.Drawing.Font("Microsoft Sans Serif", CType(gintfontsize, Single), System.Drawing.FontStyle.Regular)
-        lblnw.Font = New System.Drawing.Font("Microsoft Sans Serif", CType(gintfontsize, Single), System.Drawing.FontStyle.Regular)
+        lblqus.Font = New System.Drawing.Font("Microsoft Sans Serif", gintfontsize, System.Drawing.FontStyle.Regular)
+        lblinstructions.Font = New System.Drawing.Font("Microsoft Sans Serif", gintfontsize, System.Drawing.FontStyle.Regular)
+        txtinstructions.Font = New System.Drawing.Font("Microsoft Sans Serif", gintfontsize, System.Drawing.FontStyle.Regular)
+        lblinst.Font = New System.Drawing.Font("Microsoft Sans Serif", gintfontsize, System.Drawing.FontStyle.Regular)
+        lblnw.Font = New System.Drawing.Font("Microsoft Sans Serif", gintfontsize, System.Drawing.FontStyle.Regular)
 
-        lblseldev.Font = New System.Drawing.Font("Microsoft Sans Serif", CType(gintfontsize, Single), System.Drawing.FontStyle.Regular)
-        cboDevicelist.Font = New System.Drawing.Font("Microsoft Sans Serif", CType(gintfontsize, Single), System.Drawing.FontStyle.Regular)
+        lblseldev.Font = New System.Drawing.Font("Microsoft Sans Serif", gintfontsize, System.Drawing.FontStyle.Regular)
+        cboDevicelist.Font = New System.Drawing.Font("Microsoft Sans Serif", gintfontsize, System.Drawing.FontStyle.Regular)
 
 
     End Sub
@@ -176,11 +169,10 @@ Partial Public Class frmroutsim
     ''' Returns the text between the first and second dot, e.g. "lab1.exp" gives "exp". The caller
     ''' compares it with "exp" or "con". expfilepath must contain at least one dot.
     ''' </summary>
-    Private Function extract_labpath() As String
+    Private Function extract_labext() As String
         Dim words() As String
         words = Split(expfilepath, ".")
-        Dim extract_string As String = words(1)
-        Return extract_string
+        Return words(1)
 
     End Function
 
@@ -188,20 +180,19 @@ Partial Public Class frmroutsim
     ''' <summary>
     ''' Returns the text before the first dot, e.g. "lab1.exp" gives "lab1".
     ''' </summary>
-    Private Function extract_labpath1() As String
+    Private Function extract_labname() As String
         Dim words() As String
         words = Split(expfilepath, ".")
-        Dim extract_string As String = words(0)
 
-        Return extract_string
+        Return words(0)
 
     End Function
     Private Sub loadlab_click()
         gblnopenexp = False
 
         Dim filString As String
-        Dim labpath As String
-        labpath = extract_labpath()
+        Dim labext As String
+        labext = extract_labext()
 
 
 
@@ -218,7 +209,7 @@ Partial Public Class frmroutsim
 
         ' "exp" loads a lab file, "con" loads a saved configuration. Any other extension loads
         ' nothing.
-        If labpath = "exp" Then
+        If labext = "exp" Then
 
 
 
@@ -276,7 +267,7 @@ Partial Public Class frmroutsim
 
             End If
 
-        ElseIf labpath = "con" Then
+        ElseIf labext = "con" Then
             ' filString always has the application path in front here, so the empty-path case in
             ' proctoload_conffile is not reached from this call.
             proctoload_conffile(filString)
@@ -323,12 +314,9 @@ Partial Public Class frmroutsim
         cboDevicelist.SelectedIndex = 0
 
     End Sub
-    Private Sub proctoload_conffile(ByVal lab_path As String)
+    Private Sub proctoload_conffile(ByVal filepath As String)
 
         Dim cmd As OleDbCommand
-        Dim filepath As String
-
-        filepath = lab_path
 
         Select Case filepath
 
@@ -522,9 +510,7 @@ Partial Public Class frmroutsim
     End Sub
 
     Private Sub assigntblnameto_variable()
-        Dim tbl As String = "routervariables"
-
-        rvblestble = tbl
+        rvblestble = "routervariables"
         rdevtble = "rout_dev"
         riptbl = "route_ip"
 

@@ -1,3 +1,5 @@
+' The enable password prompt, reload and the rebuild of the default tables, the device's enable
+' and secret passwords, the messages for a refused command, and the command typed on the last line.
 Imports System.Data.OleDb
 
 Partial Public Class frmroutsim
@@ -28,10 +30,9 @@ Partial Public Class frmroutsim
 
     Private Function proctocheckfor_reloadcommand(ByVal buffer As String) As String
         rcommand = "" : outputdisp = True
-        Dim ans As Integer = MessageBox.Show("Do you like to save the changes to the configuration", "reload", MessageBoxButtons.YesNoCancel)
-        ' DialogResult values: 6 is Yes, 7 is No and 2 is Cancel. Closing a YesNoCancel box
-        ' without choosing also returns Cancel.
-        If ans = 6 Then  ' yes configuration 
+        Dim ans As DialogResult = MessageBox.Show("Do you like to save the changes to the configuration", "reload", MessageBoxButtons.YesNoCancel)
+        ' Closing a YesNoCancel box without choosing also returns Cancel.
+        If ans = DialogResult.Yes Then  ' yes configuration 
             prompt = ">"
             buffer1 = "Building configuration" & vbCrLf & vbCrLf & vbCrLf & "Simulated Bootstrap, Version 5.0, RELEASE SOF " & vbCrLf
             buffer = buffer & vbCrLf & buffer1
@@ -39,7 +40,7 @@ Partial Public Class frmroutsim
             ' than "nill", the secret password's text and length overwrite the enable password's.
             checkfor_enable_password()
             checkfor_secretpassword()
-        ElseIf ans = 7 Then  'no manual 
+        ElseIf ans = DialogResult.No Then  'no manual 
             device = prevdev
             deviceused = prevdevused
             buffer = txtconsole.Text
@@ -58,7 +59,7 @@ Partial Public Class frmroutsim
             ElseIf rvblestble = "routervariables_def" Then
                 set_defaultcondtotable()
             End If
-        ElseIf ans = 2 Then ' cancel
+        ElseIf ans = DialogResult.Cancel Then ' cancel
             ' Cancel leaves all data untouched and only ends the current line.
             buffer = buffer & vbCrLf
         End If
@@ -296,7 +297,7 @@ Partial Public Class frmroutsim
     End Sub
     Private Sub proctoset_tabledatatonull()
         Dim cmd As OleDb.OleDbCommand
-        Dim c As String = ""
+        Dim loopbacks As String = ""
         ' Resets every interface row to "UA" placeholders with protocol 'd', metric 0 and no NAT
         ' outside flag. The rows themselves are kept.
         cmd = New OleDb.OleDbCommand("UPDATE " & riptbl & " SET nw_protocol = 'd',ip = 'UA',mask = 'UA',next_hopip = 'UA',next_hopmask = 'UA',nwnum = 'UA',metric = 0,int_status = false,in_acl_num = -1,out_acl_num = -1,nat_outside_int= false,mac_addr='UA'", con)
@@ -304,10 +305,10 @@ Partial Public Class frmroutsim
         ' Rows whose ref is 4 are the only ones left with int_status true.
         cmd = New OleDb.OleDbCommand("UPDATE " & riptbl & " SET int_status = true where ref = 4", con)
         cmd.ExecuteNonQuery()
-        c = "loopback%"
+        loopbacks = "loopback%"
         ' Loopback interfaces are deleted outright rather than reset, and so are rows whose index
         ' is 0.
-        cmd = New OleDb.OleDbCommand("DELETE * From " & riptbl & " where int_name like '" & c & "' ", con)
+        cmd = New OleDb.OleDbCommand("DELETE * From " & riptbl & " where int_name like '" & loopbacks & "' ", con)
         cmd.ExecuteNonQuery()
         cmd = New OleDb.OleDbCommand("DELETE * From " & riptbl & " where rip_index = 0 ", con)
         cmd.ExecuteNonQuery()
@@ -316,7 +317,7 @@ Partial Public Class frmroutsim
         cmd.ExecuteNonQuery()
         cmd = New OleDb.OleDbCommand("UPDATE " & osiptbl & " SET int_status = true where ref = 4  ", con)
         cmd.ExecuteNonQuery()
-        cmd = New OleDb.OleDbCommand("DELETE * From " & osiptbl & " where int_name like '" & c & "' ", con)
+        cmd = New OleDb.OleDbCommand("DELETE * From " & osiptbl & " where int_name like '" & loopbacks & "' ", con)
         cmd.ExecuteNonQuery()
         cmd = New OleDb.OleDbCommand("UPDATE " & osdevtble & " SET device_id = 'UA' ", con)
         cmd.ExecuteNonQuery()
@@ -327,7 +328,7 @@ Partial Public Class frmroutsim
         cmd.ExecuteNonQuery()
         cmd = New OleDb.OleDbCommand("UPDATE " & eiiptbl & " SET int_status = true where ref = 4  ", con)
         cmd.ExecuteNonQuery()
-        cmd = New OleDb.OleDbCommand("DELETE * From " & eiiptbl & " where int_name like '" & c & "' ", con)
+        cmd = New OleDb.OleDbCommand("DELETE * From " & eiiptbl & " where int_name like '" & loopbacks & "' ", con)
         cmd.ExecuteNonQuery()
 
         ' local_pref goes back to 100, the usual BGP default local preference.
